@@ -1,0 +1,57 @@
+Partial Class frmPERSLoad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuMain As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmClose As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbSubmit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbPrintForm As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmOptions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmWindow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmShow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmShowThis As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmCloseEmp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmCloseEmpThis As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmCloseEmpOthers As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmMinimize As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmMinimizeThis As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmMinimizeOthers As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmJumpTo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmShowOthers As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RearrangeAllScreensToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmSubmit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmPrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents qtxtYear As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents TeltanorLabel2 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel1 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents qcboMonth As TELTANORSystem.GUI.Controls.TELTANORComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents qtbPayHist03 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbPayHist02 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents TeltanorLabel4 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qtbPayHist01 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbPayHist25 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbPayHist24 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbPayHist23 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbPayHist22 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbPayHist21 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbPayHist20 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbPayHist19 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbPayHist18 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbPayHist17 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbPayHist16 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbPayHist15 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbPayHist14 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbPayHist13 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+End Class
