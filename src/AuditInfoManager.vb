@@ -119,6 +119,37 @@ Partial Public Class AuditInfoManager
         Return _GetAuditInfoResult
     End Function
 
+    ''' <summary>
+    ''' Handles the 12/06 reply messages: "02" carries the audit record, "03" ends the reply and
+    ''' "04" ends it with the error text.
+    ''' </summary>
+    Private Shared Sub GetAuditInfoProcessCommand(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, _
+                                                  ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
+        If MH.strCmd <> "12" OrElse MH.strOption <> "06" Then Exit Sub
+        ProcessAuditInfoMessage(MH, strInfo)
+    End Sub
+
+    ''' <summary>
+    ''' Handles the 12/07 reply messages in the same way.
+    ''' </summary>
+    Private Shared Sub ForceAuditLogProcessCommand(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, _
+                                                   ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
+        If MH.strCmd <> "12" OrElse MH.strOption <> "07" Then Exit Sub
+        ProcessAuditInfoMessage(MH, strInfo)
+    End Sub
+
+    Private Shared Sub ProcessAuditInfoMessage(ByVal MH As TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String)
+        Select Case MH.strStatus
+            Case "02"
+                _GetAuditInfoResult = New AUDIT_INFO(strInfo)
+            Case "03"
+                _IsSearching = False
+            Case "04"
+                _GetAuditInfoErrInfo = Trim(strInfo)
+                _IsSearching = False
+        End Select
+    End Sub
+
     Friend Shared Function ForceAuditLog(ByRef SearchSocket As TELTANORSocketProxy, _
                                      ByVal theDI0SSN As String, ByVal theFormID As String, ByRef opErrInfo As String) As AUDIT_INFO
 

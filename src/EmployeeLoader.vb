@@ -527,9 +527,9 @@ Friend NotInheritable Class EmployeeLoader
       ' re-add the (dataformID) entry to the _DisplayedDataForm list
       EmployeeLoader._DisplayedDataForms.Add(firstEmployee.SSN & senderDF.Header & senderDF.Mode.ToString, senderDF)
 
-      EntryPoint._mainForm.RefreshWindowMenu(CType(EmployeeLoader._DisplayedEmployees, Object))
+      EntryPoint._mainForm.RefreshWindowMenu(EmployeeLoader._DisplayedEmployees)
 
-      EntryPoint._mainForm.RefreshSubMenus(CType(EmployeeLoader._DisplayedDataForms, Object))
+      EntryPoint._mainForm.RefreshSubMenus(EmployeeLoader._DisplayedDataForms)
 
       EmployeeLoader.UpdateDataformToolbarCombo()
 
@@ -632,7 +632,7 @@ Friend NotInheritable Class EmployeeLoader
     Next
 
     ' update the windowmenu with the new entries
-    EntryPoint._mainForm.RefreshSubMenus(CType(EmployeeLoader._DisplayedDataForms, Object))
+    EntryPoint._mainForm.RefreshSubMenus(EmployeeLoader._DisplayedDataForms)
     EmployeeLoader.UpdateDataformToolbarCombo()
     EmployeeLoader.UpdateJumpToCombo()
 
@@ -754,9 +754,9 @@ Friend NotInheritable Class EmployeeLoader
 
       EmployeeLoader._DisplayedDataForms.Add(prevEmployee.SSN & senderDF.Header & senderDF.Mode.ToString, senderDF)
 
-      EntryPoint._mainForm.RefreshWindowMenu(CType(EmployeeLoader._DisplayedEmployees, Object))
+      EntryPoint._mainForm.RefreshWindowMenu(EmployeeLoader._DisplayedEmployees)
 
-      EntryPoint._mainForm.RefreshSubMenus(CType(EmployeeLoader._DisplayedDataForms, Object))
+      EntryPoint._mainForm.RefreshSubMenus(EmployeeLoader._DisplayedDataForms)
 
       EmployeeLoader.UpdateDataformToolbarCombo()
 
@@ -857,7 +857,7 @@ Friend NotInheritable Class EmployeeLoader
     Next
 
     ' update the windowmenu with the new entries
-    EntryPoint._mainForm.RefreshSubMenus(CType(EmployeeLoader._DisplayedDataForms, Object))
+    EntryPoint._mainForm.RefreshSubMenus(EmployeeLoader._DisplayedDataForms)
     EmployeeLoader.UpdateDataformToolbarCombo()
     EmployeeLoader.UpdateJumpToCombo()
 
@@ -955,9 +955,9 @@ Friend NotInheritable Class EmployeeLoader
 
       EmployeeLoader._DisplayedDataForms.Add(nextEmployee.SSN & senderDF.Header & senderDF.Mode.ToString, senderDF)
 
-      EntryPoint._mainForm.RefreshWindowMenu(CType(EmployeeLoader._DisplayedEmployees, Object))
+      EntryPoint._mainForm.RefreshWindowMenu(EmployeeLoader._DisplayedEmployees)
 
-      EntryPoint._mainForm.RefreshSubMenus(CType(EmployeeLoader._DisplayedDataForms, Object))
+      EntryPoint._mainForm.RefreshSubMenus(EmployeeLoader._DisplayedDataForms)
 
       EmployeeLoader.UpdateDataformToolbarCombo()
 
@@ -1058,7 +1058,7 @@ Friend NotInheritable Class EmployeeLoader
     Next 'all affected DataForms
 
     ' update the windowmenu with the new entries
-    EntryPoint._mainForm.RefreshSubMenus(CType(EmployeeLoader._DisplayedDataForms, Object))
+    EntryPoint._mainForm.RefreshSubMenus(EmployeeLoader._DisplayedDataForms)
     EmployeeLoader.UpdateDataformToolbarCombo()
     EmployeeLoader.UpdateJumpToCombo()
 
@@ -1152,9 +1152,9 @@ Friend NotInheritable Class EmployeeLoader
       ' re-add the (dataformID) entry to the _DisplayedDataForm list
       EmployeeLoader._DisplayedDataForms.Add(lastEmployee.SSN & senderDF.Header & senderDF.Mode.ToString, senderDF)
 
-      EntryPoint._mainForm.RefreshWindowMenu(CType(EmployeeLoader._DisplayedEmployees, Object))
+      EntryPoint._mainForm.RefreshWindowMenu(EmployeeLoader._DisplayedEmployees)
 
-      EntryPoint._mainForm.RefreshSubMenus(CType(EmployeeLoader._DisplayedDataForms, Object))
+      EntryPoint._mainForm.RefreshSubMenus(EmployeeLoader._DisplayedDataForms)
       EmployeeLoader.UpdateDataformToolbarCombo()
       EmployeeLoader.UpdateJumpToCombo()
       senderDF.DisplayData()
@@ -1246,7 +1246,7 @@ Friend NotInheritable Class EmployeeLoader
     Next
 
     ' update the windowmenu with the new entries
-    EntryPoint._mainForm.RefreshSubMenus(CType(EmployeeLoader._DisplayedDataForms, Object))
+    EntryPoint._mainForm.RefreshSubMenus(EmployeeLoader._DisplayedDataForms)
     EmployeeLoader.UpdateDataformToolbarCombo()
     EmployeeLoader.UpdateJumpToCombo()
 

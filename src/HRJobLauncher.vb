@@ -50,6 +50,24 @@ Partial Public Class HRJobLauncher
         Loop
         Return _ErrorDescription = ""
     End Function
+    ''' <summary>
+    ''' Sends the job stream to the HRE job-menu module on the main connection as 04/01. The job
+    ''' number and script come back to ProcessReport through the _SCB record cache.
+    ''' </summary>
+    Private Sub LaunchJob(ByVal StreamData As String)
+        With _SCB
+            .Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS
+            .ResetRecords()
+            RemoveHandler .NotifyReceiveComplete, AddressOf ProcessReport
+            AddHandler .NotifyReceiveComplete, AddressOf ProcessReport
+            RemoveHandler .NotifyServerTimeout, AddressOf HandleTimeout
+            AddHandler .NotifyServerTimeout, AddressOf HandleTimeout
+        End With
+        __LastJobTime = Now
+        TI = New TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures.ServerTaskInfo("HRE", "HRJOBMNU", "GENERAL")
+        CI = New TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures.ServerCommandInfo(TI, _COMMAND, _OPTION, "00", "Y", StreamData)
+        _MySocketProxy.SendCommand(TI, CI)
+    End Sub
     Protected Friend Sub ProcessReport(ByVal sender As Object, ByRef MH As TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy.ServerRequestStatus)
         Dim i As Integer
         If MH.strCmd <> _COMMAND Then Exit Sub

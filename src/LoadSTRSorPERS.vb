@@ -672,6 +672,21 @@ Public Class LoadSTRSorPERS
 
         Public RetirementType As eRetirementSystem
         Public FileList() As CheckPayrollFile
+        ''' <summary>The payroll history posting entries of the load form, one per filled box (25 boxes).</summary>
+        Public POST_DATE_AMT_STRING() As String
+
+        ''' <summary>
+        ''' A structure cannot declare a parameterless Sub New, so a parameter is taken and not used.
+        ''' Makes the 50 file slots (blank name, status "N") that FileName, FileCount and the check
+        ''' reply index.
+        ''' </summary>
+        Public Sub New(ByVal dummy As String)
+            ReDim FileList(49)
+            For i As Integer = 0 To 49
+                FileList(i) = New CheckPayrollFile(dummy)
+            Next
+            ReDim POST_DATE_AMT_STRING(24)
+        End Sub
 
         Default Public Property FileName(ByVal item As Integer) As String
             Get

@@ -105,6 +105,13 @@ Partial Public Class STRSTrans
 
     Partial Public Structure STRSTransData
         Public STRSTrans As TELTANORSystem.Databases.RETSYS.D_STRS_TRANS
+        ''' <summary>
+        ''' A structure cannot declare a parameterless Sub New, so a parameter is taken and not used.
+        ''' Starts with a blank record.
+        ''' </summary>
+        Public Sub New(ByVal dummy As String)
+            STRSTrans = New TELTANORSystem.Databases.RETSYS.D_STRS_TRANS(Nothing)
+        End Sub
     End Structure
     ''' <summary>
     ''' Header of an update request; Update sends ToString followed directly by the record data. No

@@ -96,6 +96,25 @@ Partial Public Class W4Manager
     End Function
 
     ''' <summary>
+    ''' Handles the 13/04 reply: the cached records joined are the list of edit errors.
+    ''' </summary>
+    Private Shared Sub ProcessGetPayrollEditValidationInfo(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, _
+                                   ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
+        If MH.strCmd <> "13" OrElse MH.strOption <> "04" Then Exit Sub
+        RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetPayrollEditValidationInfo
+        RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
+        If MH.strStatus = "03" Then
+            Dim RecArray() As String = _SCB.Records
+            If RecArray(LBound(RecArray)) Is Nothing Then
+                _GetPayrollEditValidationInfoResult = New PAYROLL_EDIT_VALIDATION_INFO("")
+            Else
+                _GetPayrollEditValidationInfoResult = New PAYROLL_EDIT_VALIDATION_INFO(Join(RecArray, ""))
+            End If
+        End If
+        _IsSearching = False
+    End Sub
+
+    ''' <summary>
     ''' Parsed edit-check reply: the errors found and whether the update may go ahead.
     ''' </summary>
     Friend Structure PAYROLL_EDIT_VALIDATION_INFO
@@ -339,6 +358,31 @@ Partial Public Class W4Manager
         ' entries.
         Return _GetTaxCCMaritalStatusTableResult
     End Function
+
+    ''' <summary>
+    ''' Handles the 11/11 reply: the first cached record holds the defaults, the others the table
+    ''' entries (11 characters each).
+    ''' </summary>
+    Private Shared Sub ProcessGetTaxCCMaritalStatusTable(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, _
+                                   ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
+        If MH.strCmd <> "11" OrElse MH.strOption <> "11" Then Exit Sub
+        RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetTaxCCMaritalStatusTable
+        RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
+        Dim RecArray() As String = _SCB.Records
+        If MH.strStatus = "03" AndAlso RecArray(LBound(RecArray)) IsNot Nothing Then
+            _GetTaxCCMaritalStatusTableResult.TaxCCDefaults = New TAX_CC_DEFAULTS(RecArray(0))
+            Dim entries As New List(Of TAX_CC_MS_TABLE_ENTRY)
+            For i As Integer = 1 To RecArray.Length - 1
+                Dim theRecords() As String = SplitRecords(New String() {RecArray(i)}, TAX_CC_MS_TABLE_ENTRY.BUFFERSIZE)
+                If theRecords Is Nothing Then Continue For
+                For Each theRecord As String In theRecords
+                    entries.Add(New TAX_CC_MS_TABLE_ENTRY(theRecord))
+                Next
+            Next
+            _GetTaxCCMaritalStatusTableResult.TaxCCMSTable = entries.ToArray
+        End If
+        _IsSearching = False
+    End Sub
 
     Friend Structure TAX_CC_DEFAULTS
         Private _theBuffer As String
@@ -1909,6 +1953,44 @@ Cleanup:
 #End Region
 
 #Region "W4 Record"
+    ''' <summary>
+    ''' Sends command 04/30 with the DI0SSN key and returns the employee's payroll master record
+    ''' (a blank record when none exists or the server times out).
+    ''' </summary>
+    Friend Shared Function GetPPMRecord(ByRef SearchSocket As TELTANORSocketProxy, parms As PPM_REC_REQUEST_BUFFER, ByRef opErrInfo As String) As M_PAYROLL_MASTER
+        Dim SearchCmdInfo As ServerCommandInfo
+        Dim theParms As String = parms.ToString
+
+        With _SCB
+            .Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS
+            .ResetRecords()
+            .SuppressStatus = False
+            AddHandler .NotifyReceiveComplete, AddressOf ProcessGetPPMRecord
+            AddHandler .NotifyServerTimeout, AddressOf HandleTimeout
+        End With
+        Dim SearchTaskInfo As ServerTaskInfo = New ServerTaskInfo("HRE", "HRPPMN", "GENERAL")
+        SearchCmdInfo = New ServerCommandInfo(SearchTaskInfo, "04", "30", "00", "N", theParms)
+        _IsSearching = True
+        _GetPPMRecordResult = New M_PAYROLL_MASTER(Nothing)
+        With SearchSocket
+            .SendCommand(SearchTaskInfo, SearchCmdInfo)
+        End With
+        While _IsSearching
+            System.Windows.Forms.Application.DoEvents()
+        End While
+        Try
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetPPMRecord
+        Catch ex As Exception
+
+        End Try
+        Try
+            RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
+        Catch ex As Exception
+
+        End Try
+        Return _GetPPMRecordResult
+    End Function
+
     ''' <summary>
     ''' Handles the payroll master reply, command 04 option 30, and parses it with the server
     ''' data type of _MySocketProxy. IsW4New uses the same command and option with its own

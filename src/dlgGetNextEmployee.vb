@@ -169,7 +169,7 @@ Public Class dlgGetNextEmployee
             searchSpec.Value = id
             ' An ID of exactly 9 characters goes through PadSSN. Anything shorter is left-padded
             ' to 6 first, e.g. "123" becomes "   123", and then passed to padExtRef.
-            If searchSpec.Value.Length = 9 Then searchSpec.Value = PadSSN(searchSpec.Value) Else searchSpec.Value = _mainForm.padExtRef(searchSpec.Value.PadLeft(6))
+            If searchSpec.Value.Length = 9 Then searchSpec.Value = _mainForm.PadSSN(searchSpec.Value) Else searchSpec.Value = _mainForm.padExtRef(searchSpec.Value.PadLeft(6))
             ' The category is chosen from the padded value's length, so it follows what PadSSN and
             ' padExtRef return, not the length the user typed.
             searchSpec.SearchCategory = CType(IIf(searchSpec.Value.Length = 9, Employee.EMP_SEARCH_CATEGORY.SearchBySSN, Employee.EMP_SEARCH_CATEGORY.SearchByExternalReference), Employee.EMP_SEARCH_CATEGORY)

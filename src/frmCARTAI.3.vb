@@ -8,12 +8,12 @@ Imports TELTANORSystem.Databases
 Imports TELTANORSystem.TELTANORNetBase
 
 Imports TELTANORSystem.Databases.RETSYS
+Imports TELNEZA.GlobalServerCalls
 
 Partial Public Class frmCARTAI
     Inherits System.Windows.Forms.Form
 
 #Region "_Fields"
-    Private WithEvents _RetMaster As RetMaster
 #End Region
 
 #Region "_Event Handlers"

@@ -4,6 +4,7 @@ Imports QSSSystem.QSSNetBase
 Imports QSSSystem.QSSNetBase.CoreRoutines
 Imports QSSSystem.ConstantsAndStructures.QSSEnumerations
 Imports QSSSystem.GUI.Controls
+Imports TELNEZA.GlobalServerCalls
 
 ''' <summary>
 ''' Employee PERS ID (my|CalPERS)
@@ -721,7 +722,7 @@ Public Partial Class frmCARTPI
         Dim strNames(0 To 1) As String
         Dim bufferNAME As Text.StringBuilder = New Text.StringBuilder
 
-        bufferNAME.Append(QSSSystem.QSSNetBase.Employee.getDisplayedName(_CurrentEmployee))
+        bufferNAME.Append(Employee.getDisplayedName(_CurrentEmployee))
 
         bufferNAME.Append(Space(5))
         strNames(0) = ""
@@ -1078,10 +1079,10 @@ EndEmployee:
     'Get Employee from Employee Pool Array - employeepoolarray has been sorted 
     'generate current employee given company and ssn
     Private Function EDFromEmployeePoolArray(ByVal IDX As Integer) _
-                                As QSSSystem.QSSNetBase.Employee.EMP_DATA
-        Dim emp As QSSSystem.QSSNetBase.Employee
+                                As Employee.EMP_DATA
+        Dim emp As Employee
 
-        emp = New QSSSystem.QSSNetBase.Employee( _
+        emp = New Employee( _
                         EmployeeLoader.EmployeePoolArray(IDX).District, _
                         EmployeeLoader.EmployeePoolArray(IDX).SSN)
 
@@ -1185,8 +1186,8 @@ EndEmployee:
         If S Then 'Update
             DisplayStatus("Save succeeded")
         Else
-            DisplayStatus(QSSSystem.Databases.RETSYS.GlobalServerCalls._UpdateDPERSIDXREFResultErrorMsg)
-            MessageBox.Show(QSSSystem.Databases.RETSYS.GlobalServerCalls._UpdateDPERSIDXREFResultErrorMsg, "Save", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            DisplayStatus(GlobalServerCalls._UpdateDPERSIDXREFResultErrorMsg)
+            MessageBox.Show(GlobalServerCalls._UpdateDPERSIDXREFResultErrorMsg, "Save", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         Return S
     End Function
@@ -1299,7 +1300,7 @@ EndEmployee:
             ClearField()
             DisplayStatus("Record deleted")
         Else
-            DisplayStatus("Deletion failed - " & QSSSystem.Databases.RETSYS.GlobalServerCalls._UpdateDPERSIDXREFResultErrorMsg)
+            DisplayStatus("Deletion failed - " & GlobalServerCalls._UpdateDPERSIDXREFResultErrorMsg)
         End If
     End Sub
 

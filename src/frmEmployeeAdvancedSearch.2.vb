@@ -88,7 +88,7 @@ Partial Public Class frmEmployeeAdvancedSearch
         intCurrentIncrement += 1
         intCurrentValue = intCurrentIncrement / intTotalIncrements * 100
 
-		SettingsAdvancedSearch3Value = EntryPoint._MyLargeStringSaver.RetrieveLargeStringSetting("GENERAL", "ADVSEARCHVAL31", Nothing)
+		SettingsAdvancedSearch3Value = EntryPoint._MyLargeStringSaver.RetrieveLargeStringSetting("GENERAL", "ADVSEARCHVAL3", Nothing)
         intCurrentIncrement += 1
         intCurrentValue = intCurrentIncrement / intTotalIncrements * 100
 

@@ -133,7 +133,7 @@ Partial Public Class frmEmployeeAdvancedSearch
 
 #Region "Caller Related"
 
-    Friend Sub ShowForm(ByVal sender As Object, ByVal cleanBeforeShowing As Boolean) Implements IDataForm.ShowForm
+    Friend Sub ShowForm(ByVal sender As Object, ByVal cleanBeforeShowing As Boolean)
         If cleanBeforeShowing Then ClearForm()
         ' A sender that is not a Form yields Nothing; the form is then shown without an owner and
         ' the last saved search is not reselected.
@@ -427,7 +427,7 @@ Partial Public Class frmEmployeeAdvancedSearch
         ' Only allowed districts are kept and duplicates are skipped, so x counts the entries
         ' actually appended. For example, three allowed, distinct districts give indices 0 to 2.
         ' If none are allowed, _DistrictsArray stays Nothing.
-        For Each kvp As KeyValuePair(Of String, IMasterfileRetriever) In _DistrictsDictionary
+        For Each kvp As KeyValuePair(Of String, TELTANORSystem.TELTANORNetBase.IMasterfileRetriever) In _DistrictsDictionary
             EmpPerposDistrict = CType(kvp.Value, PERPAY.DISTRICT)
 
             If IsDistrictAllowed(EmpPerposDistrict.No) Then

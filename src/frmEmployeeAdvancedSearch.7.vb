@@ -99,7 +99,7 @@ Partial Public Class frmEmployeeAdvancedSearch
     End Function
 
 
-    Public Sub SaveData(ByVal data As Object) Implements TELTANORSystem.TELTANORNetBase.IDataForm.SaveData
+    Public Sub SaveData(Optional ByVal data As Object = Nothing) Implements TELTANORSystem.TELTANORNetBase.IDataForm.SaveData
 
         Dim theIdx As Integer
         Dim S As String

@@ -147,8 +147,7 @@ Partial Public Class frmEmployeeAdvancedSearch
   ''' Only an object whose exact type is EMPLOYEE_SEARCH_SPEC is shown; anything else returns
   ''' without touching the form. Combo criteria not found in their list fall back to the first item.
   ''' </summary>
-  Public Sub DisplayData(ByVal data As Object, ByVal dontChangeDistrict As Boolean) _
-    Implements TELTANORSystem.TELTANORNetBase.IDataForm.DisplayData
+  Public Sub DisplayData(ByVal data As Object, ByVal dontChangeDistrict As Boolean)
 
     ' Make sure the data object to display is of the proper type.
     If data.GetType IsNot GetType(Employee.EMPLOYEE_SEARCH_SPEC) Then Exit Sub
@@ -288,7 +287,7 @@ Partial Public Class frmEmployeeAdvancedSearch
   ''' <summary>
   ''' This overload always replaces the district selection with the district from the spec.
   ''' </summary>
-  Public Sub DisplayData(ByVal data As Object) Implements TELTANORSystem.TELTANORNetBase.IDataForm.DisplayData
+  Public Sub DisplayData(ByVal data As Object)
     DisplayData(data, False)
   End Sub ' END PUBLIC SUB IDataForm.DisplayData(ByVal data As Object))
   ''' <summary>

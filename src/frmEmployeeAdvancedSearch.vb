@@ -86,7 +86,7 @@ Partial Public Class frmEmployeeAdvancedSearch
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents tscmbSavedSearches As System.Windows.Forms.ToolStripComboBox
     Friend WithEvents QssLabel1 As QSSSystem.GUI.Controls.QSSLabel
-    Friend WithEvents txtName As QSSSystem.GUI.Controls.QSSTextBox
+    Friend WithEvents txtName As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents mskBirthDateMDStart As System.Windows.Forms.MaskedTextBox
     Friend WithEvents mskBirthDateMDEnd As System.Windows.Forms.MaskedTextBox
     Friend WithEvents mskLongBaseDateMDEnd As System.Windows.Forms.MaskedTextBox
@@ -137,13 +137,6 @@ Partial Public Class frmEmployeeAdvancedSearch
     Private _ethnicRequested As Boolean
     Private _reportCodeRequested As Boolean
 
-    ''' <summary>
-    ''' RaiseEvent does nothing when no handler is attached. A caller that needs DataFormClosed,
-    ''' DataFormShown or DataObjectChanged must subscribe before the event is raised.
-    ''' </summary>
-    Public Event DataFormClosed As QSSSystem.QSSNetBase.IDataForm.DataFormClosedEventHandler Implements QSSSystem.QSSNetBase.IDataForm.DataFormClosed
-    Public Event DataFormShown As QSSSystem.QSSNetBase.IDataForm.DataFormShownEventHandler Implements QSSSystem.QSSNetBase.IDataForm.DataFormShown
-    Public Event DataObjectChanged As QSSSystem.QSSNetBase.IDataForm.DataObjectChangedEventHandler Implements QSSSystem.QSSNetBase.IDataForm.DataObjectChanged
 
 #End Region
 

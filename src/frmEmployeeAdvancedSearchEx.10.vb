@@ -61,7 +61,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     ''' combo index i maps to array slot i - 1. For example, with 3 combo items (item 0 plus two
     ''' saved searches), a new name goes into array slot 2 and becomes combo index 3.
     ''' </summary>
-    Public Sub SaveData(ByVal data As Object) Implements TELTANORSystem.TELTANORNetBase.IDataForm.SaveData
+    Public Sub SaveData(Optional ByVal data As Object = Nothing) Implements TELTANORSystem.TELTANORNetBase.IDataForm.SaveData
 
         Dim tmpSelectedComboIndex As Integer
         tmpSelectedComboIndex = tscmbSavedSearches.SelectedIndex

@@ -1,6 +1,7 @@
 Imports TELTANORSystem.GUI.Controls
 Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
+Imports TELNEZA.Employee
 Partial Public Class frmEmployeeAdvancedSearchEx
     Inherits System.Windows.Forms.Form
     Implements TELTANORSystem.TELTANORNetBase.IDataForm
@@ -17,17 +18,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
 #Region " Properties "
 
-    ''' <summary>
-    ''' The search spec to use as a buffer
-    ''' </summary>
-    ''' <remarks></remarks>
-    Friend Property SearchSpec() As EMPLOYEE_SEARCH_SPEC_EX
 
-    ''' <summary>
-    ''' Determines whether the search parameter masterfiles are sorted by name or by code
-    ''' </summary>
-    ''' <remarks></remarks>
-    Public Property SortMode() As MasterfileSortMode
 
 #End Region
 
@@ -290,7 +281,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     ''' <summary>
     ''' Displays module's information to the form
     ''' </summary>
-    Public Sub DisplayData()
+    Public Sub DisplayData() Implements TELTANORSystem.TELTANORNetBase.IDataForm.DisplayData
         DisplayData(Nothing)
     End Sub
 

@@ -122,7 +122,6 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     End Sub
 #End Region
 
-    Private WithEvents _XDSCB As MyXDSCallBack
     Private WithEvents _SelectorForm As frmMasterFileSelect
 
 End Class

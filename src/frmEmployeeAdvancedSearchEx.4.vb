@@ -18,7 +18,6 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
 #Region "Variables & Constants"
 
-    Public Property Jobcodecdt As DataTable
 
 #End Region
 

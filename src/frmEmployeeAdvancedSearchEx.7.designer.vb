@@ -5,33 +5,33 @@ Partial Class frmEmployeeAdvancedSearchEx
     Friend WithEvents QssLabel52 As QSSSystem.GUI.Controls.QSSLabel
     Friend WithEvents QssLabel53 As QSSSystem.GUI.Controls.QSSLabel
     Friend WithEvents QssLabel54 As QSSSystem.GUI.Controls.QSSLabel
-    Friend WithEvents dtpAnnBaseDateStart As QSSSystem.GUI.Controls.QSSDateTimePicker
-    Friend WithEvents dtpAnnBaseDateEnd As QSSSystem.GUI.Controls.QSSDateTimePicker
+    Friend WithEvents dtpAnnBaseDateStart As TELTANORSystem.GUI.Controls.TELTANORDateTimePicker
+    Friend WithEvents dtpAnnBaseDateEnd As TELTANORSystem.GUI.Controls.TELTANORDateTimePicker
     Friend WithEvents GroupBox15 As System.Windows.Forms.GroupBox
     Friend WithEvents QssLabel63 As QSSSystem.GUI.Controls.QSSLabel
     Friend WithEvents QssLabel62 As QSSSystem.GUI.Controls.QSSLabel
     Friend WithEvents QssLabel61 As QSSSystem.GUI.Controls.QSSLabel
     Friend WithEvents QssLabel60 As QSSSystem.GUI.Controls.QSSLabel
     Friend WithEvents QssLabel64 As QSSSystem.GUI.Controls.QSSLabel
-    Friend WithEvents cmbFederalExempt As QSSSystem.GUI.Controls.QSSComboBox
-    Friend WithEvents txtFederalStatus As QSSSystem.GUI.Controls.QSSTextBox
+    Friend WithEvents cmbFederalExempt As TELTANORSystem.GUI.Controls.TELTANORComboBox
+    Friend WithEvents txtFederalStatus As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents QssLabel71 As QSSSystem.GUI.Controls.QSSLabel
-    Friend WithEvents cmbLocalExempt As QSSSystem.GUI.Controls.QSSComboBox
-    Friend WithEvents txtLocalStatus As QSSSystem.GUI.Controls.QSSTextBox
+    Friend WithEvents cmbLocalExempt As TELTANORSystem.GUI.Controls.TELTANORComboBox
+    Friend WithEvents txtLocalStatus As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents QssLabel72 As QSSSystem.GUI.Controls.QSSLabel
     Friend WithEvents QssLabel69 As QSSSystem.GUI.Controls.QSSLabel
-    Friend WithEvents cmbCityExempt As QSSSystem.GUI.Controls.QSSComboBox
-    Friend WithEvents txtCityStatus As QSSSystem.GUI.Controls.QSSTextBox
+    Friend WithEvents cmbCityExempt As TELTANORSystem.GUI.Controls.TELTANORComboBox
+    Friend WithEvents txtCityStatus As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents QssLabel70 As QSSSystem.GUI.Controls.QSSLabel
     Friend WithEvents QssLabel67 As QSSSystem.GUI.Controls.QSSLabel
-    Friend WithEvents cmbCountyExempt As QSSSystem.GUI.Controls.QSSComboBox
-    Friend WithEvents txtCountyStatus As QSSSystem.GUI.Controls.QSSTextBox
+    Friend WithEvents cmbCountyExempt As TELTANORSystem.GUI.Controls.TELTANORComboBox
+    Friend WithEvents txtCountyStatus As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents QssLabel68 As QSSSystem.GUI.Controls.QSSLabel
     Friend WithEvents QssLabel65 As QSSSystem.GUI.Controls.QSSLabel
-    Friend WithEvents cmbStateExempt As QSSSystem.GUI.Controls.QSSComboBox
-    Friend WithEvents txtStateStatus As QSSSystem.GUI.Controls.QSSTextBox
+    Friend WithEvents cmbStateExempt As TELTANORSystem.GUI.Controls.TELTANORComboBox
+    Friend WithEvents txtStateStatus As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents QssLabel66 As QSSSystem.GUI.Controls.QSSLabel
-    Friend WithEvents txtBankABANumber As QSSSystem.GUI.Controls.QSSTextBox
+    Friend WithEvents txtBankABANumber As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents QssLabel73 As QSSSystem.GUI.Controls.QSSLabel
     Friend WithEvents tsmFile As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmExit As System.Windows.Forms.ToolStripMenuItem
@@ -62,7 +62,7 @@ Partial Class frmEmployeeAdvancedSearchEx
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents tscmbSavedSearches As System.Windows.Forms.ToolStripComboBox
     Friend WithEvents QssLabel1 As QSSSystem.GUI.Controls.QSSLabel
-    Friend WithEvents txtName As QSSSystem.GUI.Controls.QSSTextBox
+    Friend WithEvents txtName As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents mskBirthDateMDStart As System.Windows.Forms.MaskedTextBox
     Friend WithEvents mskBirthDateMDEnd As System.Windows.Forms.MaskedTextBox
     Friend WithEvents mskLongBaseDateMDEnd As System.Windows.Forms.MaskedTextBox
@@ -79,6 +79,6 @@ Partial Class frmEmployeeAdvancedSearchEx
     Friend WithEvents mskCountyExemptionRangeFrom As System.Windows.Forms.MaskedTextBox
     Friend WithEvents mskLocalExemptionRangeTo As System.Windows.Forms.MaskedTextBox
     Friend WithEvents mskLocalExemptionRangeFrom As System.Windows.Forms.MaskedTextBox
-    Friend WithEvents cmbEmpTypeOP As QSSSystem.GUI.Controls.QSSComboBox
+    Friend WithEvents cmbEmpTypeOP As TELTANORSystem.GUI.Controls.TELTANORComboBox
     Friend WithEvents ucEmpType As TELNEZA.ucEmpTypes
 End Class

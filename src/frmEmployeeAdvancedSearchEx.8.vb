@@ -1,4 +1,4 @@
-Imports Employee
+Imports TELNEZA.Employee
 Imports TELTANORSystem.Databases
 Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.ConstantsAndStructures.TELTANORSharedConstants
@@ -11,10 +11,6 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     Inherits System.Windows.Forms.Form
     Implements IDataForm
 
-    Public Property Paynamecdt As System.Data.DataTable
-    Public Property SelectedDist As String
-    Public Property SortMode As MasterfileSortMode
-    Public Property CurrFY As String
 
     Friend Sub ClearForm()
         'get all controls that are datetimepickers and clear them

@@ -1,4 +1,5 @@
 Imports TELTANORSystem.TELTANORNetBase
+Imports TELNEZA.Employee
 
 Partial Class frmEmployeeAdvancedSearchEx
     Inherits System.Windows.Forms.Form

@@ -37,6 +37,7 @@ Public Class frmEmployeeCommentList_RCA610
 
     Private _ReportMessage As String
     Private _StatusMessage As String
+    Private _LastJobNumber As String
     Private _IsSubmitting As Boolean
 #End Region
 

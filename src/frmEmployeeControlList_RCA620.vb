@@ -3,7 +3,7 @@ Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.TELTANORNetBase.CoreRoutines
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 
-Imports QSSNETCONTROLS.RequiredFieldsHighLighter
+Imports TELNEZA.RequiredFieldsHighlighter
 Imports TELTANORSystem.Console.ErrorLog
 
 Public Class frmEmployeeControlList_RCA620

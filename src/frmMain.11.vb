@@ -144,7 +144,7 @@ Partial Public Class frmMain
             Try
                 ' Wrapped so a failing grid sort does not stop the first-row selection and pool
                 ' update below.
-                Me.grdResults.SortByColumn(0, SortOrder.None)
+                Me.grdResults.SortByColumn(0, System.Windows.Forms.SortOrder.None)
             Catch ex As Exception
 
             End Try
@@ -349,7 +349,7 @@ Partial Public Class frmMain
             Try
 
                 If Not dontSort Then
-                    Me.grdResults.SortByColumn(0, SortOrder.None)
+                    Me.grdResults.SortByColumn(0, System.Windows.Forms.SortOrder.None)
                 End If
 
             Catch ex As Exception

@@ -352,7 +352,7 @@ Partial Public Class frmMain
     ''' Turns every non-digit into "?" and right-fills with "?" to nine characters. "12-34" becomes
     ''' "12?34????". Input longer than nine is not cut.
     ''' </summary>
-    Private Function PadSSN(ByVal ssn As String) As String
+    Public Function PadSSN(ByVal ssn As String) As String
         Dim sb As New System.Text.StringBuilder
         PadSSN = Nothing
         For i As Integer = 0 To ssn.Length - 1

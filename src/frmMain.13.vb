@@ -712,7 +712,7 @@ Partial Public Class frmMain
     ' Overloaded version of TELTANORStatusStripMgr.setStatusMessage() with additional status message logging
     ' Add entry to message log
     ' Update status report
-    Protected Friend Shadows Sub DisplayStatus(ByVal message As String)
+    Protected Friend Shadows Sub DisplayStatus(Optional ByVal message As String = "")
         ' Logging and the status strip update are in separate Try blocks, so a failed log write
         ' still lets the message show.
         Try

@@ -128,14 +128,6 @@ Partial Public Class frmMain
         Next
     End Sub
 
-    Public Property MyFavoritesManager() As FavoritesManager
-        Get
-            Return _MyFavoritesManager
-        End Get
-        Private Set(ByVal value As FavoritesManager)
-            _MyFavoritesManager = value
-        End Set
-    End Property
 
     Public Property SelectedHotKey() As KeyCombination
         Get

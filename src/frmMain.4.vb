@@ -2,7 +2,6 @@ Imports System
 Imports System.Text
 Imports TELNEZA.Employee
 Imports TELTANORSystem.TELTANORNetBase
-Imports TELTANORSystem.TELTANORNetBase.ITerminator
 Imports TELTANORSystem.TELTANORNetBase.ICoreRoutines
 Imports TELTANORSystem.TELTANORNetBase.CoreRoutines
 Imports TELTANORSystem.TELTANORNetBase.TELTANORGlobal

@@ -643,6 +643,8 @@ Partial Public Class frmMain
         PrintForm()
     End Sub
 
+    Private v As TreeNode
+
     ''' <summary>
     ''' v holds the node last hovered. The tooltip is reset only when the hovered node changes, not
     ''' on every mouse move.

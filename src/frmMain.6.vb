@@ -314,7 +314,7 @@ Partial Public Class frmMain
         ' Get Application Settings Manager Serialized Object from Database.
         Dim k As String = "$GLOBALHRCART@" & UserName.Trim
         Dim serializationString As String
-        _mySLO = New Global.TELTANORSystem.TELTANORNetBase.SerializedObjectSaver(_MySocketProxy)
+        _mySLO = New SerializedObjectSaver(_MySocketProxy)
         _mySLO.__id = "LoadApplicationSettingsManager_mySLO.ALLSETTINGS"
         serializationString = _mySLO.RetrieveSerializedObject(k, "ALLSETTINGS", SettingsAppSettingsManagerSavedBytesCountU)
         If String.IsNullOrEmpty(serializationString) Then
@@ -573,7 +573,7 @@ Partial Public Class frmMain
         ApplicationSettingsManager.Serialize(_myAppSettingsMgr)
         Dim savedBytes() As Byte
         ' 2. Read Application Settings Manager Object from Disk.
-        Dim strm As Global.TELTANORSystem.TELTANORNetBase.SerializedObjectSaver = New Global.TELTANORSystem.TELTANORNetBase.SerializedObjectSaver(_MySocketProxy)
+        Dim strm As SerializedObjectSaver = New SerializedObjectSaver(_MySocketProxy)
         strm.__id = "SaveAppSettingsManager_SOBS"
         Dim serializationString As String = Nothing
         Dim filename As String = ApplicationSettingsManager.SerializationFolder & "ApplicationSettingsManagerG.asm"
@@ -680,8 +680,8 @@ Partial Public Class frmMain
         Catch
         End Try
 
-        Dim strm As Global.TELTANORSystem.TELTANORNetBase.SerializedObjectSaver = _
-        New Global.TELTANORSystem.TELTANORNetBase.SerializedObjectSaver(_MySocketProxy)
+        Dim strm As SerializedObjectSaver = _
+        New SerializedObjectSaver(_MySocketProxy)
 
         strm.SaveSerializedObject("RECENTLYVIEWED", serializationString)
     End Sub

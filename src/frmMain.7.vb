@@ -327,7 +327,7 @@ Partial Public Class frmMain
                      "GENERAL", "HighlightRequiredFields", settingval, "AutoHighlightRequiredFields", False)
 
 
-            ErrVal = SaveSettingFormLocSize(SettingsRCA002FormLocSize, "SettingsRCA002FormLocSize")
+            ErrVal = SaveSettingFormLocSize(SettingsRCA002FormLocSize, "RCA002FORMLOCSIZE")
 
             ' Column widths are written only when the stored count is numeric and the width array
             ' exists. The count written is the stored string, not the array length. The loop

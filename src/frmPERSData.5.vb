@@ -36,7 +36,7 @@ Partial Friend Class frmPERSData
             Try
                 ' If the lookup throws, the index stays -1 and the method falls through to
                 ' CleanUp without moving.
-                intCurrentEEIndex = Array.IndexOf(EmployeeLoader.EmployeePoolArray, DB.Employee.FromStructure(_CurrentEmployee))
+                intCurrentEEIndex = Array.IndexOf(EmployeeLoader.EmployeePoolArray, Employee.FromStructure(_CurrentEmployee))
             Catch ex As Exception
 
             End Try
@@ -183,7 +183,7 @@ CleanUp:
         Me._SSManager.UpperStatusStrip.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(181, Byte), Integer), CType(CType(207, Byte), Integer), CType(CType(248, Byte), Integer))
     End Sub
 
-    Private Function getDisplayedName(ByVal emp As DB.Employee) As String
+    Private Function getDisplayedName(ByVal emp As Employee) As String
         Dim myText As New StringBuilder
 
         ' This builds "Last, First" plus " MI" only when the initial is non-blank after

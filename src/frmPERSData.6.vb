@@ -3,6 +3,7 @@ Imports System.ComponentModel
 
 Imports TELTANORSystem.DoDTransactionLog
 Imports TELTANORSystem.ConstantsAndStructures
+Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 Imports TELTANORSystem.Databases.RETSYS
 Imports TELTANORSystem.GUI.Controls
 Imports TELTANORSystem.GUI.ColumnHdrLib

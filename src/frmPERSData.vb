@@ -65,7 +65,7 @@ Partial Friend Class frmPERSData
     Friend WithEvents colAuditTime As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colSort As System.Windows.Forms.DataGridViewTextBoxColumn
 
-    Private _SSNClass As SSNClass
+    Private _SSNClass As New SSNClass
 
     Private _MyMode As TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE
     Private _MyID As String

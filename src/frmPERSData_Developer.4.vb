@@ -2,6 +2,7 @@ Imports TELTANORSystem.TELTANORNetData.RETSYS
 Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.Shared
 Imports TELTANORSystem.ConstantsAndStructures
+Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 Imports TELTANORSystem.GUI
 Imports TELTANORSystem.Databases
 Imports TELTANORSystem.Databases.RETSYS
@@ -12,6 +13,7 @@ Imports TELTANORSystem.Databases.EMPLOYER
 Imports TELTANORSystem.GUI.Layouts.Alert
 Partial Friend Class frmPERSData_Developer
     Inherits System.Windows.Forms.Form
+    Implements IDataFormImplementation
 
 #Region " Editor Events "
 

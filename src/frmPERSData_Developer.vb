@@ -96,8 +96,12 @@ Partial Friend Class frmPERSData_Developer
     ' The color of the hatched region.
     Private _HatchColor As System.Drawing.Color
 
+    ' the reporting period whose transaction control was fetched last
+    Private _MTransCtlYear As String
+    Private _MTransCtlMth As String
+
     ' the Employee currently being worked on
-    Private _CurrentEmployee As TELTANORSystem.Databases.Employee.EMP_DATA
+    Private _CurrentEmployee As Employee.EMP_DATA
 
 
     Private _IsLinked As Boolean

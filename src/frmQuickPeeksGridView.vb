@@ -1,5 +1,5 @@
 Imports TELTANORSystem.GUI.Controls
-Imports QuickPeekManager
+Imports TELNEZA.QuickPeekManager
 
 Public Class frmQuickPeeksGridView
 #Region " Private Variables "

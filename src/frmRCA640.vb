@@ -376,7 +376,7 @@ Public Class frmRCA640
                 Select Case MH.strOption
                     Case "00"  ' Job Script
                         ' Four blank leading characters mean the server returned no job number.
-                        If CoreRoutines.BlankStringValue(Left(strInfo, 4)) Then 'no job number retrieved
+                        If CoreRoutines.BlankStringValue(Strings.Left(strInfo, 4)) Then 'no job number retrieved
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
                             RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf Me.ProcessReport
@@ -384,7 +384,7 @@ Public Class frmRCA640
                             _IsProcessing = False
                         Else
                             ' The job number is taken from the first 10 characters of the reply.
-                            __LastJobNumber = Left(strInfo, 10).Trim()
+                            __LastJobNumber = Strings.Left(strInfo, 10).Trim()
                             _StatusMessage = "Last Job " & __LastJobNumber
                             _ReportMessage = "Job launched: " & __LastJobNumber
                         End If

@@ -383,14 +383,14 @@ Public Class frmRCA670
                         'mh.strstatus "00" Job Launch Failure
                         '                     "01" Job Launch Success
                         'get job number
-                        If CoreRoutines.BlankStringValue(Left(strInfo, 4)) = True Then
+                        If CoreRoutines.BlankStringValue(Strings.Left(strInfo, 4)) = True Then
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
                             RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
                             RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                             _IsProcessing = False
                         Else
-                            __LastJobNumber = Left(strInfo, 10).Trim
+                            __LastJobNumber = Strings.Left(strInfo, 10).Trim
                             _StatusMessage = "Last Job " + __LastJobNumber
                             _ReportMessage = "Job launched: " + __LastJobNumber
                         End If

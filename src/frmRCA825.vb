@@ -434,7 +434,7 @@ Partial Public Class frmRCA825
                 Select Case MH.strOption
                     Case "00" 'Job is in process message, strInfo has the Job Number "J0000123"
                         ' If the first 4 characters of the reply are blank, no job was started.
-                        If TELTANORSystem.TELTANORNetBase.CoreRoutines.BlankStringValue(Left(strInfo, 4)) Then
+                        If TELTANORSystem.TELTANORNetBase.CoreRoutines.BlankStringValue(Strings.Left(strInfo, 4)) Then
                             'job didn't launch
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
@@ -445,7 +445,7 @@ Partial Public Class frmRCA825
                         Else
                             ' The job number is the first 10 characters of the reply with spaces
                             ' trimmed.
-                            __LastJobNumber = Left(strInfo, 10).Trim
+                            __LastJobNumber = Strings.Left(strInfo, 10).Trim
                             _StatusMessage = "Last Job " & __LastJobNumber
                             ' Submit looks for the prefix "Job launched: " to pick the information
                             ' box, so that text must stay as it is.

@@ -445,7 +445,7 @@ Public Class frmReport
                     Case "00"
                         ' A reply whose first 4 characters are blank carries no job number and
                         ' counts as a failed launch.
-                        If CoreRoutines.BlankStringValue(Left(strInfo, 4)) Then
+                        If CoreRoutines.BlankStringValue(Strings.Left(strInfo, 4)) Then
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
 
@@ -454,7 +454,7 @@ Public Class frmReport
                             _IsProcessing = False
                         Else
                             ' The job number is the first 10 characters of the reply, trimmed.
-                            __LastJobNumber = Left(strInfo, 10).Trim
+                            __LastJobNumber = Strings.Left(strInfo, 10).Trim
                             _StatusMessage = "Last Job " & __LastJobNumber
                             _ReportMessage = "Job launched: " & __LastJobNumber
 

@@ -346,7 +346,7 @@ Partial Friend Class frmRetMaster
     End Sub
 
     Private Sub RearrangeAllScreensToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
-        RearrangeDataForms()
+        EmployeeLoader.RearrangeDataForms()
     End Sub
 
     Private Function EnforceUserSecForDisplayPanel(ByVal e As Employee.EMP_DATA) _

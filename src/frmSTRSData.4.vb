@@ -345,7 +345,7 @@ Partial Friend Class frmSTRSData
     ''' </summary>
     Public Sub ReportingPeriodWasUpdated(ByVal fullyear As Integer, ByVal month As Integer)
         Try
-            If IsNumeric(qtxtYear.Text) AndAlso IsNumeric(Left(qcboMonth.Text, 2)) AndAlso CInt(Left(qcboMonth.Text, 2)) = month Then
+            If IsNumeric(qtxtYear.Text) AndAlso IsNumeric(Strings.Left(qcboMonth.Text, 2)) AndAlso CInt(Strings.Left(qcboMonth.Text, 2)) = month Then
                 Dim yr As Integer = CInt(qtxtYear.Text)
                 ' Years under 100 are expanded with getFullYear, and years above 1900 are kept.
                 ' 100 through 1900 is left untouched.

@@ -30,8 +30,8 @@ Partial Class frmSTRSLoad
     Friend WithEvents tsmPrint As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents qtxtYear As TELTANORSystem.GUI.Controls.TELTANORTextBox
-    Friend WithEvents TeltanorLabel2 As TELTANORSystem.GUI.Controls.TELTANORLabel
-    Friend WithEvents TeltanorLabel1 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents QssLabel2 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents QssLabel1 As TELTANORSystem.GUI.Controls.TELTANORLabel
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents qcboMonth As TELTANORSystem.GUI.Controls.TELTANORComboBox
@@ -43,7 +43,7 @@ Partial Class frmSTRSLoad
     Friend WithEvents dtpArrearsTo As TELTANORSystem.GUI.Controls.TELTANORDateTimePicker
     Friend WithEvents qtbPayHist03 As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents qtbPayHist02 As TELTANORSystem.GUI.Controls.TELTANORTextBox
-    Friend WithEvents TeltanorLabel4 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents QssLabel4 As TELTANORSystem.GUI.Controls.TELTANORLabel
     Friend WithEvents qtbPayHist01 As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents qtbPayHist25 As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents qtbPayHist24 As TELTANORSystem.GUI.Controls.TELTANORTextBox

@@ -8,7 +8,6 @@ Partial Friend Class frmSTRSLoad
     Inherits System.Windows.Forms.Form
 
 #Region "local variables for form state"
-    Public Property Mode() As TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE
 
 #End Region
 

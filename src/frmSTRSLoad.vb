@@ -42,7 +42,7 @@ Partial Friend Class frmSTRSLoad
     Friend WithEvents qtbPayHist05 As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents qtbPayHist04 As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
-    Friend WithEvents TeltanorLabel3 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents QssLabel3 As TELTANORSystem.GUI.Controls.TELTANORLabel
     Friend WithEvents lblStatus As TELTANORSystem.GUI.Controls.TELTANORLabel
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tsmSearch As System.Windows.Forms.ToolStripMenuItem

@@ -372,8 +372,8 @@ Public Class frmXMLDownloadFile
         End If
         With My.Computer.FileSystem
             If Not My.Computer.FileSystem.DirectoryExists(Me.DestinationFolder) Then
-                MessageBox.Show("The folder" & CType(13, Char) & CType(10, Char) & _
-                                 DestinationFolder & CType(13, Char) & CType(10, Char) & _
+                MessageBox.Show("The folder" & ChrW(13) & ChrW(10) & _
+                                 DestinationFolder & ChrW(13) & ChrW(10) & _
                                 "does not exist", _
                                 "", _
                                 MessageBoxButtons.OK, _

@@ -1,4 +1,4 @@
-Imports GlobalServerCalls
+Imports TELNEZA.GlobalServerCalls
 
 Partial Public Class ucRCA002
 #Region " CustomCode "
@@ -9,9 +9,9 @@ Partial Public Class ucRCA002
         ' two control types are skipped.
         Dim ctl As Control
         For Each ctl In Me.grpGroupBox.Controls
-            If ctl.GetType Is GetType(QSSSystem.GUI.Controls.QSSTextBox) Then
+            If ctl.GetType Is GetType(TELTANORSystem.GUI.Controls.TELTANORTextBox) Then
                 CType(ctl, TextBox).Clear()
-            ElseIf ctl.GetType Is GetType(QSSSystem.GUI.Controls.QSSCheckBox) Then
+            ElseIf ctl.GetType Is GetType(TELTANORSystem.GUI.Controls.TELTANORCheckBox) Then
                 CType(ctl, CheckBox).Checked = False
             End If
         Next
@@ -226,7 +226,7 @@ Partial Public Class ucRCA002
     ''' <summary>
     ''' A failure while writing the status log is swallowed so the status message is still raised.
     ''' </summary>
-    Private Sub DisplayStatus(ByVal msg As String)
+    Private Sub DisplayStatus(Optional ByVal msg As String = "")
         Try
             If STATUSLogging Then AppendToSTATUSLog(msg, Me.Name)
         Catch ex As Exception
@@ -425,7 +425,7 @@ Partial Public Class ucRCA002
     qtbRetireeCoverageCode1.Enter, qtbRetireeCoverageCode2.Enter, _
     qtbRetireeCoverageCode3.Enter, qtbRetireeCoverageCode4.Enter
         ' Other senders are ignored. Selecting all lets typing replace the old value.
-        Dim tb As QSSSystem.GUI.Controls.QSSTextBox = TryCast(sender, QSSSystem.GUI.Controls.QSSTextBox)
+        Dim tb As TELTANORSystem.GUI.Controls.TELTANORTextBox = TryCast(sender, TELTANORSystem.GUI.Controls.TELTANORTextBox)
         If tb Is Nothing Then Exit Sub
         tb.SelectAll()
     End Sub

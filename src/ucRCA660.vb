@@ -75,7 +75,7 @@ Public Class ucRCA660
             ' Field order and widths form the fixed layout the host reads. Moving, adding or
             ' resizing a field shifts every later position.
             .Append(GetFixedLengthString(_RCA660form.RCA660.qtxtReportName.Text, 30, " "c, True))
-            .Append(GetFixedLengthString(Left(_RCA660form.RCA660.qcboSortBy.Text, 1), 1, " "c, True))
+            .Append(GetFixedLengthString(Strings.Left(_RCA660form.RCA660.qcboSortBy.Text, 1), 1, " "c, True))
             .Append(GetFixedLengthString(qcbDistricts.Text, 2, " "c, True))
 
             'reporting period
@@ -84,7 +84,7 @@ Public Class ucRCA660
 
             ' Takes the code letter of the status entry. The first item is a single space, so the
             ' blank "all" choice still fills its one position.
-            .Append(Left(qcbStatus.Text, 1))
+            .Append(Strings.Left(qcbStatus.Text, 1))
             .Append(BooleanToHPYesNo(qchkEmpNewPage.Checked))
 
             .Append(FormatNumericTextBox(qtbSTRSMembershipCode1))

@@ -315,7 +315,7 @@ Public Class ucWorkCalendar
                         .TextAlign = IIf(def.Type = MasterfileCodeDef.CodeType.Alphanumeric, HorizontalAlignment.Left, HorizontalAlignment.Right)
 
                         '' Setup content specification
-                        .ContentSpec = IIf(def.Type = MasterfileCodeDef.CodeType.Alphanumeric, QSSTextSpec.None, QSSTextSpec.None)
+                        .ContentSpec = IIf(def.Type = MasterfileCodeDef.CodeType.Alphanumeric, QSSEnumerations.QSSTextSpec.None, QSSEnumerations.QSSTextSpec.None)
 
                         '' Setup max length
                         .MaxLength = def.Length

@@ -9,9 +9,3 @@ Namespace TELTANORSystem.TELTANORNetBase
         Function RetrieveFromString(ByVal record As String, ByVal dataType As String) As IMasterfileRetriever
     End Interface
 End Namespace
-
-Namespace QSSSystem.QSSNetBase
-    Public Interface IMasterfileRetriever
-        Inherits Global.TELTANORSystem.TELTANORNetBase.IMasterfileRetriever
-    End Interface
-End Namespace
