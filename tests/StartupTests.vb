@@ -1,5 +1,4 @@
 Imports TELTANORSystem.TELTANORNetBase
-Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 Imports TELTANORSystem.BackEnd
 
 ''' <summary>
@@ -9,19 +8,16 @@ Public Class StartupTests
 
     <Fact>
     Public Sub GetRetirementStateInfo_ReadsTheStateFromTheStore()
-        ' A scratch copy of the store, with a state the shipped data does not hold, shows that the
-        ' answer is read from the store.
-        BackEndStore.UseScratchCopy()
-        BackEndStore.WriteTable(StartupHandlers.RET_STATE_TABLE, New String() {"NV" & Space(20)})
-        BackEndServer.Reset()
+        ' A state the shipped data does not hold shows that the answer is read from the store.
+        Dim store As String = Harness.NewStore()
+        IO.File.WriteAllLines(IO.Path.Combine(store, StartupHandlers.RET_STATE_TABLE & ".txt"), New String() {"NV" & Space(20)})
+        Harness.Run(store, GetType(StartupTests), NameOf(StateScript))
+    End Sub
 
-        TELTANORGlobal.RegisterSocketCallBack(EntryPoint._SCB)
-        EntryPoint._TELTANORStartup.SetupComms(New ServerTaskInfo("HRE", "HRCART", "GENERAL"), "QPERSONNEL", "HRCART")
-
-        Dim info As GlobalServerCalls.RetirementStateInfo = GlobalServerCalls.GetRetirementStateInfo(TELTANORStartup.ClientSocket)
-
-        Assert.NotNull(info)
-        Assert.Equal("NV", info.State)
+    Private Shared Sub StateScript()
+        Assert.Equal("NV", __GlobalRetirementStateInfo.State)
+        Assert.Equal("NV", GlobalServerCalls.GetRetirementStateInfo(_MySocketProxy).State)
+        Assert.Equal("HR Nevada Retirement Processing", TELTANORGlobal.ApplicationFriendlyName)
     End Sub
 
 End Class

@@ -1,6 +1,7 @@
 ' Stand-in for the maker's framework: TELTANORFormPrinter (older names QSSFormPrinter and
 ' TELTANORSystem.QSSNETBase.TELTANORFormPrinter), which prints a form as it stands on screen. There
-' is no printer here: PrintForm renders the form to a PNG image file in the user's data folder.
+' is no printer here: PrintForm saves a picture of the form to a PNG image file in the user's data
+' folder.
 ' PrintForm is a module member, so the forms also call it unqualified.
 ' Also here: ControlOutput, where the controls of the stand-in put the files they write.
 Imports System.Drawing.Imaging
@@ -11,17 +12,36 @@ Namespace TELTANORSystem.TELTANORNetBase
     Public Module TELTANORFormPrinter
 
         ''' <summary>
-        ''' "Prints" the form: renders it as it stands to a new PNG file named after it in the
-        ''' user's data folder. The page options (fit to page, landscape) have no meaning for an
-        ''' image file.
+        ''' "Prints" the form: saves a picture of it as it stands on screen (its client area) to a
+        ''' new PNG file named after it in the user's data folder; a form that is not shown is
+        ''' drawn instead. The page options (fit to page, landscape) have no meaning for an image
+        ''' file.
         ''' </summary>
         Public Sub PrintForm(ByVal form As Form, Optional ByVal fitToPage As Boolean = True, Optional ByVal landscape As Boolean = True)
-            If form Is Nothing OrElse form.Width <= 0 OrElse form.Height <= 0 Then Return
+            If form Is Nothing OrElse form.ClientSize.Width <= 0 OrElse form.ClientSize.Height <= 0 Then Return
             Dim file As String = ControlOutput.NewFileName(ControlOutput.ResolveFolder(Nothing), form.Name, ".png")
-            Using bmp As New Bitmap(form.Width, form.Height)
-                form.DrawToBitmap(bmp, New Rectangle(0, 0, form.Width, form.Height))
+            Using bmp As New Bitmap(form.ClientSize.Width, form.ClientSize.Height)
+                If form.Visible Then
+                    ' The screen holds the form as the toolkit drew it, child controls included.
+                    form.Invalidate(True)
+                    UpdateAll(form)
+                    Dim area As Rectangle = form.RectangleToScreen(form.ClientRectangle)
+                    Using g As Graphics = Graphics.FromImage(bmp)
+                        g.CopyFromScreen(area.Location, Point.Empty, area.Size)
+                    End Using
+                Else
+                    form.DrawToBitmap(bmp, New Rectangle(Point.Empty, form.ClientSize))
+                End If
                 bmp.Save(file, ImageFormat.Png)
             End Using
+        End Sub
+
+        ''' <summary>Paints what is waiting to be painted in the control and all its children.</summary>
+        Private Sub UpdateAll(ByVal ctl As Control)
+            ctl.Update()
+            For Each child As Control In ctl.Controls
+                UpdateAll(child)
+            Next
         End Sub
 
     End Module

@@ -125,25 +125,16 @@ Namespace TELTANORSystem.TELTANORNetBase
             _progress.Visible = blnShowProgressBar
             _memory.Visible = blnShowMemory
             _insert.Visible = blnShowInsertSwitch
-            _message.Visible = True
             ApplyModes(eStatusStripMode, FormMode)
         End Sub
 
         ''' <summary>
-        ''' The same set-up under the framework's other parameter names: the left panel is the
-        ''' date, user and district, the right panel the memory and insert switch. The strips of
-        ''' the stand-in have no buttons (cancel, print, sign-on, job list, help) and no
-        ''' substitution panel.
+        ''' The same set-up under the framework's older parameter names, position by position (the
+        ''' older names told of panels and buttons that these strips show as the panels above). The
+        ''' modes may also come as other enumerations of the same values.
         ''' </summary>
         Public Sub SetUpStatusStrips(ByVal ShowLeftPanel As Boolean, ByVal ShowPanelMessage As Boolean, ByVal ShowSubstitution As Boolean, ByVal ShowRightPanel As Boolean, ByVal ShowCancelButton As Boolean, ByVal ShowPrintButton As Boolean, ByVal ShowSignOnButton As Boolean, ByVal ShowJobListButton As Boolean, ByVal ShowHelpButton As Boolean, ByVal StatusStripMode As Object, ByVal e_DataFormMode As Object)
-            _dateTime.Visible = ShowLeftPanel
-            _user.Visible = ShowLeftPanel
-            _district.Visible = ShowLeftPanel
-            _spacer.Visible = True
-            _memory.Visible = ShowRightPanel
-            _insert.Visible = ShowRightPanel
-            _message.Visible = ShowPanelMessage
-            ApplyModes(CType(StatusStripMode, TELTANORStatusStripMode), CType(e_DataFormMode, DATA_FORM_MODE))
+            SetUpStatusStrips(ShowLeftPanel, ShowPanelMessage, ShowSubstitution, ShowRightPanel, ShowCancelButton, ShowPrintButton, ShowSignOnButton, ShowJobListButton, ShowHelpButton, CType(StatusStripMode, TELTANORStatusStripMode), CType(e_DataFormMode, DATA_FORM_MODE))
         End Sub
 
         Private Sub ApplyModes(ByVal stripMode As TELTANORStatusStripMode, ByVal formMode As DATA_FORM_MODE)
