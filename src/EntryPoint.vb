@@ -1136,10 +1136,8 @@ Module EntryPoint
             Case "RCA610"
                 strMasterFileID = "OP18"
                 strTaskName = "Employee Comment List"
-            ' RCA620 uses the same master file ID as RCA610, so both resolve to the same link node
-            ' and share its security flag.
             Case "RCA620"
-                strMasterFileID = "OP18"
+                strMasterFileID = "OP19"
                 strTaskName = "Employee Control Data List"
             Case "RCA630"
                 strMasterFileID = "OP20"

@@ -114,6 +114,11 @@ Public Class HotkeyManager
         End If
 
         Try
+            ' Under Mono an item cleared from the menu keeps its shortcut working; disabled, it no
+            ' longer answers it.
+            For Each oldItem As ToolStripItem In CType(_HotKeyToolStripItem, ToolStripMenuItem).DropDownItems
+                oldItem.Enabled = False
+            Next
             CType(_HotKeyToolStripItem, ToolStripMenuItem).DropDownItems.Clear()
         Catch ex As Exception
         End Try
@@ -125,6 +130,8 @@ Public Class HotkeyManager
                                               theKCThing.Value.KeyValue)
             tsmi.Tag = theKCThing.Value.Tag
             tsmi.Text = CType(tsmi.Tag, LinkNode).Text
+            ' Mono's constructor drops the shortcut keys; set before Add, which registers them.
+            tsmi.ShortcutKeys = theKCThing.Value.KeyValue
             CType(_HotKeyToolStripItem, ToolStripMenuItem).DropDownItems.Add(tsmi)
         Next
 

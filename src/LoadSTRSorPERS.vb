@@ -327,6 +327,8 @@ Public Class LoadSTRSorPERS
         Else
             ' For a successful submit, strInfo is what is shown as the job number.
             MsgBox("Job Number:" & strInfo)
+            __LastJobNumber = Trim(strInfo)
+            __LastStreamFile = _CheckPayrollFileParms.StreamFile
             '5/2/2007 display the job processing info on the form
             JobScriptForm.RichText = ""
             ' The capacity allows for each record plus CR LF. For example, 5 records of 80
@@ -672,8 +674,6 @@ Public Class LoadSTRSorPERS
 
         Public RetirementType As eRetirementSystem
         Public FileList() As CheckPayrollFile
-        ''' <summary>The payroll history posting entries of the load form, one per filled box (25 boxes).</summary>
-        Public POST_DATE_AMT_STRING() As String
 
         ''' <summary>
         ''' A structure cannot declare a parameterless Sub New, so a parameter is taken and not used.
@@ -685,7 +685,6 @@ Public Class LoadSTRSorPERS
             For i As Integer = 0 To 49
                 FileList(i) = New CheckPayrollFile(dummy)
             Next
-            ReDim POST_DATE_AMT_STRING(24)
         End Sub
 
         Default Public Property FileName(ByVal item As Integer) As String

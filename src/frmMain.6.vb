@@ -440,7 +440,7 @@ Partial Public Class frmMain
                 Return
             End Try
 
-            Dim byteData() As Byte = System.Text.Encoding.Default.GetBytes(serializationString)
+            Dim byteData() As Byte = Array.ConvertAll(serializationString.ToCharArray(), Function(c) CByte(Asc(c)))
             Try
                 fs.Write(byteData, 0, byteData.Length)
             Catch ex3 As Exception

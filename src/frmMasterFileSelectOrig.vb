@@ -40,8 +40,8 @@ Partial Public Class frmMasterFileSelectOrig
     Private _itemCount As Integer
 
     ' Declare an array used to put directly entered codes into combo box.
-    Private arrayEntryFound() As Boolean
-    Private arrayEntryValue() As String
+    Private arrayEntryFound(19) As Boolean
+    Private arrayEntryValue(19) As String
 
     Private strCallingForm As String
     ''' <summary>

@@ -54,13 +54,13 @@ Public Class frmXMLDownloadFile
             Return _DestinationFolder
         End Get
         Set(ByVal value As String)
-            ' Keeps exactly one trailing backslash, so the folder and file name can be joined
-            ' directly: "C:\Out\\" becomes "C:\Out\". Nothing, or only backslashes, becomes "".
-            ' Every assignment refreshes the file label.
-            If value Is Nothing OrElse value.TrimEnd("\"c) = "" Then
+            ' Keeps exactly one trailing path separator (a backslash on Windows), so the folder and
+            ' file name can be joined directly: "C:\Out\\" becomes "C:\Out\". Nothing, or only
+            ' separators, becomes "". Every assignment refreshes the file label.
+            If value Is Nothing OrElse value.TrimEnd(IO.Path.DirectorySeparatorChar) = "" Then
                 _DestinationFolder = ""
             Else
-                _DestinationFolder = value.TrimEnd("\"c) & "\"
+                _DestinationFolder = value.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar
             End If
 
             CheckFileExists()

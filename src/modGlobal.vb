@@ -661,14 +661,14 @@ Module modGlobal
     End Function
 
     ''' <summary>
-    ''' An HP (MPE) clock value HHMMSSTT as "h:mm" with optional seconds and AM/PM; a zero time
-    ''' gives ZeroTimeText.
+    ''' An HP (MPE) clock value (one byte each for hours, minutes, seconds, tenths) as "h:mm" with
+    ''' optional seconds and AM/PM; a zero time gives ZeroTimeText.
     ''' </summary>
     Friend Function HPTimeToStr(ByVal theHPTime As Object, Optional ByVal IncludeSeconds As Boolean = False, _
                                 Optional ByVal IncludeAMPM As Boolean = False, Optional ByVal ZeroTimeText As String = "") As String
         If Not IsNumeric(theHPTime) OrElse CLng(theHPTime) = 0 Then Return ZeroTimeText
-        Dim t As String = CLng(theHPTime).ToString.PadLeft(8, "0"c)
-        Dim d As New Date(2000, 1, 1, CInt(t.Substring(0, 2)) Mod 24, CInt(t.Substring(2, 2)) Mod 60, CInt(t.Substring(4, 2)) Mod 60)
+        Dim t As Long = CLng(theHPTime)
+        Dim d As New Date(2000, 1, 1, CInt((t >> 24) And &HFF) Mod 24, CInt((t >> 16) And &HFF) Mod 60, CInt((t >> 8) And &HFF) Mod 60)
         Dim theFormat As String = CStr(IIf(IncludeAMPM, "h:mm", "HH:mm"))
         If IncludeSeconds Then theFormat &= ":ss"
         If IncludeAMPM Then theFormat &= " tt"

@@ -40,7 +40,7 @@ Public Class ucPCL100
     PCL100 = "PCL100ST.!PJSCH.!PACT         "
     sUsercode = "USERNAMEPASSWORDACCOUNT1PP"
 
-    sDataSet = frmReport.PCL100.GetData
+    sDataSet = _ReportForm.PCL100.GetData
     ' The data length is sent as 4 zero-padded digits. The widths GetData asks for add up to
     ' 30+6+6+6+6+1 = 55, giving "0055".
     sLength = GetFixedLengthString(sDataSet.Length, 4, "0"c, False)
@@ -57,33 +57,33 @@ Public Class ucPCL100
 
     With mBld
 
-      .Append(GetFixedLengthString(frmReport.PCL100.qtxtReportName.Text, 30, " "c, True))
+      .Append(GetFixedLengthString(_ReportForm.PCL100.qtxtReportName.Text, 30, " "c, True))
 
       If Trim(qtxtRefFrom.Text) <> "" Then
-        .Append(GetFixedLengthString(frmReport.PCL100.qtxtRefFrom.Text, 6, "0"c, False))
+        .Append(GetFixedLengthString(_ReportForm.PCL100.qtxtRefFrom.Text, 6, "0"c, False))
       Else
         ' An empty bound goes out as six spaces rather than "000000", so blank and zero stay
         ' distinct.
         .Append(Space(6))
       End If
       If Trim(qtxtRefTo.Text) <> "" Then
-        .Append(GetFixedLengthString(frmReport.PCL100.qtxtRefTo.Text, 6, "0"c, False))
+        .Append(GetFixedLengthString(_ReportForm.PCL100.qtxtRefTo.Text, 6, "0"c, False))
       Else
         .Append(Space(6))
       End If
       If Trim(qtxtPayFrom.Text) <> "" Then
-        .Append(GetFixedLengthString(frmReport.PCL100.qtxtPayFrom.Text, 6, "0"c, False))
+        .Append(GetFixedLengthString(_ReportForm.PCL100.qtxtPayFrom.Text, 6, "0"c, False))
       Else
         .Append(Space(6))
       End If
       If Trim(qtxtPayTo.Text) <> "" Then
-        .Append(GetFixedLengthString(frmReport.PCL100.qtxtPayTo.Text, 6, "0"c, False))
+        .Append(GetFixedLengthString(_ReportForm.PCL100.qtxtPayTo.Text, 6, "0"c, False))
       Else
         .Append(Space(6))
       End If
       ' The sort code is the first character of the item text, e.g. "3 - Payable Number Only"
       ' gives "3", so items must keep their leading digit.
-      .Append(GetFixedLengthString(Microsoft.VisualBasic.Left(frmReport.PCL100.qcboSortBy.Text, 1), 1, " "c, True))
+      .Append(GetFixedLengthString(Microsoft.VisualBasic.Left(_ReportForm.PCL100.qcboSortBy.Text, 1), 1, " "c, True))
 
     End With
 

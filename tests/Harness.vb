@@ -36,7 +36,7 @@ Public NotInheritable Class Harness
     End Function
 
     ''' <summary>
-    ''' Starts the program with the command line args (plus DATA=store) and runs script (a Shared Sub
+    ''' Starts the program with the command line args (plus DATA=store and LOCAL=) and runs script (a Shared Sub
     ''' of scriptType taking no arguments) once its first form is shown. Fails the test with the
     ''' script's exception, or when the run does not end within the time limit.
     ''' </summary>
@@ -45,10 +45,8 @@ Public NotInheritable Class Harness
         Dim domain As AppDomain = AppDomain.CreateDomain("TELNEZA run", Nothing, setup)
         Try
             Dim runner As ProgramRunner = CType(domain.CreateInstanceAndUnwrap(GetType(ProgramRunner).Assembly.FullName, GetType(ProgramRunner).FullName), ProgramRunner)
-            Dim allArgs As New List(Of String)(args)
-            allArgs.Add("DATA=" & store)
-            Dim failure As String = runner.Run(allArgs.ToArray(), scriptType.AssemblyQualifiedName, script)
-            If failure IsNot Nothing Then Throw New Xunit.Sdk.XunitException(failure)
+            Dim failure As String = runner.Run(RunArgs(store, args), scriptType.AssemblyQualifiedName, script)
+            If failure IsNot Nothing Then Throw New Xunit.Sdk.XunitException(failure & ExceptionsLogged(store))
         Finally
             Try
                 AppDomain.Unload(domain)
@@ -56,6 +54,46 @@ Public NotInheritable Class Harness
             End Try
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Starts the program with the command line args (plus DATA=store and LOCAL=) where it is expected to end
+    ''' before any form is shown (e.g. a command line it refuses); returns the texts of the message
+    ''' boxes it showed. Fails the test when a form is shown or the run does not end in time.
+    ''' </summary>
+    Public Shared Function RunToEnd(ByVal store As String, ByVal ParamArray args() As String) As List(Of String)
+        Dim setup As AppDomainSetup = AppDomain.CurrentDomain.SetupInformation
+        Dim domain As AppDomain = AppDomain.CreateDomain("TELNEZA run", Nothing, setup)
+        Try
+            Dim runner As ProgramRunner = CType(domain.CreateInstanceAndUnwrap(GetType(ProgramRunner).Assembly.FullName, GetType(ProgramRunner).FullName), ProgramRunner)
+            Dim failure As String = runner.Run(RunArgs(store, args), Nothing, Nothing)
+            If failure IsNot Nothing Then Throw New Xunit.Sdk.XunitException(failure & ExceptionsLogged(store))
+            Return New List(Of String)(runner.MessagesShown())
+        Finally
+            Try
+                AppDomain.Unload(domain)
+            Catch ex As Exception
+            End Try
+        End Try
+    End Function
+
+    ''' <summary>The run's command line: args, the store (DATA=) and the user's local data folder inside it (LOCAL=).</summary>
+    Private Shared Function RunArgs(ByVal store As String, ByVal args() As String) As String()
+        Dim allArgs As New List(Of String)(args)
+        allArgs.Add("DATA=" & store)
+        allArgs.Add("LOCAL=" & Path.Combine(store, "local"))
+        Return allArgs.ToArray()
+    End Function
+
+    ''' <summary>The exceptions the program logged in the run's local folder (its exceptions.log), or "".</summary>
+    Private Shared Function ExceptionsLogged(ByVal store As String) As String
+        Dim local As String = Path.Combine(store, "local")
+        If Not Directory.Exists(local) Then Return ""
+        Dim text As New Text.StringBuilder
+        For Each f As String In Directory.GetFiles(local, "exceptions.log", SearchOption.AllDirectories)
+            text.Append(vbLf & "Logged by the program (" & f & "):" & vbLf & File.ReadAllText(f))
+        Next
+        Return text.ToString()
+    End Function
 
     ''' <summary>Runs the program from a new scratch store; returns the store's folder.</summary>
     Public Shared Function Run(ByVal scriptType As Type, ByVal script As String, ByVal ParamArray args() As String) As String
@@ -99,9 +137,13 @@ Public Class ProgramRunner
     Private _failure As String
     Private _scriptDone As Boolean
 
+    ''' <summary>Runs the program; script Nothing = a run expected to end before any form is shown.</summary>
     Public Function Run(ByVal args() As String, ByVal scriptType As String, ByVal script As String) As String
-        Dim method As Reflection.MethodInfo = Type.GetType(scriptType, True).GetMethod(script, Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
-        If method Is Nothing Then Return "No Shared Sub " & script & " in " & scriptType
+        Dim method As Reflection.MethodInfo = Nothing
+        If script IsNot Nothing Then
+            method = Type.GetType(scriptType, True).GetMethod(script, Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+            If method Is Nothing Then Return "No Shared Sub " & script & " in " & scriptType
+        End If
         Dim ui As New Thread(Sub() RunOnUIThread(args, method))
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
@@ -125,6 +167,11 @@ Public Class ProgramRunner
                 If first Is Nothing Then Return
                 started = True
                 KeepProcessOnClose()
+                If method Is Nothing Then
+                    _failure = "A form was shown: " & first.Name & " """ & first.Text & """; messages: " & String.Join(" | ", Harness.Messages)
+                    CloseAll()
+                    Return
+                End If
                 Try
                     method.Invoke(Nothing, Nothing)
                 Catch ex As Reflection.TargetInvocationException
@@ -136,16 +183,27 @@ Public Class ProgramRunner
                 CloseAll()
             End Sub
         watcher.Start()
+        ' Mono does not run a timer's Tick again while its handler runs, and the script runs inside
+        ' the watcher's Tick: the dialogs the script opens are answered by a timer of their own.
+        Dim answerer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler answerer.Tick, Sub() AnswerModalDialogs()
+        answerer.Start()
         Try
             EntryPoint.main(args)
         Catch ex As Exception
             If _failure Is Nothing Then _failure = "EntryPoint.main threw: " & ex.ToString()
         End Try
+        answerer.Stop()
         watcher.Stop()
-        If Not started AndAlso _failure Is Nothing Then
+        If Not started AndAlso _failure Is Nothing AndAlso method IsNot Nothing Then
             _failure = "The program ended before a form was shown. Messages: " & String.Join(" | ", Harness.Messages)
         End If
     End Sub
+
+    ''' <summary>The texts of the message boxes the run showed.</summary>
+    Public Function MessagesShown() As String()
+        Return Harness.Messages.ToArray()
+    End Function
 
     ''' <summary>The main form, or the module form of a modid= start, once start-up has finished and it is shown.</summary>
     Private Shared Function FirstShownForm() As Form

@@ -133,12 +133,17 @@ Namespace TELTANORSystem.BackEnd
             BackEndStore.UpsertRecord(SETTINGS, Function(r) BackEndStore.Fit(r, 116).ToUpper = k, line)
         End Sub
 
-        ''' <summary>Removes the settings of a section (every section when section is empty).</summary>
-        Public Shared Sub ClearSettings(ByVal user As String, ByVal app As String, ByVal modid As String, ByVal section As String)
+        ''' <summary>
+        ''' Removes the settings of a section (every section when section is empty); with a key, only
+        ''' that key's value and its sub-keys (key.1, key.2 ...).
+        ''' </summary>
+        Public Shared Sub ClearSettings(ByVal user As String, ByVal app As String, ByVal modid As String, ByVal section As String, Optional ByVal key As String = "")
             Dim prefix As String = SettingKey(user, app, modid, "", "").Substring(0, 36)
             Dim sec As String = BackEndStore.Fit(UCase(Trim(section)), 30)
+            Dim k As String = UCase(Trim(key))
             BackEndStore.DeleteRecords(SETTINGS, Function(r) BackEndStore.Fit(r, 36).ToUpper = prefix AndAlso _
-                                                            (String.IsNullOrEmpty(Trim(section)) OrElse BackEndStore.Field(r, 37, 30).ToUpper = sec))
+                                                            (String.IsNullOrEmpty(Trim(section)) OrElse BackEndStore.Field(r, 37, 30).ToUpper = sec) AndAlso _
+                                                            (k = "" OrElse BackEndStore.Field(r, 67, 50).Trim.ToUpper = k OrElse BackEndStore.Field(r, 67, 50).ToUpper.StartsWith(k & ".")))
         End Sub
 
 #End Region

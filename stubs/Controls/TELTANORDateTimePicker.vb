@@ -65,6 +65,27 @@ Namespace TELTANORSystem.GUI.Controls
             ApplyDisplay()
         End Sub
 
+        ''' <summary>
+        ''' The date of the field; setting a date before the picker's range (a record's "no date",
+        ''' Date.MinValue) empties the field.
+        ''' </summary>
+        Public Shadows Property Value() As Date
+            Get
+                Return MyBase.Value
+            End Get
+            Set(ByVal value As Date)
+                If value < MinDate Then
+                    ClearDate()
+                Else
+                    MyBase.Value = value
+                    If _blank AndAlso Not _internalChange AndAlso value.Date <> ZERO_DATE Then
+                        _blank = False
+                        ApplyDisplay()
+                    End If
+                End If
+            End Set
+        End Property
+
         ''' <summary>The control where the date is typed: in the stand-in, the picker itself.</summary>
         Public ReadOnly Property MaskedTB() As Control
             Get

@@ -109,6 +109,107 @@ Namespace TELTANORSystem.GUI.Controls
 
 #Region "Rows and cells"
 
+        ''' <summary>
+        ''' The columns, found by name without regard to case as the framework's grid finds them
+        ''' (the forms spell some names differently from their designers, e.g. "colAuditId").
+        ''' </summary>
+        Public Shadows ReadOnly Property Columns() As TELTANORGridColumnCollection
+            Get
+                Return CType(MyBase.Columns, TELTANORGridColumnCollection)
+            End Get
+        End Property
+
+        Protected Overrides Function CreateColumnsInstance() As DataGridViewColumnCollection
+            Return New TELTANORGridColumnCollection(Me)
+        End Function
+
+        Private _rebinding As Boolean
+
+        ''' <summary>
+        ''' Mono rebuilds the rows' binding and the new-row placeholder when the grid's window is
+        ''' created or its binding context changes, and moves the current cell out of the old
+        ''' placeholder; the framework's grid raises no CellLeave for that.
+        ''' </summary>
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            _rebinding = True
+            Try
+                MyBase.OnHandleCreated(e)
+            Finally
+                _rebinding = False
+            End Try
+        End Sub
+
+        Protected Overrides Sub OnBindingContextChanged(ByVal e As EventArgs)
+            _rebinding = True
+            Try
+                MyBase.OnBindingContextChanged(e)
+            Finally
+                _rebinding = False
+            End Try
+        End Sub
+
+        Protected Overrides Sub OnCellLeave(ByVal e As DataGridViewCellEventArgs)
+            If Not _rebinding Then MyBase.OnCellLeave(e)
+        End Sub
+
+        Private _cellDirty As Boolean
+
+        ''' <summary>
+        ''' CurrentCellDirtyStateChanged as the framework's grid raises it (Mono's grid never does):
+        ''' when an edit first changes the current cell, and again once the edit is committed.
+        ''' </summary>
+        Public Overrides Sub NotifyCurrentCellDirty(ByVal dirty As Boolean)
+            MyBase.NotifyCurrentCellDirty(dirty)
+            If dirty <> _cellDirty Then
+                _cellDirty = dirty
+                OnCurrentCellDirtyStateChanged(EventArgs.Empty)
+            End If
+        End Sub
+
+        Protected Overrides Sub OnEditingControlShowing(ByVal e As DataGridViewEditingControlShowingEventArgs)
+            RemoveHandler e.Control.TextChanged, AddressOf EditingControlTextChanged
+            AddHandler e.Control.TextChanged, AddressOf EditingControlTextChanged
+            MyBase.OnEditingControlShowing(e)
+        End Sub
+
+        Private Sub EditingControlTextChanged(ByVal sender As Object, ByVal e As EventArgs)
+            If IsCurrentCellInEditMode AndAlso sender Is EditingControl Then NotifyCurrentCellDirty(True)
+        End Sub
+
+        Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
+            If _cellDirty AndAlso CurrentCell IsNot Nothing AndAlso e.RowIndex = CurrentCell.RowIndex AndAlso e.ColumnIndex = CurrentCell.ColumnIndex Then
+                _cellDirty = False
+                OnCurrentCellDirtyStateChanged(EventArgs.Empty)
+            End If
+            MyBase.OnCellValueChanged(e)
+        End Sub
+
+        Private _pendingEndEdit As DataGridViewCellEventArgs
+
+        ''' <summary>
+        ''' An edit in the new-row placeholder: Mono ends it while the row is still the placeholder
+        ''' (its cells read empty) and adds the row afterwards; the framework's grid has added the
+        ''' row by then, so CellEndEdit waits until Mono has added it.
+        ''' </summary>
+        Protected Overrides Sub OnCellEndEdit(ByVal e As DataGridViewCellEventArgs)
+            If _cellDirty Then
+                _cellDirty = False
+                OnCurrentCellDirtyStateChanged(EventArgs.Empty)
+            End If
+            If e.RowIndex >= 0 AndAlso e.RowIndex < Rows.Count AndAlso Rows(e.RowIndex).IsNewRow Then
+                _pendingEndEdit = e
+                Return
+            End If
+            MyBase.OnCellEndEdit(e)
+        End Sub
+
+        Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
+            MyBase.OnUserAddedRow(e)
+            Dim pending As DataGridViewCellEventArgs = _pendingEndEdit
+            _pendingEndEdit = Nothing
+            If pending IsNot Nothing Then MyBase.OnCellEndEdit(pending)
+        End Sub
+
         ''' <summary>Adds blank rows (one unless a count is given) after the last row.</summary>
         Public Sub AddRow(Optional ByVal count As Integer = 1)
             If count < 1 Then Return
@@ -133,6 +234,25 @@ Namespace TELTANORSystem.GUI.Controls
             If CurrentCell Is Nothing Then Return -1
             Return CurrentCell.RowIndex
         End Function
+
+        ''' <summary>
+        ''' The top-left cell shown: the first visible cell of the first displayed row (Mono's grid
+        ''' leaves its own value unset until a program sets it); Nothing when the grid is empty.
+        ''' </summary>
+        Public Shadows Property FirstDisplayedCell() As DataGridViewCell
+            Get
+                If MyBase.FirstDisplayedCell IsNot Nothing OrElse Rows.Count = 0 Then Return MyBase.FirstDisplayedCell
+                Dim col As DataGridViewColumn = Nothing
+                For Each c As DataGridViewColumn In Columns
+                    If c.Visible AndAlso (col Is Nothing OrElse c.DisplayIndex < col.DisplayIndex) Then col = c
+                Next
+                If col Is Nothing Then Return Nothing
+                Return Rows(Math.Min(Math.Max(0, FirstDisplayedScrollingRowIndex), Rows.Count - 1)).Cells(col.Index)
+            End Get
+            Set(ByVal value As DataGridViewCell)
+                MyBase.FirstDisplayedCell = value
+            End Set
+        End Property
 
         ''' <summary>Makes the row current (at its first visible cell), selects it and shows it.</summary>
         Public Sub GoToRow(ByVal row As Integer)
@@ -203,6 +323,31 @@ Namespace TELTANORSystem.GUI.Controls
 
 #End Region
 
+    End Class
+
+    ''' <summary>The grid's column collection, whose name lookup ignores case.</summary>
+    Public Class TELTANORGridColumnCollection
+        Inherits DataGridViewColumnCollection
+
+        Public Sub New(ByVal grid As DataGridView)
+            MyBase.New(grid)
+        End Sub
+
+        ''' <summary>The column of that name, whatever its case; Nothing when there is none.</summary>
+        Default Public Shadows ReadOnly Property Item(ByVal columnName As String) As DataGridViewColumn
+            Get
+                For Each col As DataGridViewColumn In Me
+                    If String.Equals(col.Name, columnName, StringComparison.OrdinalIgnoreCase) Then Return col
+                Next
+                Return Nothing
+            End Get
+        End Property
+
+        Default Public Shadows ReadOnly Property Item(ByVal index As Integer) As DataGridViewColumn
+            Get
+                Return MyBase.Item(index)
+            End Get
+        End Property
     End Class
 
 End Namespace

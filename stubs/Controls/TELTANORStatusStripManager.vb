@@ -162,9 +162,13 @@ Namespace TELTANORSystem.TELTANORNetBase
 
 #Region "Texts"
 
-        ''' <summary>Shows the message in the message panel (no message empties it).</summary>
+        ''' <summary>
+        ''' Shows the message in the message panel (no message empties it); a message is also kept in
+        ''' the framework's status log (TELTANORGlobal.ShowStatus).
+        ''' </summary>
         Public Sub SetStatusMessage(Optional ByVal message As String = "")
             _message.Text = message
+            If Not String.IsNullOrEmpty(message) Then TELTANORGlobal.AddStatus(0, message)
         End Sub
 
         ''' <summary>Shows the user's security string for the form.</summary>

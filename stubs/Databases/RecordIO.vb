@@ -108,13 +108,16 @@ Namespace TELTANORSystem.Databases
             If Reading Then value = CDbl(d)
         End Sub
 
-        ''' <summary>Date as CCYYMMDD; "00000000" or blanks stand for no date.</summary>
+        ''' <summary>
+        ''' Date as CCYYMMDD; "00000000" or blanks stand for no date (written for Date.MinValue and
+        ''' for the date pickers' empty date).
+        ''' </summary>
         Friend Sub DateField(ByRef value As Date)
             If Reading Then
                 If Not Date.TryParseExact(Take(8), "yyyyMMdd", CultureInfo.InvariantCulture, DateTimeStyles.None, value) Then
                     value = Date.MinValue
                 End If
-            ElseIf value = Date.MinValue Then
+            ElseIf value = Date.MinValue OrElse value = GUI.Controls.TELTANORDateTimePicker.ZERO_DATE Then
                 Put("00000000", 8, False, "0"c)
             Else
                 Put(value.ToString("yyyyMMdd", CultureInfo.InvariantCulture), 8, False, "0"c)

@@ -16,14 +16,16 @@ Namespace TELTANORSystem.TELTANORNetBase
         ''' Fits a value to exactly <paramref name="length"/> characters for a fixed-width field.
         ''' A longer value keeps its first characters; a shorter one is filled with
         ''' <paramref name="padChar"/> (a blank unless given): on the right when
-        ''' <paramref name="padRight"/> is True (left-justified text), otherwise on the left
-        ''' (right-justified, e.g. "7" with "0"c gives "07"). Nothing counts as an empty value.
+        ''' <paramref name="padRight"/> is True (left-justified text), on the left when it is False
+        ''' (right-justified, e.g. "7" with "0"c gives "07"); when it is not given, text padded with
+        ''' blanks is left-justified and a number padded with "0" right-justified, as the callers
+        ''' that leave it out expect. Nothing counts as an empty value.
         ''' </summary>
-        Public Shared Function GetFixedLengthString(ByVal value As String, ByVal length As Integer, Optional ByVal padChar As Char = " "c, Optional ByVal padRight As Boolean = False) As String
+        Public Shared Function GetFixedLengthString(ByVal value As String, ByVal length As Integer, Optional ByVal padChar As Char = " "c, Optional ByVal padRight As Boolean? = Nothing) As String
             If length <= 0 Then Return ""
             Dim s As String = If(value, "")
             If s.Length >= length Then Return s.Substring(0, length)
-            If padRight Then Return s.PadRight(length, padChar)
+            If padRight.GetValueOrDefault(padChar <> "0"c) Then Return s.PadRight(length, padChar)
             Return s.PadLeft(length, padChar)
         End Function
 
@@ -115,7 +117,7 @@ Namespace TELTANORSystem.TELTANORNetBase
         ''' A date as eight-character MMDDYYYY text; the zero date (no date) gives eight blanks.
         ''' </summary>
         Public Shared Function getMMDDYYYYFromDate(ByVal value As Date) As String
-            If value = Date.MinValue Then Return Space(8)
+            If value = Date.MinValue OrElse value = GUI.Controls.TELTANORDateTimePicker.ZERO_DATE Then Return Space(8)
             Return value.ToString("MMddyyyy", CultureInfo.InvariantCulture)
         End Function
 

@@ -72,9 +72,9 @@ Namespace TELTANORSystem.TELTANORNetBase
         End Function
 
         ''' <summary>
-        ''' Queues a settings update for UpdateSettings. clearPrevious removes the section's stored
-        ''' settings first; an empty section clears every setting of the module, an empty key the
-        ''' whole section. Returns 0 (queued).
+        ''' Queues a settings update for UpdateSettings. clearPrevious removes the key's stored value
+        ''' and sub-keys (key.n) first; an empty section clears every setting of the module, an empty
+        ''' key the whole section. Returns 0 (queued).
         ''' </summary>
         Public Shared Function AddSettingsUpdate(ByVal section As String, ByVal key As String, ByVal value As String, ByVal description As String, ByVal clearPrevious As Boolean) As Integer
             _Updates.Add(New SettingsUpdate With {.Section = section, .Key = key, .Value = value, .ClearPrevious = clearPrevious})
@@ -90,7 +90,7 @@ Namespace TELTANORSystem.TELTANORNetBase
                 ElseIf String.IsNullOrEmpty(u.Key) Then
                     BackEndXds.ClearSettings(user, _App, _Module, u.Section)
                 Else
-                    If u.ClearPrevious Then BackEndXds.ClearSettings(user, _App, _Module, u.Section)
+                    If u.ClearPrevious Then BackEndXds.ClearSettings(user, _App, _Module, u.Section, u.Key)
                     BackEndXds.WriteSetting(user, _App, _Module, u.Section, u.Key, u.Value)
                 End If
             Next

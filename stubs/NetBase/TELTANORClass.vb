@@ -12,8 +12,10 @@ Namespace TELTANORSystem.TELTANORNetBase
             HelpDialog = 1
         End Enum
 
+        ' The program asks for its own (retirement) manual by number, 32; the module and task
+        ' security manual is another one.
         Public Enum HelpManualsNET
-            MTUSManual = 32
+            MTUSManual = 33
         End Enum
 
         Public Enum HelpKeyTypeNET

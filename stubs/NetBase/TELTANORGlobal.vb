@@ -131,10 +131,12 @@ Namespace TELTANORSystem.TELTANORNetBase
             End Get
         End Property
 
-        ''' <summary>The user's local data folder (created on first use).</summary>
+        ''' <summary>The user's local data folder (created on first use), under the LOCAL= folder of the command line or else the temporary folder.</summary>
         Public Shared ReadOnly Property TELTANORPathDataQCCUser() As String
             Get
-                Dim folder As String = Path.Combine(Path.Combine(Path.GetTempPath(), "TELNEZA"), BackEndXds.CurrentUser.Name)
+                Dim root As String = Path.Combine(Path.GetTempPath(), "TELNEZA")
+                If CmdLineDictionary IsNot Nothing AndAlso CmdLineDictionary.ContainsKey("LOCAL") Then root = CmdLineDictionary("LOCAL")
+                Dim folder As String = Path.Combine(root, BackEndXds.CurrentUser.Name)
                 Directory.CreateDirectory(folder)
                 Return folder
             End Get
