@@ -696,6 +696,18 @@ Public Class LoadSTRSorPERS
             End Set
         End Property
 
+        ''' <summary>
+        ''' The STRS load form's name for the file slots: the same values as FileName.
+        ''' </summary>
+        Public Property POST_DATE_AMT_STRING(ByVal item As Integer) As String
+            Get
+                POST_DATE_AMT_STRING = FileName(item)
+            End Get
+            Set(ByVal Value As String)
+                FileName(item) = Value
+            End Set
+        End Property
+
         Public Property FileStatus(ByVal item As Integer) As String
             Get
                 FileStatus = FileList(item).Status

@@ -107,7 +107,7 @@ Partial Friend Class frmSTRSLoad
                         sval = gctrl.Text.ToString
                         ' A leading "PA" in either case is dropped, so "PA12" is sent as "12".
                         If Strings.Left(sval, 2).ToUpper = "PA" Then sval = Mid(sval, 3)
-                        FileParms(i) = sval
+                        FileParms.POST_DATE_AMT_STRING(i) = sval
                     Catch
                         i = i - 1
                     End Try

@@ -217,8 +217,13 @@ Public Class StartupTests
         ' Favourites switched on with one link.
         main.tsmEnableFavourites.PerformClick()
         main.MyFavoritesManager.AddToFavorites(main.getLinkNodeFromMasterFileID("OP08"))
+        ' A module window open (Enter on its menu node) is closed by the exit.
+        main.treeMain.SelectedNode = main.getLinkNodeFromMasterFileID("OP20")
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.treeMain, New Object() {New KeyPressEventArgs(ChrW(13))})
+        Assert.NotNull(Harness.OpenForm(Of frmRCA630)())
         main.mnuExit.PerformClick()
         Assert.False(main.Visible)
+        Assert.Null(Harness.OpenForm(Of frmRCA630)())
     End Sub
 
     Private Shared Sub ReadBackScript()

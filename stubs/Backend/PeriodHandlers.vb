@@ -99,7 +99,7 @@ Namespace TELTANORSystem.BackEnd
         ''' The status a period may go to from its current one: none to Open, Open to Closed,
         ''' Closed to Reopened, Reopened to Closed.
         ''' </summary>
-        Public Shared Function NextStatus(ByVal current As String) As String
+        Private Shared Function NextStatus(ByVal current As String) As String
             Select Case Trim(current)
                 Case "O" : Return "C"
                 Case "C" : Return "R"

@@ -49,7 +49,8 @@ Namespace TELTANORSystem.BackEnd
         ''' <summary>
         ''' Launch of a report job (job-menu connection): on success the job number (03/00), the
         ''' job script in 72-character lines (03/01 status 02, one line each) and the end (03/01
-        ''' status 03); a refused launch is 01/01 status 02 with the reason.
+        ''' status 03); a refused launch is 01/01 status 02 with the reason (then the end, 03/01
+        ''' status 04).
         ''' </summary>
         <BackEndCommand("03", "01", Proxy:=BackEndProxyRole.JobMenu)>
         Public Shared Sub JobMenuLaunch(ByVal req As BackEndRequest)
