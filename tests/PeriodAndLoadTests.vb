@@ -180,9 +180,6 @@ Public Class PeriodAndLoadTests
                 search.qtbTo.Text = "113026"
                 search.tsbSearch.PerformClick()
                 found = Column(search.qgRecs, "colFileID")
-                ' The user clicks the first file, then Select all (Mono's grid would let a check box
-                ' still in edit mode undo the selection of its row).
-                search.qgRecs.CurrentCell = search.qgRecs.Rows(0).Cells("colFileID")
                 search.tsbSelectAll.PerformClick()
                 search.tsbReturn.PerformClick()
             End Sub

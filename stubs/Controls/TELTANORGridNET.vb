@@ -226,6 +226,9 @@ Namespace TELTANORSystem.GUI.Controls
         End Function
 
         Public Sub SetCellValue(ByVal column As Integer, ByVal row As Integer, ByVal value As Object)
+            ' Mono's grid writes a pending edit back over a value set from code when the edit ends,
+            ' so the edit of that cell is ended first; the value set here then stands, as on .NET.
+            If IsCurrentCellInEditMode AndAlso CurrentCell Is Rows(row).Cells(column) Then EndEdit()
             Rows(row).Cells(column).Value = value
         End Sub
 
