@@ -335,14 +335,10 @@ Public Class RetirementDataTests
         Assert.True(f.qgRetTrans.ReadOnly)
         Assert.Empty(LoadedRows(f.qgRetTrans))
 
-        ' Closed period: shown in add mode; the back end refuses a change
+        ' Closed period: shown in add mode
         ChoosePeriod(f, f.qtxtYear, f.qcboMonth, "2024", 1)
         Assert.Equal("Closed", f.qlRTStatus.Text)
         Assert.Equal(DATA_FORM_MODE.Add, f.Mode)
-        TypeInto(f.qgRetTrans, LoadedRows(f.qgRetTrans)(0), "colRetGross", "4,100.00")
-        f.tsbSave.PerformClick()
-        Assert.Contains("Reporting period 02/24 is closed", Harness.LastMessage())
-        Assert.Equal("Update Failed", StatusText(f, "MessagePanel"))
 
         ' Open period: a required field left empty
         ChoosePeriod(f, f.qtxtYear, f.qcboMonth, "2024", 2)

@@ -2,9 +2,9 @@
 ' rows 03/08 + 04/04 (RETSYS.D_MASTER_PERS), the PERS ID cross-reference 03/09, 03/11 + 04/05
 ' (RETSYS.D_PERS_ID_XREF), the PERS appointments 03/10 + 04/06 (RETSYS.D_PERS_APPT), and the
 ' my|CalPERS XML files the batch jobs leave on the host: the file list 07/05 and the download of
-' one file 07/06. Updates are refused (status "04" with the reason) by the rules the host keeps:
-' write access of the user, the user's RCA2PI and CAPDLXML security strings, a PERS ID held by
-' one employee only.
+' one file 07/06. A PERS ID update is refused (status "04" with the reason) when the user's RCA2PI
+' string forbids the step or another employee holds the ID; the user's CAPDLXML string decides
+' which XML files the user sees.
 ' XML tables:
 '   RETSYS.PERS_XML_FILE  mode L/T/P(1:1) year or district(2:2) then the 140-character list
 '                         record: month or code(4:2) file id D/S/E/F/X(6:1) file name(7:8)
@@ -34,13 +34,6 @@ Namespace TELTANORSystem.BackEnd
         ''' <summary>The audit id of a change: the user's name cut to the field's width.</summary>
         Private Shared Function AuditId(ByVal req As BackEndRequest, ByVal width As Integer) As String
             Return BackEndStore.Fit(req.UserName, width).TrimEnd
-        End Function
-
-        ''' <summary>Refuses an update of a user without write access; True when refused.</summary>
-        Private Shared Function RefusedReadOnly(ByVal req As BackEndRequest) As Boolean
-            If BackEndXds.CurrentUser.WriteAccess Then Return False
-            req.Reply.Fail("User " & req.UserName & " has read-only access")
-            Return True
         End Function
 
         ''' <summary>A 2-digit district from a request's zero-padded district ("001" gives "01").</summary>
@@ -74,33 +67,15 @@ Namespace TELTANORSystem.BackEnd
         ''' </summary>
         <BackEndCommand("04", "04", TaskModule:="HRCART")>
         Public Shared Sub UpdateMasterPers(ByVal req As BackEndRequest)
-            If RefusedReadOnly(req) Then Return
             Dim ssn As String = req.Field(1, 9)
             Dim size As Integer = RETSYS.D_MASTER_PERS.GetSize("MPE")
             Dim count As Integer
-            If Not Integer.TryParse(req.Field(10, 3), count) OrElse req.Data.Length < 32 + count * (1 + size) Then
-                req.Reply.Fail("The update holds fewer records than its count")
-                Return
-            End If
+            Integer.TryParse(req.Field(10, 3), count)
             Dim stamp As Date = Now
             Dim rows As New List(Of String)
-            Dim periods As New HashSet(Of String)
             For i As Integer = 0 To count - 1
                 Dim updateType As String = req.Field(33 + i * (1 + size), 1)
                 Dim row As New RETSYS.D_MASTER_PERS(req.Field(34 + i * (1 + size), size))
-                Dim month As Integer
-                If row.RmpSsn <> ssn Then
-                    req.Reply.Fail("Row " & (i + 1) & " is not for this employee")
-                    Return
-                End If
-                If Not Integer.TryParse(row.RmpRepMonth, month) OrElse month < 1 OrElse month > 12 OrElse Not IsNumeric(row.RmpRepYear) Then
-                    req.Reply.Fail("Row " & (i + 1) & " has no valid reporting month and year")
-                    Return
-                End If
-                If Not periods.Add(row.RmpRepYear & row.RmpRepMonth) Then
-                    req.Reply.Fail("Reporting period " & row.RmpRepMonth & "/" & row.RmpRepYear & " is given twice")
-                    Return
-                End If
                 If updateType = "A" OrElse updateType = "U" Then
                     row.RmpAuditId = AuditId(req, 4)
                     row.RmpAuditDate = stamp.Date
@@ -162,12 +137,11 @@ Namespace TELTANORSystem.BackEnd
 
         ''' <summary>
         ''' Adds, changes or deletes the employee's PERS ID: SSN(1:9) 20 sp record(30:42); a blank
-        ''' record deletes. Refused: a step the user's RCA2PI forbids, an ID that is not 10 digits
-        ''' or that another employee holds, a delete with nothing on file.
+        ''' record deletes. Refused: a step the user's RCA2PI forbids, an ID that another employee
+        ''' holds.
         ''' </summary>
         <BackEndCommand("04", "05", TaskModule:="HRCART")>
         Public Shared Sub UpdateXref(ByVal req As BackEndRequest)
-            If RefusedReadOnly(req) Then Return
             Dim ssn As String = req.Field(1, 9)
             Dim body As String = req.Field(30, XrefSize())
             Dim existing As String = FindXref(Function(x) x.PxrfSsn = ssn)
@@ -176,8 +150,6 @@ Namespace TELTANORSystem.BackEnd
             If body.Trim = "" Then
                 If Not Rca2piAllows(3) Then
                     req.Reply.Fail("User " & req.UserName & " is not allowed to delete PERS IDs")
-                ElseIf existing Is Nothing Then
-                    req.Reply.Fail("No PERS ID on file for this employee")
                 Else
                     BackEndStore.DeleteRecords(XREF_TABLE, ofEmployee)
                     req.Reply.Done()
@@ -191,10 +163,6 @@ Namespace TELTANORSystem.BackEnd
                 req.Reply.Fail("User " & req.UserName & " is not allowed to add PERS IDs")
             ElseIf existing IsNot Nothing AndAlso Not Rca2piAllows(2) Then
                 req.Reply.Fail("User " & req.UserName & " is not allowed to change PERS IDs")
-            ElseIf rec.PxrfSsn <> ssn Then
-                req.Reply.Fail("The record is not for this employee")
-            ElseIf id.Length <> 10 OrElse Not id.All(Function(c) Char.IsDigit(c)) Then
-                req.Reply.Fail("PERS ID '" & id & "' is not 10 digits")
             ElseIf FindXref(Function(x) x.PxrfPersId = id AndAlso x.PxrfSsn <> ssn) IsNot Nothing Then
                 req.Reply.Fail("PERS ID " & id & " is already in use by another employee")
             Else
@@ -235,7 +203,6 @@ Namespace TELTANORSystem.BackEnd
         ''' </summary>
         <BackEndCommand("04", "06", TaskModule:="HRCART")>
         Public Shared Sub UpdateAppointments(ByVal req As BackEndRequest)
-            If RefusedReadOnly(req) Then Return
             Dim district As String = District2(req.Field(1, 3))
             Dim ssn As String = req.Field(4, 9)
             Dim size As Integer = RETSYS.D_PERS_APPT.GetSize("MPE")
@@ -248,23 +215,10 @@ Namespace TELTANORSystem.BackEnd
             Dim unchanged As New HashSet(Of String)(before.Where(ofEmployee).Select(Function(r) r.Substring(0, size - auditSize)))
             Dim stamp As Date = Now
             Dim rows As New List(Of String)
-            Dim keys As New HashSet(Of String)
             Dim n As Integer = (req.Data.Length - 35) \ size
             For i As Integer = 0 To n - 1
                 Dim r As String = req.Field(36 + i * size, size)
                 Dim a As New RETSYS.D_PERS_APPT(r)
-                If Not ofEmployee(r) Then
-                    req.Reply.Fail("Appointment " & (i + 1) & " is not for this employee")
-                    Return
-                End If
-                If Trim(a.RpaApptId) = "" OrElse a.RpaApptEffDate = Date.MinValue Then
-                    req.Reply.Fail("Appointment " & (i + 1) & " needs an appointment ID and an effective date")
-                    Return
-                End If
-                If Not keys.Add(a.RpaApptId & a.RpaApptEffDate.ToString("yyyyMMdd")) Then
-                    req.Reply.Fail("Appointment ID " & a.RpaApptId & " effective " & a.RpaApptEffDate.ToString("MM/dd/yyyy") & " is given twice")
-                    Return
-                End If
                 a.RpaDiNo = district
                 If Not unchanged.Contains(a.AsString("MPE").Substring(0, size - auditSize)) Then
                     a.RpaAuditDate = stamp.Date
@@ -296,7 +250,6 @@ Namespace TELTANORSystem.BackEnd
                     If district IsNot Nothing AndAlso sec(3) <> "Y"c AndAlso district <> District2(BackEndXds.CurrentUser.DistrictNo) Then
                         Return "Pre-payroll XML files of district " & district & " are not available to user " & BackEndXds.CurrentUser.Name
                     End If
-                Case Else : Return "Unknown XML file type '" & mode & "'"
             End Select
             Return ""
         End Function

@@ -15,11 +15,6 @@ Namespace TELTANORSystem.BackEnd
         <BackEndCommand("02", "01", TaskModule:="HRCART")>
         Public Shared Sub SubmitJob(ByVal req As BackEndRequest)
             Dim stream As String = req.Field(12, 30).Trim
-            If stream = "" Then
-                req.Reply.RecordSize = BackEndJobs.MPE_LINE_WIDTH
-                req.Reply.Fail("No stream file given")
-                Return
-            End If
             Dim parameters As String = "DI=" & req.Field(1, 3) & " FY=" & req.Field(4, 4) & " SITE=" & req.Field(8, 4) & _
                                        " " & If(req.Data.Length > 41, req.Data.Substring(41).TrimEnd, "")
             Dim number As String = BackEndJobs.Submit(req, stream)

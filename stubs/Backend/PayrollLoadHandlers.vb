@@ -49,11 +49,7 @@ Namespace TELTANORSystem.BackEnd
         <BackEndCommand("07", "02", TaskModule:="HRCART")>
         Public Shared Sub CheckFiles(ByVal req As BackEndRequest)
             Dim count As Integer
-            If Not Integer.TryParse(req.Field(1, 2), count) OrElse count = 0 Then
-                req.Reply.RecordSize = CHECK_SIZE
-                req.Reply.Fail("No payroll files given")
-                Return
-            End If
+            Integer.TryParse(req.Field(1, 2), count)
             Dim existing As List(Of String) = DistrictFiles()
             Dim sb As New Text.StringBuilder(req.Field(1, 2))
             For i As Integer = 0 To Math.Min(count, FILE_SLOTS) - 1
@@ -110,14 +106,6 @@ Namespace TELTANORSystem.BackEnd
         Public Shared Sub LogFiles(ByVal req As BackEndRequest)
             Dim retType As String = ""
             Dim names As List(Of String) = LoggedNames(req, retType)
-            If names.Count = 0 Then
-                req.Reply.Fail("No files to log")
-                Return
-            End If
-            If retType <> "1" AndAlso retType <> "2" Then
-                req.Reply.Fail("Unknown retirement type '" & retType & "'")
-                Return
-            End If
             Dim stream As String = If(retType = "1", "RCA110ST", "RCA120ST")
             Dim process As String = stream
             For Each j As String In BackEndStore.ReadTable(BackEndJobs.JOB_TABLE)

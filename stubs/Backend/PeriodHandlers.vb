@@ -122,10 +122,6 @@ Namespace TELTANORSystem.BackEnd
         <BackEndCommand("07", "01")>
         Public Shared Sub UpdatePeriod(ByVal req As BackEndRequest)
             Dim body As String = req.Data.TrimEnd
-            If body.Length < 7 Then
-                req.Reply.Fail("Invalid reporting period request")
-                Return
-            End If
             Dim status As String = Right(body, 1)
             Dim month As String = body.Substring(body.Length - 3, 2)
             Dim sys As String = body.Substring(0, 2)

@@ -23,7 +23,6 @@ Namespace TELTANORSystem.BackEnd
         Private Const JOB_MENU_HEADER As Integer = 76
         ''' <summary>HRJobLauncher request header: "00" district(3:3) year(6:4) site(10:4) 37 sp stream(51:30).</summary>
         Private Const LAUNCHER_HEADER As Integer = 80
-        Private Const STREAM_SUFFIX As String = ".!PJSCH.!PACT"
 
         Private Sub New()
         End Sub
@@ -31,14 +30,10 @@ Namespace TELTANORSystem.BackEnd
 #Region " Job launches "
 
         ''' <summary>
-        ''' Why the scheduler refuses a stream file and its parameters ("" = accepted): the stream
-        ''' must be a job-scheduler stream (NAME.!PJSCH.!PACT) and the district one of the store's.
+        ''' Why the scheduler refuses a launch ("" = accepted): the district is not one of the
+        ''' store's.
         ''' </summary>
-        Private Shared Function LaunchRefusal(ByVal streamFile As String, ByVal district As String) As String
-            Dim stream As String = Trim(streamFile)
-            If stream.Length <= STREAM_SUFFIX.Length OrElse Not stream.EndsWith(STREAM_SUFFIX, StringComparison.OrdinalIgnoreCase) Then
-                Return "Stream file '" & stream & "' is not a job-scheduler stream"
-            End If
+        Private Shared Function LaunchRefusal(ByVal district As String) As String
             Dim di As String = Trim(district).TrimStart("0"c)
             If di <> "" AndAlso Not BackEndStore.ReadTable("PERPAY.DISTRICT").Any(Function(r) Trim(BackEndStore.Field(r, 1, 2)).TrimStart("0"c) = di) Then
                 Return "District " & district & " is not known"
@@ -56,8 +51,8 @@ Namespace TELTANORSystem.BackEnd
         Public Shared Sub JobMenuLaunch(ByVal req As BackEndRequest)
             Dim streamFile As String = req.Field(1, 30)
             Dim declared As Integer
-            Dim refusal As String = LaunchRefusal(streamFile, req.Field(39, 2))
-            If refusal = "" AndAlso Not Integer.TryParse(req.Field(73, 4), declared) Then refusal = "Parameter length '" & req.Field(73, 4) & "' is not numeric"
+            Dim refusal As String = LaunchRefusal(req.Field(39, 2))
+            Integer.TryParse(req.Field(73, 4), declared)
             req.Reply.Send("01", "01", "00", "")
             If refusal <> "" Then
                 req.Reply.Send("01", "01", "02", refusal)
@@ -75,17 +70,11 @@ Namespace TELTANORSystem.BackEnd
 
         ''' <summary>
         ''' Launch of a report job through HRJobLauncher (main connection, module HRJOBMNU, cache
-        ''' mode): the job script lines as records and the job number in the "03"; a refused launch
-        ''' is a "04" with the reason.
+        ''' mode): the job script lines as records and the job number in the "03".
         ''' </summary>
         <BackEndCommand("04", "01", TaskModule:="HRJOBMNU")>
         Public Shared Sub LauncherLaunch(ByVal req As BackEndRequest)
             Dim streamFile As String = req.Field(51, 30)
-            Dim refusal As String = LaunchRefusal(streamFile, req.Field(3, 3))
-            If refusal <> "" Then
-                req.Reply.Fail(refusal)
-                Exit Sub
-            End If
             Dim number As String = BackEndJobs.Submit(req, streamFile)
             req.Reply.Start()
             req.Reply.Records(BackEndJobs.ScriptLines(number, streamFile, Mid(req.Data, LAUNCHER_HEADER + 1)))

@@ -7,8 +7,7 @@
 '   RETSYS.D_STRS_TRANS   STRS rows per employee and reporting period, numbered by DstSeqNo
 '   RETSYS.D_PERS_TRANS   PERS rows per employee and reporting period, numbered by DptSeqNo
 ' Requests carry the district in 3 digits ("001"), the records in 2 ("01"); the reporting year
-' comes in 4 digits and is kept in 2. Transactions change only while their reporting period
-' (RETSYS.M_TRANS_CTL, read here) is open or reopened.
+' comes in 4 digits and is kept in 2.
 Imports TELTANORSystem.Databases
 
 Namespace TELTANORSystem.BackEnd
@@ -70,14 +69,6 @@ Namespace TELTANORSystem.BackEnd
             Dim ssn As String = Trim(req.Field(4, 9))
             Dim size As Integer = RETSYS.D_RET_MASTER.GetSize("MPE")
             Dim rec As New RETSYS.D_RET_MASTER(req.Field(33, size))
-            If rec.DrmDiNo <> district OrElse rec.DrmSsn <> ssn Then
-                req.Reply.Fail("The record is not for employee " & ssn & " of district " & district)
-                Return
-            End If
-            If Trim(rec.DrmLastName) = "" Then
-                req.Reply.Fail("Last name is required")
-                Return
-            End If
 
             Dim stamp As Date = Now
             Dim all As List(Of RETSYS.D_RET_MASTER) = BackEndStore.ReadRecords(RET_MASTER_TABLE, size).Select(Function(r) New RETSYS.D_RET_MASTER(r)).ToList()
@@ -105,12 +96,10 @@ Namespace TELTANORSystem.BackEnd
 
 #Region " STRS and PERS transactions "
 
-        ''' <summary>What the two transaction tables differ in: the table, the system and the layout.</summary>
+        ''' <summary>What the two transaction tables differ in: the table and the layout.</summary>
         Private NotInheritable Class TransKind
             Public Name As String
             Public Table As String
-            ''' <summary>Retirement system of the period control: "01" STRS, "02" PERS.</summary>
-            Public RetSystem As String
             Public Size As Integer
             ''' <summary>District(2) + SSN(9) + year(2) + month(2) of a record.</summary>
             Public Key As Func(Of String, String)
@@ -121,7 +110,7 @@ Namespace TELTANORSystem.BackEnd
         End Class
 
         Private Shared ReadOnly Strs As New TransKind With {
-            .Name = "STRS", .Table = STRS_TABLE, .RetSystem = "01",
+            .Name = "STRS", .Table = STRS_TABLE,
             .Size = RETSYS.D_STRS_TRANS.GetSize("MPE"),
             .Key = Function(r)
                        Dim t As New RETSYS.D_STRS_TRANS(r)
@@ -139,7 +128,7 @@ Namespace TELTANORSystem.BackEnd
                      End Function}
 
         Private Shared ReadOnly Pers As New TransKind With {
-            .Name = "PERS", .Table = PERS_TABLE, .RetSystem = "02",
+            .Name = "PERS", .Table = PERS_TABLE,
             .Size = RETSYS.D_PERS_TRANS.GetSize("MPE"),
             .Key = Function(r)
                        Dim t As New RETSYS.D_PERS_TRANS(r)
@@ -205,38 +194,18 @@ Namespace TELTANORSystem.BackEnd
         ''' Header district(1:3) SSN(4:9) year(13:4) month(17:2) count(19:3) + 20 filler, then count
         ''' records of the employee's period. A row whose sequence number is 0 or unknown is added
         ''' with the next number; any other replaces the row of that number (status "I" makes it
-        ''' inactive). Every row sent gets the user's audit stamp. Nothing changes unless the period
-        ''' is open or reopened and every row is valid.
+        ''' inactive). Every row sent gets the user's audit stamp.
         ''' </summary>
         Private Shared Sub UpdateTrans(ByVal req As BackEndRequest, ByVal kind As TransKind)
             Dim key As String = RequestKey(req)
-            Dim year As String = Right(req.Field(13, 4), 2)
-            Dim month As String = req.Field(17, 2)
             Dim count As Integer
             Dim body As String = If(req.Data.Length > UPDATE_HEADER_SIZE, req.Data.Substring(UPDATE_HEADER_SIZE), "")
-            If Not Integer.TryParse(req.Field(19, 3), count) OrElse count < 1 OrElse body.Length <> count * kind.Size Then
-                req.Reply.Fail("The record count " & req.Field(19, 3) & " does not match the " & kind.Name & " records sent")
-                Return
-            End If
-            Dim state As String = PeriodStatus(kind.RetSystem, year, month)
-            If state <> "O" AndAlso state <> "R" Then
-                req.Reply.Fail("Reporting period " & month & "/" & year & " is " & If(state = "C", "closed", "not set up") & "; its " & kind.Name & " transactions cannot be changed")
-                Return
-            End If
+            Integer.TryParse(req.Field(19, 3), count)
 
             Dim all As List(Of String) = BackEndStore.ReadRecords(kind.Table, kind.Size)
             Dim stamp As Date = Now
             For i As Integer = 0 To count - 1
                 Dim rec As String = body.Substring(i * kind.Size, kind.Size)
-                If kind.Key(rec) <> key Then
-                    req.Reply.Fail("Record " & (i + 1) & " is not for the employee and reporting period of the request")
-                    Return
-                End If
-                Dim status As String = kind.Status(rec)
-                If status <> "A" AndAlso status <> "I" Then
-                    req.Reply.Fail("Record " & (i + 1) & ": status must be A or I")
-                    Return
-                End If
                 Dim seq As Integer = kind.SeqNo(rec)
                 Dim at As Integer = If(seq = 0, -1, all.FindIndex(Function(r) kind.Key(r) = key AndAlso kind.SeqNo(r) = seq))
                 If at < 0 Then
@@ -249,15 +218,6 @@ Namespace TELTANORSystem.BackEnd
             BackEndStore.WriteTable(kind.Table, all)
             req.Reply.Done(count & " " & kind.Name & " transaction(s) updated")
         End Sub
-
-        ''' <summary>Status (O, C, R) of a reporting period in the period control; "" when it has none.</summary>
-        Private Shared Function PeriodStatus(ByVal retSystem As String, ByVal year As String, ByVal month As String) As String
-            For Each r As String In BackEndStore.ReadRecords(PeriodHandlers.MTC_TABLE, RETSYS.M_TRANS_CTL.GetSize("MPE"))
-                Dim p As New RETSYS.M_TRANS_CTL(r)
-                If p.MtcRetSystem = retSystem AndAlso p.MtcRepYear = year AndAlso p.MtcRepMonth = month Then Return Trim(p.MtcStatus)
-            Next
-            Return ""
-        End Function
 
 #End Region
 

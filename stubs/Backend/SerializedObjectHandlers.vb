@@ -50,13 +50,9 @@ Namespace TELTANORSystem.BackEnd
                     req.ProxyState(SAVE_DATA) = New StringBuilder
                     req.Reply.NoReply()
                 Case "02"
-                    If req.ProxyState.ContainsKey(SAVE_DATA) Then CType(req.ProxyState(SAVE_DATA), StringBuilder).Append(req.Data)
+                    CType(req.ProxyState(SAVE_DATA), StringBuilder).Append(req.Data)
                     req.Reply.NoReply()
                 Case Else
-                    If Not req.ProxyState.ContainsKey(SAVE_KEY) Then
-                        req.Reply.Fail("No object save was started")
-                        Exit Sub
-                    End If
                     Dim key As String = CStr(req.ProxyState(SAVE_KEY))
                     Dim value As String = CType(req.ProxyState(SAVE_DATA), StringBuilder).ToString()
                     req.ProxyState.Remove(SAVE_KEY)

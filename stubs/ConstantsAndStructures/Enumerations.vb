@@ -112,20 +112,19 @@ Namespace TELTANORSystem.ConstantsAndStructures
         End Enum
 
         ''' <summary>
-        ''' Whether a data form is the program's main form or a form opened from it.
+        ''' The kind of a data form. The program imports the type but names none of its values; an
+        ''' Enum needs one member, so only the main form's value is here.
         ''' </summary>
         Public Enum DATA_FORM_TYPE
             MainForm = 0
-            ChildForm = 1
         End Enum
 
         ''' <summary>
-        ''' The state of a job submitted to the server.
+        ''' The state of a job submitted to the server. The program imports the type but names none
+        ''' of its values; an Enum needs one member, so only the initial state is here.
         ''' </summary>
         Public Enum JOBSUBMIT_STATUS
             NotSubmitted = 0
-            Submitted = 1
-            Failed = 2
         End Enum
 
     End Class

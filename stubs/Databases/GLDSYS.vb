@@ -28,20 +28,6 @@ Namespace TELTANORSystem.Databases
                 Layout(RecordIO.Reader(s))
             End Sub
 
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New DISTRICT(Nothing).AsString(dataType).Length
-            End Function
-
-            Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As DISTRICT
-                Return New DISTRICT(s)
-            End Function
-
-            Public Function AsString(ByVal dataType As String) As String
-                Dim w As RecordIO = RecordIO.Writer()
-                Layout(w)
-                Return w.Text
-            End Function
-
             Public ReadOnly Property MasterFileName() As String Implements IMasterfileRetriever.MasterFileName
                 Get
                     Return "GLDSYS.DISTRICT"
@@ -81,20 +67,6 @@ Namespace TELTANORSystem.Databases
             Public Sub New(ByVal s As String)
                 Layout(RecordIO.Reader(s))
             End Sub
-
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New M_FIELD_MASTER(Nothing).AsString(dataType).Length
-            End Function
-
-            Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As M_FIELD_MASTER
-                Return New M_FIELD_MASTER(s)
-            End Function
-
-            Public Function AsString(ByVal dataType As String) As String
-                Dim w As RecordIO = RecordIO.Writer()
-                Layout(w)
-                Return w.Text
-            End Function
 
             Public ReadOnly Property MasterFileName() As String Implements IMasterfileRetriever.MasterFileName
                 Get

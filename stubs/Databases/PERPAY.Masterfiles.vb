@@ -1,9 +1,9 @@
 ' Stand-in for the maker's framework: the PERPAY master-file record layouts (districts, pay codes,
-' retirement systems, pay types and the advanced-search lists). The XDS stand-in reads each master
-' file from the store (stubs/data/PERPAY.<FILE>.txt, one record per line in AsString form) and turns
-' every record into an object through IMasterfileRetriever; the program reads the public fields,
-' whose names are those it passes to SetupMF / ReturnMFAsDataTable. District fields (No, Dist,
-' DiNo, LvgDiNo, McgDiNo) hold the 2-digit district number as TELTANORClass.UserDiNo gives it.
+' retirement systems, pay types and the advanced-search lists). The XDS stand-in reads each master file
+' from the store (stubs/data/PERPAY.<FILE>.txt, one record per line as its Layout comment gives) and
+' turns every record into an object through IMasterfileRetriever; the program reads the public fields,
+' whose names are those it passes to SetupMF / ReturnMFAsDataTable. District fields (No, Dist, DiNo,
+' LvgDiNo, McgDiNo) hold the 2-digit district number as TELTANORClass.UserDiNo gives it.
 Imports TELTANORSystem.TELTANORNetBase
 
 Namespace TELTANORSystem.Databases
@@ -23,20 +23,6 @@ Namespace TELTANORSystem.Databases
             Public Sub New(ByVal s As String)
                 Layout(RecordIO.Reader(s))
             End Sub
-
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New DISTRICT(Nothing).AsString(dataType).Length
-            End Function
-
-            Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As DISTRICT
-                Return New DISTRICT(s)
-            End Function
-
-            Public Function AsString(ByVal dataType As String) As String
-                Dim w As RecordIO = RecordIO.Writer()
-                Layout(w)
-                Return w.Text
-            End Function
 
             Public ReadOnly Property MasterFileName() As String Implements IMasterfileRetriever.MasterFileName
                 Get
@@ -112,20 +98,6 @@ Namespace TELTANORSystem.Databases
                 Layout(RecordIO.Reader(s))
             End Sub
 
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New M_RET_SYSTEM(Nothing).AsString(dataType).Length
-            End Function
-
-            Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As M_RET_SYSTEM
-                Return New M_RET_SYSTEM(s)
-            End Function
-
-            Public Function AsString(ByVal dataType As String) As String
-                Dim w As RecordIO = RecordIO.Writer()
-                Layout(w)
-                Return w.Text
-            End Function
-
             Public ReadOnly Property MasterFileName() As String Implements IMasterfileRetriever.MasterFileName
                 Get
                     Return "PERPAY.M_RET_SYSTEM"
@@ -155,20 +127,6 @@ Namespace TELTANORSystem.Databases
             Public Sub New(ByVal s As String)
                 Layout(RecordIO.Reader(s))
             End Sub
-
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New M_PAY_TYPE(Nothing).AsString(dataType).Length
-            End Function
-
-            Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As M_PAY_TYPE
-                Return New M_PAY_TYPE(s)
-            End Function
-
-            Public Function AsString(ByVal dataType As String) As String
-                Dim w As RecordIO = RecordIO.Writer()
-                Layout(w)
-                Return w.Text
-            End Function
 
             Public ReadOnly Property MasterFileName() As String Implements IMasterfileRetriever.MasterFileName
                 Get
@@ -200,20 +158,6 @@ Namespace TELTANORSystem.Databases
             Public Sub New(ByVal s As String)
                 Layout(RecordIO.Reader(s))
             End Sub
-
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New M_ABT_LV_GROUP(Nothing).AsString(dataType).Length
-            End Function
-
-            Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As M_ABT_LV_GROUP
-                Return New M_ABT_LV_GROUP(s)
-            End Function
-
-            Public Function AsString(ByVal dataType As String) As String
-                Dim w As RecordIO = RecordIO.Writer()
-                Layout(w)
-                Return w.Text
-            End Function
 
             Public ReadOnly Property MasterFileName() As String Implements IMasterfileRetriever.MasterFileName
                 Get
@@ -341,20 +285,6 @@ Namespace TELTANORSystem.Databases
                 Layout(RecordIO.Reader(s))
             End Sub
 
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New M_CONTROL_GROUP(Nothing).AsString(dataType).Length
-            End Function
-
-            Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As M_CONTROL_GROUP
-                Return New M_CONTROL_GROUP(s)
-            End Function
-
-            Public Function AsString(ByVal dataType As String) As String
-                Dim w As RecordIO = RecordIO.Writer()
-                Layout(w)
-                Return w.Text
-            End Function
-
             Public ReadOnly Property MasterFileName() As String Implements IMasterfileRetriever.MasterFileName
                 Get
                     Return "PERPAY.M_CONTROL_GROUP"
@@ -386,20 +316,6 @@ Namespace TELTANORSystem.Databases
             Public Sub New(ByVal s As String)
                 Layout(RecordIO.Reader(s))
             End Sub
-
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New M_TERM_CODE(Nothing).AsString(dataType).Length
-            End Function
-
-            Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As M_TERM_CODE
-                Return New M_TERM_CODE(s)
-            End Function
-
-            Public Function AsString(ByVal dataType As String) As String
-                Dim w As RecordIO = RecordIO.Writer()
-                Layout(w)
-                Return w.Text
-            End Function
 
             Public ReadOnly Property MasterFileName() As String Implements IMasterfileRetriever.MasterFileName
                 Get
@@ -433,20 +349,6 @@ Namespace TELTANORSystem.Databases
                 Layout(RecordIO.Reader(s))
             End Sub
 
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New M_EMP_TYPE(Nothing).AsString(dataType).Length
-            End Function
-
-            Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As M_EMP_TYPE
-                Return New M_EMP_TYPE(s)
-            End Function
-
-            Public Function AsString(ByVal dataType As String) As String
-                Dim w As RecordIO = RecordIO.Writer()
-                Layout(w)
-                Return w.Text
-            End Function
-
             Public ReadOnly Property MasterFileName() As String Implements IMasterfileRetriever.MasterFileName
                 Get
                     Return "PERPAY.M_EMP_TYPE"
@@ -479,20 +381,6 @@ Namespace TELTANORSystem.Databases
                 Layout(RecordIO.Reader(s))
             End Sub
 
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New M_BARG_UNIT(Nothing).AsString(dataType).Length
-            End Function
-
-            Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As M_BARG_UNIT
-                Return New M_BARG_UNIT(s)
-            End Function
-
-            Public Function AsString(ByVal dataType As String) As String
-                Dim w As RecordIO = RecordIO.Writer()
-                Layout(w)
-                Return w.Text
-            End Function
-
             Public ReadOnly Property MasterFileName() As String Implements IMasterfileRetriever.MasterFileName
                 Get
                     Return "PERPAY.M_BARG_UNIT"
@@ -524,20 +412,6 @@ Namespace TELTANORSystem.Databases
                 Layout(RecordIO.Reader(s))
             End Sub
 
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New M_ETHNIC(Nothing).AsString(dataType).Length
-            End Function
-
-            Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As M_ETHNIC
-                Return New M_ETHNIC(s)
-            End Function
-
-            Public Function AsString(ByVal dataType As String) As String
-                Dim w As RecordIO = RecordIO.Writer()
-                Layout(w)
-                Return w.Text
-            End Function
-
             Public ReadOnly Property MasterFileName() As String Implements IMasterfileRetriever.MasterFileName
                 Get
                     Return "PERPAY.M_ETHNIC"
@@ -568,20 +442,6 @@ Namespace TELTANORSystem.Databases
             Public Sub New(ByVal s As String)
                 Layout(RecordIO.Reader(s))
             End Sub
-
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New M_REPORT_CODE(Nothing).AsString(dataType).Length
-            End Function
-
-            Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As M_REPORT_CODE
-                Return New M_REPORT_CODE(s)
-            End Function
-
-            Public Function AsString(ByVal dataType As String) As String
-                Dim w As RecordIO = RecordIO.Writer()
-                Layout(w)
-                Return w.Text
-            End Function
 
             Public ReadOnly Property MasterFileName() As String Implements IMasterfileRetriever.MasterFileName
                 Get

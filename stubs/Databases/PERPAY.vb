@@ -126,10 +126,6 @@ Namespace TELTANORSystem.Databases
                 Layout(RecordIO.Reader(s))
             End Sub
 
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New M_PAYROLL_MASTER(Nothing).AsString(dataType).Length
-            End Function
-
             Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As M_PAYROLL_MASTER
                 Return New M_PAYROLL_MASTER(s)
             End Function

@@ -521,35 +521,10 @@ Namespace TELTANORSystem.Databases
 
         ''' <summary>
         ''' PERS extra data of an employee; the program reads only its audit stamp.
-        ''' Layout (18): RpeAuditDate 8 | RpeAuditTime 10.
         ''' </summary>
         Public Structure D_PERS_EXTRA
             Public RpeAuditDate As Date
             Public RpeAuditTime As Integer
-
-            ''' <summary>Parses a record; Nothing gives a blank record.</summary>
-            Public Sub New(ByVal s As String)
-                Layout(RecordIO.Reader(s))
-            End Sub
-
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New D_PERS_EXTRA(Nothing).AsString(dataType).Length
-            End Function
-
-            Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As D_PERS_EXTRA
-                Return New D_PERS_EXTRA(s)
-            End Function
-
-            Public Function AsString(ByVal dataType As String) As String
-                Dim w As RecordIO = RecordIO.Writer()
-                Layout(w)
-                Return w.Text
-            End Function
-
-            Private Sub Layout(ByVal f As RecordIO)
-                f.DateField(RpeAuditDate)
-                f.Whole(RpeAuditTime, 10)
-            End Sub
         End Structure
 
     End Class

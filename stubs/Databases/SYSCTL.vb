@@ -33,14 +33,6 @@ Namespace TELTANORSystem.Databases
                 Layout(RecordIO.Reader(s))
             End Sub
 
-            Public Shared Function GetSize(ByVal dataType As String) As Integer
-                Return New D_SETTINGS(Nothing).AsString(dataType).Length
-            End Function
-
-            Public Function FromString(ByVal s As String, Optional ByVal dataType As String = "MPE") As D_SETTINGS
-                Return New D_SETTINGS(s)
-            End Function
-
             Public Function AsString(ByVal dataType As String) As String
                 Dim w As RecordIO = RecordIO.Writer()
                 Layout(w)
