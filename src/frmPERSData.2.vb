@@ -393,10 +393,10 @@ Partial Friend Class frmPERSData
         '----------------------------------
         'NOTE:  this is setup in frmPERSdata as it is the same for all data forms
         Select Case CInt(_CurrentEmployee.Gender)
-            ' The combo order is 0 unknown, 1 male, 2 female. Any other gender value leaves the
-            ' selection as it was.
-            Case CInt(GENDERINFO.MALE) : qcboGender.SelectedIndex = 1
-            Case CInt(GENDERINFO.FEMALE) : qcboGender.SelectedIndex = 2
+            ' The combo order of SetupGender is 0 unknown, 1 female, 2 male. Any other gender value
+            ' leaves the selection as it was.
+            Case CInt(GENDERINFO.MALE) : qcboGender.SelectedIndex = 2
+            Case CInt(GENDERINFO.FEMALE) : qcboGender.SelectedIndex = 1
             Case CInt(GENDERINFO.UNKNOWN) : qcboGender.SelectedIndex = 0
         End Select
 

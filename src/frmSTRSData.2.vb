@@ -272,15 +272,15 @@ Partial Friend Class frmSTRSData
         DisplayEmployeeName(sb.ToString)
         qtxtDistrict.Text = _CurrentEmployee.District
         qtxtEmpType.Text = _CurrentEmployee.EmpType
-        ' The combo index follows this order: 0 unknown, 1 male, 2 female. Any other value leaves
-        ' the current selection unchanged.
+        ' The combo index follows the item order of SetupGender: 0 unknown, 1 female, 2 male. Any
+        ' other value leaves the current selection unchanged.
         Select Case _CurrentEmployee.Gender
 
             Case GENDERINFO.MALE
-                qcboGender.SelectedIndex = 1
+                qcboGender.SelectedIndex = 2
 
             Case GENDERINFO.FEMALE
-                qcboGender.SelectedIndex = 2
+                qcboGender.SelectedIndex = 1
             Case GENDERINFO.UNKNOWN
                 qcboGender.SelectedIndex = 0
         End Select

@@ -294,6 +294,7 @@ Public Class RetirementDataTests
         Assert.Equal("Open", f.qlRTStatus.Text)
         Assert.Equal(DATA_FORM_MODE.Edit, f.Mode)
         Assert.Equal("MARIA L GARCIA", f.qtxtRetireName.Text)
+        Assert.Equal("Female", f.qcboGender.Text)
         Dim rows As List(Of DataGridViewRow) = LoadedRows(f.qgRetTrans)
         Assert.Equal({"1|4200.00|294.00", "2|193.84|13.57"}, rows.Select(Function(r) r.Cells("colSeqNo").Value & "|" & r.Cells("colRetGross").Value & "|" & r.Cells("colRetContAmt").Value).ToArray())
 
@@ -380,6 +381,7 @@ Public Class RetirementDataTests
         Assert.Equal("Open", f.qlRTStatus.Text)
         Assert.Equal(DATA_FORM_MODE.Add, f.Mode)
         Assert.Equal("JOHN A SMITH", f.qtxtRetireName.Text)
+        Assert.Equal("Male", f.qcboGender.Text)
         Dim row As DataGridViewRow = LoadedRows(f.qgRetTrans).Single()
         Assert.Equal({"6250.00", "500.00", "03/01/2024"}, {CStr(row.Cells("colRetGross").Value), CStr(row.Cells("colRetContAmt").Value), CStr(row.Cells("colServBeganDate").Value)})
 
