@@ -105,7 +105,7 @@ Public Class Employee
         <FieldWidth(1)> Public TermFlag As String
         <FieldWidth(8)> Public TermDate As Date
         <FieldWidth(4)> Public WorkLocation As String
-        <FieldWidth(14)> Public WorkPhone As PHONENUMBER
+        <FieldWidth(14)> Public WorkPhone As PHONEINFO
         <FieldWidth(2)> Public BargainingUnit As String
         <FieldWidth(2)> Public ReportCode As String
         <FieldWidth(2)> Public LeaveGroup As String
@@ -742,8 +742,8 @@ Public Class Employee
                 sb.Append(CInt(value).ToString.PadLeft(w.Width, "0"c))
             ElseIf f.FieldType Is GetType(Date) Then
                 If isZeroDate(value) Then sb.Append(Space(w.Width)) Else sb.Append(Format(CDate(value), "yyyyMMdd"))
-            ElseIf f.FieldType Is GetType(PHONENUMBER) Then
-                Dim phone As PHONENUMBER = CType(value, PHONENUMBER)
+            ElseIf f.FieldType Is GetType(PHONEINFO) Then
+                Dim phone As PHONENUMBER = CType(value, PHONEINFO).Number
                 sb.Append(Fit(phone.AreaCode, 3) & Fit(phone.Number, 7) & Fit(phone.Extension, 4))
             Else
                 sb.Append(Fit(CStr(value), w.Width))
@@ -789,11 +789,11 @@ Public Class Employee
                 SetField(f, CInt(Val(text)))
             ElseIf f.FieldType Is GetType(Date) Then
                 If Trim(text) = "" Then SetField(f, Nothing) Else SetField(f, CoreRoutines.getDateFromCCYYMMDDString(text))
-            ElseIf f.FieldType Is GetType(PHONENUMBER) Then
-                Dim phone As PHONENUMBER
-                phone.AreaCode = text.Substring(0, 3)
-                phone.Number = text.Substring(3, 7)
-                phone.Extension = text.Substring(10, 4)
+            ElseIf f.FieldType Is GetType(PHONEINFO) Then
+                Dim phone As PHONEINFO
+                phone.Number.AreaCode = text.Substring(0, 3)
+                phone.Number.Number = text.Substring(3, 7)
+                phone.Number.Extension = text.Substring(10, 4)
                 SetField(f, phone)
             Else
                 SetField(f, text.TrimEnd)

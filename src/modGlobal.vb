@@ -644,7 +644,8 @@ Module modGlobal
     End Function
 
     ''' <summary>
-    ''' The date as MM/DD/YYYY, followed by the time with IncludeTime; empty for an empty date.
+    ''' The date as MM/DD/YYYY, followed by the 24-hour time (HH:MM) with IncludeTime; empty for an
+    ''' empty date.
     ''' </summary>
     Friend Function FormatTELTANORDateString(ByVal theDate As Object, Optional ByVal IncludeTime As Boolean = False) As String
         If isZeroDate(theDate) Then Return ""
@@ -656,7 +657,7 @@ Module modGlobal
         Else
             d = CDate(theDate)
         End If
-        If IncludeTime Then Return Format(d, "MM/dd/yyyy hh:mm tt")
+        If IncludeTime Then Return Format(d, "MM/dd/yyyy HH:mm")
         Return Format(d, "MM/dd/yyyy")
     End Function
 

@@ -13,6 +13,7 @@ Public Class ucRCA740
 #Region "Control Name "
     Public Sub ClearField()
         qcbDistricts.SelectedIndex = 0
+        SelectItemByString(qcbDistricts, TELTANORClass.UserDiNo, True, True, -1)
         ' Setting SelectedIndex in code does not raise SelectionChangeCommitted, so the handler is
         ' called directly to refresh the district name label.
         qcbDistricts_SelectionChangeCommitted(Nothing, Nothing)
@@ -20,7 +21,6 @@ Public Class ucRCA740
         qtbNewFY.Clear()
         qcbRetirementBase.SelectedIndex = 0
         qcbMaximumEarnings.SelectedIndex = 0
-        SelectItemByString(qcbDistricts, TELTANORClass.UserDiNo, True, True, -1)
 
         ucRetSys1.ClearField()
 

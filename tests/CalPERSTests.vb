@@ -80,7 +80,7 @@ Public Class CalPERSTests
         Dim smiths As List(Of D_MASTER_PERS) = rows.Where(Function(r) r.RmpSsn = SMITH).OrderBy(Function(r) r.RmpRepYear & r.RmpRepMonth).ToList()
         Assert.Equal({"2601", "2611"}, smiths.Select(Function(r) r.RmpRepYear & r.RmpRepMonth))
         Dim added As D_MASTER_PERS = smiths(1)
-        Assert.Equal({"00", "SMITH-JONES", "JOHN", "A", "Y", "100002", "2611", "HRUS"}, _
+        Assert.Equal({"00", "SMITH-JONES", "JOHN", "A", "Y", "00102 ", "2611", "HRUS"}, _
                      {added.RmpDiNo, added.RmpLastName, added.RmpFirstName, added.RmpMid, added.RmpRetireeFlag(0), added.RmpRetireeCovCode(0), added.RmpRetireeEffRp(0), added.RmpAuditId})
         Assert.Equal(Date.Today, added.RmpAuditDate)
         Assert.Equal(New Date(2026, 1, 12), smiths(0).RmpAuditDate)
@@ -102,7 +102,11 @@ Public Class CalPERSTests
         Dim u As ucRCA002 = f.RCA002
         Dim g As DataGridView = u.qgDetails
 
-        Assert.Equal({"01", "26", "SMITH", "JOHN", "A", "Y", "100001", "01", "26"}, Cells(g.Rows(0)).Take(9))
+        Assert.Equal({"01", "26", "SMITH", "JOHN", "A", "Y", "00101", "01", "26", "N"}, Cells(g.Rows(0)).Take(10))
+        ' The row's coverage code fits the screen's 5-character box.
+        g.CurrentCell = g.Rows(0).Cells(0)
+        u.EditCurrentRow()
+        Assert.Equal("00101", u.qtbRetireeCoverageCode1.Text)
         Assert.Equal({"07", "25", "SMITH"}, Cells(g.Rows(1)).Take(3))
         Assert.Equal({"HRUS", "07/15/2025", "10:15"}, Cells(g.Rows(1)).Skip(21))
         Dim names As New List(Of String)
@@ -118,7 +122,7 @@ Public Class CalPERSTests
         u.qtbFirstName.Text = "JOHN"
         u.qtbMid.Text = "A"
         u.qchkRetireeFlag1.Checked = True
-        u.qtbRetireeCoverageCode1.Text = "100002"
+        u.qtbRetireeCoverageCode1.Text = "00102"
         u.qtbReportingMonth1.Text = "11"
         u.qtbReportingYear1.Text = "26"
         f.tsbAddRow.PerformClick()
@@ -408,6 +412,10 @@ Public Class CalPERSTests
                                            seen.Add(dl.qtbFilename.Text & " " & dl.DestinationFolder)
                                            dl.btnDownload.PerformClick()
                                            seen.Add(Harness.LastMessage())
+                                           ' The file's time of an afternoon write reads as such.
+                                           File.SetLastWriteTime(target, New Date(2026, 11, 5, 16, 45, 0))
+                                           dl.DestinationFolder = folder
+                                           seen.Add(dl.qlFileSaved.Text.Split({vbCrLf, vbLf}, StringSplitOptions.None)(2))
                                            File.AppendAllText(target, "changed")
                                            Harness.Answers.Enqueue(DialogResult.Cancel)
                                            dl.btnDownload.PerformClick()
@@ -422,6 +430,7 @@ Public Class CalPERSTests
         f.tsbSaveAndStay.PerformClick()
         Assert.Equal({"PERS_PAYROLL_202610.xml " & folder & Path.DirectorySeparatorChar, _
                       "Download XML File: Download succeeded", _
+                      "Time: 16:45", _
                       "Download XML file: File exists" & vbCrLf & "Overwrite the file?", _
                       "True", _
                       "Download XML File: Download succeeded"}, seen)

@@ -129,6 +129,7 @@ Public Class EmployeeSearchTests
         QuickSearch(0, "12345")
         Assert.Equal(New String() {"SMITH, JOHN A"}, GridNames())
         Assert.Equal("123-45-6789", CStr(f.grdResults.Rows(0).Cells(4).Value))
+        Assert.Equal("(559)555-0101 x0101", CStr(f.grdResults.Rows(0).Cells(12).Value))
         Assert.Equal("123456789", f.SelectedEmployee.SSN)
         Assert.EndsWith("123-45-6789", f.lblSSNCaption.Text)
 
@@ -260,9 +261,12 @@ Public Class EmployeeSearchTests
     End Sub
 
     <Fact>
-    Public Sub Masking_TheGridShowsTheSsnAsGetemxSays()
-        ' GETEMX byte 11 = "4": the first four digits of the SSN are shown as zeros.
-        Harness.Run(StoreWithUserSecurity("GETEMX", "I         4"), GetType(EmployeeSearchTests), NameOf(MaskingScript))
+    Public Sub Masking_TheGridAndTheSelectedEmployeeShowTheSsnAsTheUserSecuritySays()
+        ' GETEMX byte 11 = "4": the first four digits of the SSN are shown as zeros in the grid;
+        ' EMPMASK "%": the selected employee's SSN shows its last four digits only.
+        Dim store As String = StoreWithUserSecurity("GETEMX", "I         4")
+        IO.File.AppendAllLines(Path.Combine(store, BackEndXds.USERSEC & ".txt"), {"HRUSER".PadRight(20) & "EMPMASK".PadRight(10) & "%"})
+        Harness.Run(store, GetType(EmployeeSearchTests), NameOf(MaskingScript))
     End Sub
 
     Private Shared Sub MaskingScript()
@@ -270,6 +274,7 @@ Public Class EmployeeSearchTests
         Assert.True(f.chkTerminated.Checked)
         QuickSearch(0, "123456789")
         Assert.Equal("000-05-6789", CStr(f.grdResults.Rows(0).Cells(4).Value))
+        Assert.Equal("SSN : ***-**-6789", f.lblSSNCaption.Text)
     End Sub
 
 #End Region

@@ -231,6 +231,8 @@ Public Class PeriodAndLoadTests
         Assert.Equal("12 - December", f.qcboMonth.Items(12))
         ShowPeriod(f, "2025", 12)
         Assert.Equal("Open", f.qlStatus.Text)
+        ' PERS periods are calendar months: December 2025 was opened in December 2025.
+        Assert.Equal("12/02/2025", f.qtxtDateOpened.Text)
         f.tsbSave.PerformClick()
         Assert.Equal("C", Period("022512").MtcStatus)
         Assert.Equal("Closed", f.qlStatus.Text)

@@ -91,6 +91,8 @@ Public Class ReportTests
                 CType(c, RadioButton).Checked = (value = "Y")
             ElseIf TypeOf c Is DateTimePicker Then
                 CType(c, DateTimePicker).Value = Date.ParseExact(value, "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture)
+                ' Shown in the format the form's designer gives the field.
+                Assert.Equal(CType(c, DateTimePicker).Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture), c.Text)
             Else
                 c.Text = value
             End If
@@ -173,6 +175,15 @@ Public Class ReportTests
         ' The form runs under its module's own menu entry, whose presets it keeps.
         Dim link As LinkNode = CType(form.GetType().GetProperty("MyLinkNode").GetValue(form), LinkNode)
         Assert.Equal(parts(0), Trim(If(parts(0).StartsWith("OP"), link.MasterFileID, link.ModuleOrTaskName)))
+        ' The district name beside the district field is that of the district the field shows.
+        Dim district As Control = FindControl(form, "qcbDistricts")
+        If district IsNot Nothing AndAlso Trim(district.Text) <> "" Then
+            Assert.Equal(GetDistrictName(Trim(district.Text)), FindControl(form, "qlDiName").Text)
+        End If
+        ' The status bar shows at its own height before any message is in it.
+        For Each strip As StatusStrip In form.Controls.OfType(Of StatusStrip)()
+            If strip.Visible Then Assert.True(strip.Height >= 22, strip.Name & " is " & strip.Height & " pixels high")
+        Next
         Fill(form, parts(1))
         Dim before As Integer = Jobs().Count
 

@@ -149,7 +149,8 @@ Namespace TELTANORSystem.GUI.Controls
         End Property
 
         ''' <summary>
-        ''' The date format shown; DTF_CUSTOM keeps the picker's own Format and CustomFormat.
+        ''' The date format shown where the form gives the picker no CustomFormat of its own;
+        ''' DTF_CUSTOM keeps the picker's own Format and CustomFormat.
         ''' </summary>
         Public Property DateTimeFormat() As TELTANORDateTimeFormat
             Get
@@ -157,6 +158,7 @@ Namespace TELTANORSystem.GUI.Controls
             End Get
             Set(ByVal value As TELTANORDateTimeFormat)
                 _dateTimeFormat = value
+                If Not String.IsNullOrEmpty(_customFormat) Then value = TELTANORDateTimeFormat.DTF_CUSTOM
                 Select Case value
                     Case TELTANORDateTimeFormat.DateOnly
                         SetCustom("MM/dd/yyyy")

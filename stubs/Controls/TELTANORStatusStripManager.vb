@@ -37,6 +37,8 @@ Namespace TELTANORSystem.TELTANORNetBase
             _mode.BorderSides = ToolStripStatusLabelBorderSides.All
             _upper.Name = "UpperStatusStrip"
             _upper.SizingGrip = False
+            ' A status bar's own height while its panels are still empty.
+            _upper.MinimumSize = New Size(0, 22)
             _upper.Items.AddRange(New ToolStripItem() {_message, _progress, _mode})
 
             _dateTime.Name = "DateTimePanel"

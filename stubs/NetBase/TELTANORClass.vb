@@ -71,11 +71,12 @@ Namespace TELTANORSystem.TELTANORNetBase
         End Property
 
         ''' <summary>
-        ''' Characters start..start+length-1 (1-based) of the user's security string for key, padded
-        ''' with spaces; all blanks when the user has none.
+        ''' Characters start..start+length-1 (1-based) of the user's security string for key, as far
+        ''' as the string is stored (the program pads the shorter replies itself and compares
+        ''' one-character settings such as EMPMASK whole); empty when the user has none.
         ''' </summary>
         Public Shared Function ProcessRequestForUSERSEC(ByVal key As String, ByVal start As Integer, ByVal length As Integer) As String
-            Return BackEndStore.Field(BackEndXds.UserSecurity(key), start, length)
+            Return Mid(BackEndXds.UserSecurity(key), start, length)
         End Function
 
         ''' <summary>Asks the help system for a topic of a manual.</summary>
