@@ -583,14 +583,13 @@ Module modGlobal
     End Function
 
     ''' <summary>
-    ''' A two-digit year in full, "24" giving "2024" and "98" giving "1998"; other values are
-    ''' returned as given.
+    ''' A two-digit year in full, in the century the framework's CoreRoutines.getFullYear gives
+    ''' ("24" gives "2024", "98" gives "1998"); other values are returned as given.
     ''' </summary>
     Friend Function getFullYear(ByVal theYear As Object) As String
         Dim yy As String = Trim(CStr(theYear))
         If yy.Length <> 2 OrElse Not IsNumeric(yy) Then Return yy
-        If CInt(yy) < 50 Then Return "20" & yy
-        Return "19" & yy
+        Return CoreRoutines.getFullYear(yy)
     End Function
 
     ''' <summary>
@@ -668,12 +667,10 @@ Module modGlobal
     Friend Function HPTimeToStr(ByVal theHPTime As Object, Optional ByVal IncludeSeconds As Boolean = False, _
                                 Optional ByVal IncludeAMPM As Boolean = False, Optional ByVal ZeroTimeText As String = "") As String
         If Not IsNumeric(theHPTime) OrElse CLng(theHPTime) = 0 Then Return ZeroTimeText
-        Dim t As Long = CLng(theHPTime)
-        Dim d As New Date(2000, 1, 1, CInt((t >> 24) And &HFF) Mod 24, CInt((t >> 16) And &HFF) Mod 60, CInt((t >> 8) And &HFF) Mod 60)
         Dim theFormat As String = CStr(IIf(IncludeAMPM, "h:mm", "HH:mm"))
         If IncludeSeconds Then theFormat &= ":ss"
         If IncludeAMPM Then theFormat &= " tt"
-        Return Format(d, theFormat)
+        Return CoreRoutines.HPTimetoStrMulti(CInt(theHPTime), theFormat)
     End Function
 
     ''' <summary>

@@ -13,20 +13,12 @@ Public Class CalPERSTests
 
 #Region " Store and driving the program "
 
-    Private Shared Function ReadTable(ByVal store As String, ByVal table As String) As String()
-        Return File.ReadAllLines(Path.Combine(store, table & ".txt")).Where(Function(l) l.Length > 0).ToArray()
-    End Function
-
-    Private Shared Sub WriteTable(ByVal store As String, ByVal table As String, ByVal records As IEnumerable(Of String))
-        File.WriteAllLines(Path.Combine(store, table & ".txt"), records)
-    End Sub
-
     ''' <summary>Sets a user's security string (XDS.USERSEC: user 20, key 10, value) in a store.</summary>
     Private Shared Sub SetUserSecurity(ByVal store As String, ByVal user As String, ByVal key As String, ByVal value As String)
         Dim prefix As String = user.PadRight(20) & key.PadRight(10)
-        Dim rows As List(Of String) = ReadTable(store, "XDS.USERSEC").Where(Function(r) Not r.StartsWith(prefix)).ToList()
+        Dim rows As List(Of String) = Harness.ReadTable(store, "XDS.USERSEC").Where(Function(r) Not r.StartsWith(prefix)).ToList()
         rows.Insert(0, prefix & value)
-        WriteTable(store, "XDS.USERSEC", rows)
+        Harness.WriteTable(store, "XDS.USERSEC", rows.ToArray())
     End Sub
 
     ''' <summary>The run's store (the DATA= folder of the command line).</summary>
@@ -40,10 +32,6 @@ Public Class CalPERSTests
         Return p.AsString("MPE")
     End Function
 
-    Private Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
-    End Function
-
     ''' <summary>Picks a list entry as a user does (SelectionChangeCommitted follows).</summary>
     Private Shared Sub Choose(ByVal box As ComboBox, ByVal index As Integer)
         box.SelectedIndex = index
@@ -55,14 +43,6 @@ Public Class CalPERSTests
     End Function
 
     ''' <summary>The text of a panel of the form's status strips.</summary>
-    Private Shared Function StatusText(ByVal f As Form, ByVal panel As String) As String
-        For Each c As Control In f.Controls
-            Dim strip As StatusStrip = TryCast(c, StatusStrip)
-            If strip IsNot Nothing AndAlso strip.Items.ContainsKey(panel) Then Return strip.Items(panel).Text
-        Next
-        Return Nothing
-    End Function
-
     Private Shared Function LastMessageOf(ByVal caption As String) As String
         Return Harness.Messages.LastOrDefault(Function(m) m.StartsWith(caption & ": "))
     End Function
@@ -76,7 +56,7 @@ Public Class CalPERSTests
         Dim store As String = Harness.NewStore()
         Harness.Run(store, GetType(CalPERSTests), NameOf(MasterPersScript))
 
-        Dim rows As List(Of D_MASTER_PERS) = ReadTable(store, "RETSYS.D_MASTER_PERS").Select(Function(r) New D_MASTER_PERS(r)).ToList()
+        Dim rows As List(Of D_MASTER_PERS) = Harness.ReadTable(store, "RETSYS.D_MASTER_PERS").Select(Function(r) New D_MASTER_PERS(r)).ToList()
         Dim smiths As List(Of D_MASTER_PERS) = rows.Where(Function(r) r.RmpSsn = SMITH).OrderBy(Function(r) r.RmpRepYear & r.RmpRepMonth).ToList()
         Assert.Equal({"2601", "2611"}, smiths.Select(Function(r) r.RmpRepYear & r.RmpRepMonth))
         Dim added As D_MASTER_PERS = smiths(1)
@@ -96,7 +76,7 @@ Public Class CalPERSTests
         Dim emp As Employee.EMP_DATA = CType(m.grdResults.Rows(0).Tag, Employee.EMP_DATA)
         m.SelectedEmployee = emp
         m.DisplayEmployee(emp)
-        CallPrivate(m, "HandleNodeLeftClick", m.getLinkNodeFromMasterFileID("OP35"))
+        Harness.CallPrivate(m, "HandleNodeLeftClick", m.getLinkNodeFromMasterFileID("OP35"))
         Assert.True(Harness.WaitFor(Function() Harness.OpenForm(Of frmRCA002)() IsNot Nothing), "CARTMP did not open")
         Dim f As frmRCA002 = Harness.OpenForm(Of frmRCA002)()
         Dim u As ucRCA002 = f.RCA002
@@ -134,7 +114,7 @@ Public Class CalPERSTests
         Assert.Equal(2, g.Rows.Count)
 
         f.tsbSaveAndStay.PerformClick()
-        Assert.Equal("Save succeeded", StatusText(f, "MessagePanel"))
+        Assert.Equal("Save succeeded", Harness.StatusText(f, "MessagePanel"))
         Assert.Equal(2, g.Rows.Count)
         Assert.Equal({"11", "26", "SMITH-JONES"}, Cells(g.Rows(0)).Take(3))
         Assert.Equal({"HRUS", Date.Today.ToString("MM/dd/yyyy")}, Cells(g.Rows(0)).Skip(21).Take(2))
@@ -148,10 +128,10 @@ Public Class CalPERSTests
     <Fact>
     Public Sub AppointmentId_FromTheCommandLine_ChangesAddsAndDeletesRowsAndSavesTheSet()
         Dim store As String = Harness.NewStore()
-        Dim before As String() = ReadTable(store, "RETSYS.D_PERS_APPT")
+        Dim before As String() = Harness.ReadTable(store, "RETSYS.D_PERS_APPT")
         Harness.Run(store, GetType(CalPERSTests), NameOf(AppointmentScript), "modid=1 CARTAI", "empid=" & SMITH)
 
-        Dim rows As List(Of D_PERS_APPT) = ReadTable(store, "RETSYS.D_PERS_APPT").Select(Function(r) New D_PERS_APPT(r)).ToList()
+        Dim rows As List(Of D_PERS_APPT) = Harness.ReadTable(store, "RETSYS.D_PERS_APPT").Select(Function(r) New D_PERS_APPT(r)).ToList()
         Dim smiths As List(Of D_PERS_APPT) = rows.Where(Function(r) r.RpaSsn = SMITH).OrderBy(Function(r) r.RpaApptEffDate).ToList()
         Assert.Equal({"7001234502", "7001234503"}, smiths.Select(Function(r) r.RpaApptId))
         Assert.Equal({5400.0, 5600.0}, smiths.Select(Function(r) r.RpaRetBase))
@@ -161,7 +141,7 @@ Public Class CalPERSTests
         Assert.Equal(Date.MinValue, added.RpaLastDateOfService)
         Assert.True(smiths.All(Function(r) r.RpaAuditDate = Date.Today))
         ' The other employees' appointments are kept as they were.
-        Assert.Equal(before.Where(Function(r) Not r.Contains(SMITH)), ReadTable(store, "RETSYS.D_PERS_APPT").Where(Function(r) Not r.Contains(SMITH)))
+        Assert.Equal(before.Where(Function(r) Not r.Contains(SMITH)), Harness.ReadTable(store, "RETSYS.D_PERS_APPT").Where(Function(r) Not r.Contains(SMITH)))
     End Sub
 
     Private Shared Sub AppointmentScript()
@@ -198,7 +178,7 @@ Public Class CalPERSTests
         Assert.Equal(2, g.Rows.Count)
 
         f.tsbSaveAndStay.PerformClick()
-        Assert.Equal("Save succeeded", StatusText(f, "MessagePanel"))
+        Assert.Equal("Save succeeded", Harness.StatusText(f, "MessagePanel"))
         Assert.Equal({"7001234503", "7001234502"}, g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Cells(r)(4)))
     End Sub
 
@@ -211,7 +191,7 @@ Public Class CalPERSTests
         Dim store As String = Harness.NewStore()
         Harness.Run(store, GetType(CalPERSTests), NameOf(PersIdScript), "modid=1 CARTPI", "empid=" & SMITH)
 
-        Dim rows As List(Of D_PERS_ID_XREF) = ReadTable(store, "RETSYS.D_PERS_ID_XREF").Select(Function(r) New D_PERS_ID_XREF(r)).ToList()
+        Dim rows As List(Of D_PERS_ID_XREF) = Harness.ReadTable(store, "RETSYS.D_PERS_ID_XREF").Select(Function(r) New D_PERS_ID_XREF(r)).ToList()
         Assert.DoesNotContain(rows, Function(r) r.PxrfSsn = SMITH)
         Assert.Equal({"1000000002", "2000000001"}, rows.Select(Function(r) r.PxrfPersId))
     End Sub
@@ -225,16 +205,16 @@ Public Class CalPERSTests
         f.qtbId.Text = "2000000001"
         f.tsbSaveAndStay.PerformClick()
         Assert.Equal("Save: ID 2000000001 is already in use by another employee", Harness.LastMessage())
-        Assert.Equal("1000000001", New D_PERS_ID_XREF(ReadTable(RunStore(), "RETSYS.D_PERS_ID_XREF")(0)).PxrfPersId)
+        Assert.Equal("1000000001", New D_PERS_ID_XREF(Harness.ReadTable(RunStore(), "RETSYS.D_PERS_ID_XREF")(0)).PxrfPersId)
 
         f.qtbId.Text = "1000000009"
         f.tsbSaveAndStay.PerformClick()
-        Assert.Equal("Save succeeded", StatusText(f, "MessagePanel"))
+        Assert.Equal("Save succeeded", Harness.StatusText(f, "MessagePanel"))
         Assert.Equal({"1000000009", "HRUS", Date.Today.ToString("MM/dd/yyyy")}, {f.qtbId.Text, f.qtbAuditID.Text, f.qtbAuditDate.Text})
 
         Harness.Answers.Enqueue(DialogResult.Yes)
         f.tsbDelete.PerformClick()
-        Assert.Equal("Record deleted", StatusText(f, "MessagePanel"))
+        Assert.Equal("Record deleted", Harness.StatusText(f, "MessagePanel"))
         Assert.Equal("", f.qtbId.Text)
     End Sub
 
@@ -247,10 +227,10 @@ Public Class CalPERSTests
     Public Sub EmployeePersId_Rca2piString_DecidesWhatTheScreenAllowsAndTheServerRefusesTheRest()
         Dim store As String = Harness.NewStore()
         SetUserSecurity(store, "HRUSER", "RCA2PI", "YNN")
-        WriteTable(store, "RETSYS.D_PERS_ID_XREF", ReadTable(store, "RETSYS.D_PERS_ID_XREF").Where(Function(r) Not r.Contains(SMITH)))
+        Harness.WriteTable(store, "RETSYS.D_PERS_ID_XREF", Harness.ReadTable(store, "RETSYS.D_PERS_ID_XREF").Where(Function(r) Not r.Contains(SMITH)).ToArray())
         Harness.Run(store, GetType(CalPERSTests), NameOf(Rca2piScript), "modid=1 CARTPI", "empid=" & SMITH)
 
-        Assert.Equal("3000000001", New D_PERS_ID_XREF(ReadTable(store, "RETSYS.D_PERS_ID_XREF").Last()).PxrfPersId)
+        Assert.Equal("3000000001", New D_PERS_ID_XREF(Harness.ReadTable(store, "RETSYS.D_PERS_ID_XREF").Last()).PxrfPersId)
     End Sub
 
     Private Shared Sub Rca2piScript()
@@ -265,12 +245,12 @@ Public Class CalPERSTests
         Assert.True(f.tsbSaveAndStay.Enabled)
         f.tsbSaveAndStay.PerformClick()
         Assert.Equal("Save: User HRUSER is not allowed to add PERS IDs", Harness.LastMessage())
-        Assert.Equal("User HRUSER is not allowed to add PERS IDs", StatusText(f, "MessagePanel"))
-        Assert.DoesNotContain(ReadTable(RunStore(), "RETSYS.D_PERS_ID_XREF"), Function(r) r.Contains(SMITH))
+        Assert.Equal("User HRUSER is not allowed to add PERS IDs", Harness.StatusText(f, "MessagePanel"))
+        Assert.DoesNotContain(Harness.ReadTable(RunStore(), "RETSYS.D_PERS_ID_XREF"), Function(r) r.Contains(SMITH))
 
         SetUserSecurity(RunStore(), "HRUSER", "RCA2PI", "YNN")
         f.tsbSaveAndStay.PerformClick()
-        Assert.Equal("Save succeeded", StatusText(f, "MessagePanel"))
+        Assert.Equal("Save succeeded", Harness.StatusText(f, "MessagePanel"))
         ' Now on file: no change, no delete.
         Assert.Equal("3000000001", f.qtbId.Text)
         Assert.False(f.qtbId.Enabled)
@@ -290,10 +270,10 @@ Public Class CalPERSTests
     Public Sub CreateXml_SubmitsTheJobForAClosedPeriodOnly()
         Dim store As String = Harness.NewStore()
         Dim last As Date = New Date(Date.Today.Year, Date.Today.Month, 1).AddMonths(-1)
-        WriteTable(store, "RETSYS.M_TRANS_CTL", {PeriodRecord(last, "O"), PeriodRecord(last.AddMonths(-1), "C"), PeriodRecord(last.AddMonths(-2), "R")})
+        Harness.WriteTable(store, "RETSYS.M_TRANS_CTL", {PeriodRecord(last, "O"), PeriodRecord(last.AddMonths(-1), "C"), PeriodRecord(last.AddMonths(-2), "R")})
         Harness.Run(store, GetType(CalPERSTests), NameOf(CreateXmlScript), "modid=1 CARTXX")
 
-        Dim job As String = ReadTable(store, "BACKEND.JOBS").Last()
+        Dim job As String = Harness.ReadTable(store, "BACKEND.JOBS").Last()
         Assert.Contains("RCA340ST.!PJSCH.!PACT", job)
         Dim closed As Date = last.AddMonths(-1)
         Assert.EndsWith("0038" & "3" & closed.ToString("yyMM") & "NY" & "OCTOBER XML".PadRight(30) & "0", job)
@@ -380,8 +360,8 @@ Public Class CalPERSTests
     Public Sub XmlDownload_WritesTheFilesLinesToTheChosenFolderAndAsksBeforeOverwriting()
         Dim store As String = Harness.NewStore()
         Dim lines As String() = {"<?xml version=""1.0""?>", "", "   <Member><PersId>1000000001</PersId></Member>", "<Note>" & New String("x"c, 5000) & "</Note>", "<End/>"}
-        Dim others As IEnumerable(Of String) = ReadTable(store, "RETSYS.PERS_XML_LINE").Where(Function(r) Not r.StartsWith("LPER2610X"))
-        WriteTable(store, "RETSYS.PERS_XML_LINE", others.Concat(lines.Select(Function(l) "LPER2610X" & l)))
+        Dim others As IEnumerable(Of String) = Harness.ReadTable(store, "RETSYS.PERS_XML_LINE").Where(Function(r) Not r.StartsWith("LPER2610X"))
+        Harness.WriteTable(store, "RETSYS.PERS_XML_LINE", others.Concat(lines.Select(Function(l) "LPER2610X" & l)).ToArray())
         Harness.Run(store, GetType(CalPERSTests), NameOf(DownloadScript), "modid=1 CARTXDP")
 
         Dim written As String = Path.Combine(store, "downloads", "PERS_PAYROLL_202610.xml")

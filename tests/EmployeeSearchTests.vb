@@ -44,23 +44,13 @@ Public Class EmployeeSearchTests
         Return CType(manager, TELTANORStatusStripManager).MessagePanel.Text
     End Function
 
-    Private Shared Sub Invoke(ByVal target As Object, ByVal method As String, ByVal ParamArray args() As Object)
-        Dim t As Type = target.GetType
-        Dim m As MethodInfo = Nothing
-        Do While m Is Nothing AndAlso t IsNot Nothing
-            m = t.GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
-            t = t.BaseType
-        Loop
-        m.Invoke(target, args)
-    End Sub
-
     ''' <summary>Opens the advanced search from the toolbar and enters the fiscal year as a user would.</summary>
     Private Shared Function OpenAdvancedSearch() As frmEmployeeAdvancedSearchEx
         Main().tsbAdvancedSearch.PerformClick()
         Assert.True(Harness.WaitFor(Function() Harness.OpenForm(Of frmEmployeeAdvancedSearchEx)() IsNot Nothing))
         Dim a As frmEmployeeAdvancedSearchEx = Harness.OpenForm(Of frmEmployeeAdvancedSearchEx)()
         a.txtFY.Text = "25"
-        Invoke(a, "txtFY_Validated", a.txtFY, EventArgs.Empty)
+        Harness.CallPrivate(a, "txtFY_Validated", a.txtFY, EventArgs.Empty)
         Return a
     End Function
 
@@ -214,10 +204,10 @@ Public Class EmployeeSearchTests
 
         ' Double-click a row; Ctrl+Enter opens the current row.
         f.grdResults.CurrentCell = f.grdResults.Rows(2).Cells(0)
-        Invoke(f.grdResults, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
+        Harness.CallPrivate(f.grdResults, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
         Assert.Equal("123456789", f.SelectedEmployee.SSN)
         f.grdResults.CurrentCell = f.grdResults.Rows(1).Cells(0)
-        Invoke(f, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.Enter))
+        Harness.CallPrivate(f, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.Enter))
         Assert.Equal("234567890", f.SelectedEmployee.SSN)
         Assert.EndsWith("234-56-7890", f.lblSSNCaption.Text)
 

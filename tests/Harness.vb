@@ -121,6 +121,36 @@ Public NotInheritable Class Harness
         Return Nothing
     End Function
 
+    ''' <summary>The non-empty records of a table of a store folder.</summary>
+    Public Shared Function ReadTable(ByVal store As String, ByVal table As String) As String()
+        Return File.ReadAllLines(Path.Combine(store, table & ".txt")).Where(Function(l) l.Length > 0).ToArray()
+    End Function
+
+    ''' <summary>Replaces a table of a store folder with the records.</summary>
+    Public Shared Sub WriteTable(ByVal store As String, ByVal table As String, ByVal ParamArray records() As String)
+        File.WriteAllLines(Path.Combine(store, table & ".txt"), records)
+    End Sub
+
+    ''' <summary>Calls a method of the target (its class or a base class), whatever its access.</summary>
+    Public Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Dim t As Type = target.GetType()
+        Dim m As Reflection.MethodInfo = Nothing
+        Do While m Is Nothing AndAlso t IsNot Nothing
+            m = t.GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.DeclaredOnly)
+            t = t.BaseType
+        Loop
+        Return m.Invoke(target, args)
+    End Function
+
+    ''' <summary>The text of a form's status-strip panel, or Nothing.</summary>
+    Public Shared Function StatusText(ByVal f As Form, ByVal panel As String) As String
+        For Each c As Control In f.Controls
+            Dim strip As StatusStrip = TryCast(c, StatusStrip)
+            If strip IsNot Nothing AndAlso strip.Items.ContainsKey(panel) Then Return strip.Items(panel).Text
+        Next
+        Return Nothing
+    End Function
+
     ''' <summary>The last message box text of the run, or "".</summary>
     Public Shared Function LastMessage() As String
         If Messages.Count = 0 Then Return ""

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports TELTANORSystem.BackEnd
 Imports TELTANORSystem.Databases
 
@@ -54,22 +53,12 @@ Public Class PrelistFinalTests
         Return (p(1) Mod 100).ToString("00") & p(0).ToString("00")
     End Function
 
-    Private Shared Sub Invoke(ByVal target As Object, ByVal method As String, ByVal ParamArray args() As Object)
-        Dim t As Type = target.GetType()
-        Dim m As MethodInfo = Nothing
-        Do While m Is Nothing AndAlso t IsNot Nothing
-            m = t.GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
-            t = t.BaseType
-        Loop
-        m.Invoke(target, args)
-    End Sub
-
     ''' <summary>A left click on the menu tree's entry of that master-file id; returns the screen it opened.</summary>
     Private Shared Function OpenFromMenu(ByVal masterFileID As String) As frmPERSSTRSPreListandFinal
         Dim tree As TreeView = EntryPoint._mainForm.treeMain
         Dim node As TreeNode = EntryPoint._mainForm.getLinkNodeFromMasterFileID(masterFileID)
-        Invoke(tree, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 5, 5))
-        Invoke(tree, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Harness.CallPrivate(tree, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 5, 5))
+        Harness.CallPrivate(tree, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
         Dim f As frmPERSSTRSPreListandFinal = Nothing
         Harness.WaitFor(Function()
                             f = Harness.OpenForm(Of frmPERSSTRSPreListandFinal)()
@@ -83,7 +72,7 @@ Public Class PrelistFinalTests
     Private Shared Sub ShowPeriod(ByVal f As frmPERSSTRSPreListandFinal, ByVal p() As Integer)
         f.qtxtYear.Text = p(1).ToString()
         f.qcboMonth.SelectedIndex = p(0) - 1
-        Invoke(f.qcboMonth, "OnSelectionChangeCommitted", EventArgs.Empty)
+        Harness.CallPrivate(f.qcboMonth, "OnSelectionChangeCommitted", EventArgs.Empty)
     End Sub
 
     ''' <summary>
@@ -128,7 +117,7 @@ Public Class PrelistFinalTests
         Assert.Equal(frmPERSSTRSPreListandFinal.eLaunchType.STRS_PRELIST, f.LaunchType)
         Assert.Equal("Reporting Period Status: Closed", f.lblStatus.Text)
         f.qtbDistrict.Text = "02"
-        Invoke(f.qdtpCutoffDate, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Harness.CallPrivate(f.qdtpCutoffDate, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
         f.qdtpCutoffDate.Value = New Date(2026, 11, 30)
         SubmitAndCheck(f, USER_PART & "rca210st.!pjsch.!pact".PadRight(30) & YYMM(True, 0) & Space(24) & "02" & " " & "N" & Space(148) & Space(2) & "11/30/2026")
     End Sub

@@ -1,5 +1,3 @@
-Imports System.IO
-Imports System.Reflection
 Imports TELTANORSystem.Databases.RETSYS
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 
@@ -53,18 +51,10 @@ Public Class RetirementDataTests
         Return t.AsString("MPE")
     End Function
 
-    Private Shared Sub WriteTable(ByVal store As String, ByVal table As String, ByVal ParamArray records() As String)
-        File.WriteAllLines(Path.Combine(store, table & ".txt"), records)
-    End Sub
-
-    Private Shared Function ReadTable(ByVal store As String, ByVal table As String) As String()
-        Return File.ReadAllLines(Path.Combine(store, table & ".txt")).Where(Function(l) l.Length > 0).ToArray()
-    End Function
-
     ''' <summary>A store whose PERS (02) and STRS (01) periods are 2024/02 closed and 2024/03 open.</summary>
     Private Shared Function StoreWithPeriods() As String
         Dim store As String = Harness.NewStore()
-        WriteTable(store, "RETSYS.M_TRANS_CTL", PeriodRecord("02", "24", "02", "C"), PeriodRecord("02", "24", "03", "O"), _
+        Harness.WriteTable(store, "RETSYS.M_TRANS_CTL", PeriodRecord("02", "24", "02", "C"), PeriodRecord("02", "24", "03", "O"), _
                    PeriodRecord("01", "24", "08", "C"), PeriodRecord("01", "24", "09", "O"))
         Return store
     End Function
@@ -99,29 +89,17 @@ Public Class RetirementDataTests
     ''' <summary>A left click on the menu tree's entry of that master-file id.</summary>
     Private Shared Sub OpenNode(ByVal masterFileId As String)
         Dim m As frmMain = EntryPoint._mainForm
-        CallPrivate(m, "HandleNodeLeftClick", m.getLinkNodeFromMasterFileID(masterFileId))
+        Harness.CallPrivate(m, "HandleNodeLeftClick", m.getLinkNodeFromMasterFileID(masterFileId))
     End Sub
-
-    Private Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
-    End Function
 
     ''' <summary>Picks the reporting period in the form's year box and month list, as a user does.</summary>
     Private Shared Sub ChoosePeriod(ByVal f As Form, ByVal year As TextBox, ByVal month As ComboBox, ByVal y As String, ByVal monthIndex As Integer)
         year.Text = y
         month.SelectedIndex = monthIndex
-        CallPrivate(f, "qcboMonth_SelectionChangeCommitted", month, EventArgs.Empty)
+        Harness.CallPrivate(f, "qcboMonth_SelectionChangeCommitted", month, EventArgs.Empty)
     End Sub
 
     ''' <summary>Text of a panel of the form's status strips.</summary>
-    Private Shared Function StatusText(ByVal f As Form, ByVal panel As String) As String
-        For Each c As Control In f.Controls
-            Dim strip As StatusStrip = TryCast(c, StatusStrip)
-            If strip IsNot Nothing AndAlso strip.Items.ContainsKey(panel) Then Return strip.Items(panel).Text
-        Next
-        Return Nothing
-    End Function
-
     ''' <summary>The grid's rows that hold a loaded record (not the row for a new entry).</summary>
     Private Shared Function LoadedRows(ByVal g As DataGridView) As List(Of DataGridViewRow)
         Return g.Rows.Cast(Of DataGridViewRow)().Where(Function(r) CStr(r.Cells("colSeqNo").Value) <> "" AndAlso CStr(r.Cells("colSeqNo").Value) <> "0").ToList()
@@ -143,7 +121,7 @@ Public Class RetirementDataTests
     <Fact>
     Public Sub RetMasterGetRecords_ReturnsTheActiveAndPreviousNamesOfOneEmployee()
         Dim store As String = Harness.NewStore()
-        WriteTable(store, "RETSYS.D_RET_MASTER", _
+        Harness.WriteTable(store, "RETSYS.D_RET_MASTER", _
                    NameRecord("01", "123456789", "SMYTHE", "JON", "B", "I", "PAYROLL1", New Date(2020, 2, 3), (13 << 24) Or (14 << 16) Or (15 << 8) Or 6), _
                    NameRecord("01", "234567890", "GARCIA", "MARIA", "L", "A", "HRUSER", New Date(2019, 8, 12), 0), _
                    NameRecord("02", "123456789", "SMITH", "J", "", "A", "HRUSER", New Date(2018, 1, 1), 0), _
@@ -182,7 +160,7 @@ Public Class RetirementDataTests
         Dim store As String = Harness.NewStore()
         Harness.Run(store, GetType(RetirementDataTests), NameOf(RetirementMasterScript), "modid=1 CARTRM", "empid=234567890")
 
-        Dim rows As List(Of D_RET_MASTER) = ReadTable(store, "RETSYS.D_RET_MASTER").Select(Function(r) New D_RET_MASTER(r)).Where(Function(r) r.DrmSsn = "234567890").ToList()
+        Dim rows As List(Of D_RET_MASTER) = Harness.ReadTable(store, "RETSYS.D_RET_MASTER").Select(Function(r) New D_RET_MASTER(r)).Where(Function(r) r.DrmSsn = "234567890").ToList()
         Dim active As D_RET_MASTER = rows.Single(Function(r) r.DrmStatus = "A")
         Assert.Equal({"01", "RIVERA", "MARIA", "L", "HRUSER"}, {active.DrmDiNo, active.DrmLastName, active.DrmFirstName, active.DrmMidInit, active.DrmAuditId})
         Assert.Equal(Date.Today, active.DrmAuditDate)
@@ -210,14 +188,14 @@ Public Class RetirementDataTests
         ' The required last name, and a save without a change
         f.qtxtActLName.Text = ""
         f.tsbSave.PerformClick()
-        Assert.Equal("Last name is required", StatusText(f, "MessagePanel"))
+        Assert.Equal("Last name is required", Harness.StatusText(f, "MessagePanel"))
         f.qtxtActLName.Text = "GARCIA"
         f.tsbSave.PerformClick()
-        Assert.Equal("No changes to save", StatusText(f, "MessagePanel"))
+        Assert.Equal("No changes to save", Harness.StatusText(f, "MessagePanel"))
 
         f.qtxtActLName.Text = "RIVERA"
         f.tsbSave.PerformClick()
-        Assert.Equal("Record was successfully updated.", StatusText(f, "MessagePanel"))
+        Assert.Equal("Record was successfully updated.", Harness.StatusText(f, "MessagePanel"))
         ' Read back: the new active name, the replaced one first among the previous names
         Assert.Equal("MARIA L RIVERA", f.qtxtRetireName.Text)
         Assert.Equal({"GARCIA", "LOPEZ"}, f.qgPrevNames.Rows.Cast(Of DataGridViewRow).Select(Function(r) Trim(CStr(r.Cells(0).Value))).ToArray())
@@ -270,10 +248,10 @@ Public Class RetirementDataTests
         Dim otherPeriod As String = PersRecord("234567890", "24", "02", 1, 4000D)
         Dim otherEmployee As String = PersRecord("123456789", "24", "03", 1, 5000D)
         Dim unchanged As String = PersRecord("234567890", "24", "03", 2, 193.84D)
-        WriteTable(store, "RETSYS.D_PERS_TRANS", otherPeriod, PersRecord("234567890", "24", "03", 1, 4200D), otherEmployee, unchanged)
+        Harness.WriteTable(store, "RETSYS.D_PERS_TRANS", otherPeriod, PersRecord("234567890", "24", "03", 1, 4200D), otherEmployee, unchanged)
         Harness.Run(store, GetType(RetirementDataTests), NameOf(PersDataScript), "modid=1 CARTRP", "empid=234567890")
 
-        Dim rows As String() = ReadTable(store, "RETSYS.D_PERS_TRANS")
+        Dim rows As String() = Harness.ReadTable(store, "RETSYS.D_PERS_TRANS")
         Assert.Equal(5, rows.Length)
         Assert.Contains(otherPeriod, rows)
         Assert.Contains(otherEmployee, rows)
@@ -319,10 +297,10 @@ Public Class RetirementDataTests
     <Fact>
     Public Sub PersData_PeriodStateDecidesWhatCanBeEditedAndRequiredFieldsAreChecked()
         Dim store As String = StoreWithPeriods()
-        WriteTable(store, "RETSYS.D_PERS_TRANS", PersRecord("234567890", "24", "02", 1, 4000D), PersRecord("234567890", "24", "03", 1, 4200D))
-        Dim before As String() = ReadTable(store, "RETSYS.D_PERS_TRANS")
+        Harness.WriteTable(store, "RETSYS.D_PERS_TRANS", PersRecord("234567890", "24", "02", 1, 4000D), PersRecord("234567890", "24", "03", 1, 4200D))
+        Dim before As String() = Harness.ReadTable(store, "RETSYS.D_PERS_TRANS")
         Harness.Run(store, GetType(RetirementDataTests), NameOf(PersRulesScript), "modid=1 CARTRP", "empid=234567890")
-        Assert.Equal(before, ReadTable(store, "RETSYS.D_PERS_TRANS"))
+        Assert.Equal(before, Harness.ReadTable(store, "RETSYS.D_PERS_TRANS"))
     End Sub
 
     Private Shared Sub PersRulesScript()
@@ -359,11 +337,11 @@ Public Class RetirementDataTests
     <Fact>
     Public Sub StrsData_FromMenu_ShowsThePeriodsRowsSavesAnEditedRowAndAsksBeforeLeavingChanges()
         Dim store As String = StoreWithPeriods()
-        WriteTable(store, "RETSYS.D_STRS_TRANS", StrsRecord("123456789", "24", "09", 1, 6250), StrsRecord("123456789", "24", "08", 1, 6000), _
+        Harness.WriteTable(store, "RETSYS.D_STRS_TRANS", StrsRecord("123456789", "24", "09", 1, 6250), StrsRecord("123456789", "24", "08", 1, 6000), _
                    StrsRecord("234567890", "24", "09", 1, 3000))
         Harness.Run(store, GetType(RetirementDataTests), NameOf(StrsDataScript))
 
-        Dim rows As List(Of D_STRS_TRANS) = ReadTable(store, "RETSYS.D_STRS_TRANS").Select(Function(r) New D_STRS_TRANS(r)).ToList()
+        Dim rows As List(Of D_STRS_TRANS) = Harness.ReadTable(store, "RETSYS.D_STRS_TRANS").Select(Function(r) New D_STRS_TRANS(r)).ToList()
         Assert.Equal(3, rows.Count)
         Dim saved As D_STRS_TRANS = rows.Single(Function(t) t.DstSsn = "123456789" AndAlso t.DstRepMonth = "09")
         Assert.Equal({6500.0, 520.0}, {saved.DstRetGross, saved.DstRetContAmt})

@@ -8,7 +8,7 @@ Namespace TELTANORSystem.BackEnd
     Public NotInheritable Class BackEndJobs
 
         Public Const JOB_TABLE As String = "BACKEND.JOBS"
-        Public Const MPE_LINE_WIDTH As Integer = 72
+        Private Const MPE_LINE_WIDTH As Integer = 72
 
         Private Sub New()
         End Sub
@@ -23,22 +23,22 @@ Namespace TELTANORSystem.BackEnd
 
         ''' <summary>
         ''' The job's script as the scheduler echoes it: the job card, the stream file with the
-        ''' user's parameters (the request data in pieces), the end card; each line padded to width.
+        ''' user's parameters (the request data in pieces), the end card; each line padded to the MPE width.
         ''' </summary>
-        Public Shared Function ScriptLines(ByVal jobNumber As String, ByVal streamFile As String, ByVal parameters As String, Optional ByVal width As Integer = MPE_LINE_WIDTH) As List(Of String)
+        Public Shared Function ScriptLines(ByVal jobNumber As String, ByVal streamFile As String, ByVal parameters As String) As List(Of String)
             Dim stream As String = Trim(streamFile)
             Dim jobName As String = Split(stream, ".")(0).ToUpper
             Dim lines As New List(Of String)
             lines.Add("!JOB " & jobName & "," & BackEndXds.CurrentUser.Name & ".HR;OUTCLASS=,1")
             lines.Add("!COMMENT JOB NUMBER #J" & jobNumber & " SUBMITTED " & Now.ToString("MM/dd/yyyy HH:mm"))
             lines.Add("!STREAM " & stream.ToUpper)
-            Dim piece As Integer = width - 10
+            Dim piece As Integer = MPE_LINE_WIDTH - 10
             Dim p As String = If(parameters, "")
             For i As Integer = 0 To p.Length - 1 Step piece
                 lines.Add("!PARM " & p.Substring(i, Math.Min(piece, p.Length - i)))
             Next
             lines.Add("!EOJ")
-            Return lines.Select(Function(l) BackEndStore.Fit(l, width)).ToList()
+            Return lines.Select(Function(l) BackEndStore.Fit(l, MPE_LINE_WIDTH)).ToList()
         End Function
 
     End Class

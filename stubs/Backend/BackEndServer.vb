@@ -26,13 +26,13 @@
 '  - Signature: Shared Sub X(ByVal req As BackEndRequest), or Shared Function X(ByVal req As
 '    BackEndRequest) As Boolean that returns False to decline (e.g. the same cmd/option meaning two
 '    things, told apart by the request's content); the next matching handler is then tried.
-'  - req: Proxy, Role, Server (module given to SetupComms), Task, Cmd, Opt, IpStatus, IpEncrypt,
+'  - req: Proxy, Role, Server (module given to SetupComms), Task, Cmd, Opt, IpStatus,
 '    Data, RecordSize, NumberOfRecords, Field(pos, len), UserName, ProxyState (a dictionary kept
 '    per proxy, for multi-message requests such as segmented saves) and Reply.
 '  - req.Reply: Start() = "01"; Record(text) = one "02" holding that record; Records(list);
 '    Done(Optional info) = "03"; Fail(info) = "04"; Send(cmd, opt, status, info, [recSize],
-'    [numRecs]) = any raw message (e.g. the job-menu 03/00 job number); ErrorInfo(n, text) =
-'    SCK_CB_ErrorInfo; NoReply() = answer nothing (a segment of a request); RecordSize = the width
+'    [numRecs]) = any raw message (e.g. the job-menu 03/00 job number); NoReply() = answer
+'    nothing (a segment of a request); RecordSize = the width
 '    put in MH.strRec_Size of every message other than "02" (default: the first record's length;
 '    set it when replying without records to a reader that needs it, e.g. 07/04).
 '    Every message echoes the request's cmd/option (except Send). "02" messages carry
@@ -56,13 +56,10 @@
 ' another TELTANORStartup object (EntryPoint._QStartup in SetupJobMenuSocket) is the job-menu
 ' connection (Role JobMenu). TELTANORStartup.ClientSocket is the proxy made last.
 '
-' Tests: BackEndStore.UseScratchCopy() (or BackEndStore.DataFolder = folder) before the first
-' request points the store at a copy; the client's own DoEvents loops receive the replies, and
-' BackEndServer.WaitForReplies() pumps them for a test that sends directly. BackEndServer.Reset()
-' forgets the proxies (the next SetupComms makes the main proxy again).
+' Tests: the command-line key DATA=<folder> points the store at a scratch copy; the client's own
+' DoEvents loops receive the replies.
 ' ================================================================================================
 Imports System.Reflection
-Imports System.Threading
 Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 
@@ -164,12 +161,6 @@ Namespace TELTANORSystem.BackEnd
             End Get
         End Property
 
-        Public ReadOnly Property IpEncrypt() As String
-            Get
-                Return If(_Command.ipEncrypt, "")
-            End Get
-        End Property
-
         ''' <summary>The request string (never Nothing).</summary>
         Public ReadOnly Property Data() As String
             Get
@@ -220,14 +211,12 @@ Namespace TELTANORSystem.BackEnd
     Public NotInheritable Class BackEndReply
 
         Friend Class Message
-            Public IsErrorInfo As Boolean
             Public Cmd As String
             Public Opt As String
             Public Status As String
             Public Info As String
             Public RecSize As Integer = -1
             Public NumRecs As Integer = -1
-            Public ErrorNumber As Integer
         End Class
 
         Friend ReadOnly Messages As New List(Of Message)
@@ -296,11 +285,6 @@ Namespace TELTANORSystem.BackEnd
         ''' <summary>A raw message with its own cmd/option/status (not echoed).</summary>
         Public Sub Send(ByVal cmd As String, ByVal opt As String, ByVal status As String, ByVal info As String, Optional ByVal recSize As Integer = -1, Optional ByVal numRecs As Integer = -1)
             Messages.Add(New Message With {.Cmd = cmd, .Opt = opt, .Status = status, .Info = If(info, ""), .RecSize = recSize, .NumRecs = numRecs})
-        End Sub
-
-        ''' <summary>SCK_CB_ErrorInfo(number, text) to the proxy's callback.</summary>
-        Public Sub ErrorInfo(ByVal number As Integer, ByVal text As String)
-            Messages.Add(New Message With {.IsErrorInfo = True, .ErrorNumber = number, .Info = If(text, "")})
         End Sub
 
         ''' <summary>Nothing is answered to this request (a segment of a longer one).</summary>
@@ -375,11 +359,6 @@ Namespace TELTANORSystem.BackEnd
             Return BackEndProxyRole.JobMenu
         End Function
 
-        ''' <summary>Forgets the connections (tests); the next SetupComms is the main one again.</summary>
-        Public Shared Sub Reset()
-            _MainStartup = Nothing
-        End Sub
-
         Private Shared Function Handlers() As List(Of HandlerEntry)
             If _Handlers Is Nothing Then
                 Dim list As New List(Of HandlerEntry)
@@ -442,12 +421,6 @@ Namespace TELTANORSystem.BackEnd
             Dim recSize As Integer = reply.EffectiveRecordSize
             Dim count As Integer = reply.RecordCount
             For Each m As BackEndReply.Message In reply.Messages
-                If m.IsErrorInfo Then
-                    Dim number As Integer = m.ErrorNumber
-                    Dim text As String = m.Info
-                    ReplyPump.Post(Sub() callback.SCK_CB_ErrorInfo(proxy, number, text))
-                    Continue For
-                End If
                 Dim mh As New TELTANORSocketProxy.MessageHeaderNET
                 mh.strCmd = If(m.Cmd, req.Cmd)
                 mh.strOption = If(m.Opt, req.Opt)
@@ -463,19 +436,6 @@ Namespace TELTANORSystem.BackEnd
             Next
         End Sub
 
-        ''' <summary>
-        ''' Pumps Windows messages until every posted reply has been delivered or the time is up;
-        ''' for tests that send through a proxy themselves. Returns True when nothing is pending.
-        ''' </summary>
-        Public Shared Function WaitForReplies(Optional ByVal timeoutMilliseconds As Integer = 30000) As Boolean
-            Dim until As Date = Now.AddMilliseconds(timeoutMilliseconds)
-            While ReplyPump.Pending > 0 AndAlso Now < until
-                System.Windows.Forms.Application.DoEvents()
-                Thread.Sleep(1)
-            End While
-            Return ReplyPump.Pending = 0
-        End Function
-
         Friend Shared Sub Trace(ByVal text As String)
             System.Diagnostics.Trace.WriteLine("BackEnd: " & text)
         End Sub
@@ -489,17 +449,10 @@ Namespace TELTANORSystem.BackEnd
     Friend NotInheritable Class ReplyPump
 
         <ThreadStatic()> Private Shared _Marshal As System.Windows.Forms.Control
-        Private Shared _Pending As Integer
         Private Shared ReadOnly _Timers As New List(Of System.Threading.Timer)
 
         Private Sub New()
         End Sub
-
-        Public Shared ReadOnly Property Pending() As Integer
-            Get
-                Return Thread.VolatileRead(_Pending)
-            End Get
-        End Property
 
         Private Shared Function Marshal() As System.Windows.Forms.Control
             If _Marshal Is Nothing OrElse _Marshal.IsDisposed Then
@@ -512,14 +465,12 @@ Namespace TELTANORSystem.BackEnd
         ''' <summary>Runs the action on this thread when it next pumps messages.</summary>
         Public Shared Sub Post(ByVal action As Action)
             Dim target As System.Windows.Forms.Control = Marshal()
-            Interlocked.Increment(_Pending)
             target.BeginInvoke(New System.Windows.Forms.MethodInvoker(Sub() Deliver(action)))
         End Sub
 
         ''' <summary>Runs the action on this thread after the delay.</summary>
         Public Shared Sub PostLater(ByVal milliseconds As Integer, ByVal action As Action)
             Dim target As System.Windows.Forms.Control = Marshal()
-            Interlocked.Increment(_Pending)
             Dim timer As System.Threading.Timer = Nothing
             timer = New System.Threading.Timer(Sub(state As Object)
                                                    SyncLock _Timers
@@ -542,8 +493,6 @@ Namespace TELTANORSystem.BackEnd
                 ' as the framework's socket layer would.
                 Console.Error.WriteLine("BackEnd: a reply handler of the client failed: " & ex.ToString())
                 TELTANORExceptionManager.LogException(ex, False)
-            Finally
-                Interlocked.Decrement(_Pending)
             End Try
         End Sub
 

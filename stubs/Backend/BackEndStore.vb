@@ -4,7 +4,7 @@
 ' command handlers) computes every answer from these tables and writes updates back to them.
 '
 ' Data folder, first that applies:
-'   1. BackEndStore.DataFolder set in code (tests: BackEndStore.UseScratchCopy()),
+'   1. BackEndStore.DataFolder set in code,
 '   2. command-line key DATA=<folder> (TELTANORGlobal.CmdLineDictionary),
 '   3. the application setting "DATA" (<appSettings> of the exe's .config),
 '   4. the folder "data" beside the running assembly (the build copies stubs/data there).
@@ -58,24 +58,6 @@ Namespace TELTANORSystem.BackEnd
                 folder = Path.Combine(Path.GetDirectoryName(GetType(BackEndStore).Assembly.Location), "data")
             End If
             Return Path.GetFullPath(folder)
-        End Function
-
-        ''' <summary>
-        ''' Copies the current data folder into a new folder under the system temp folder and makes
-        ''' the store use the copy, so a test can change records without touching the shipped data.
-        ''' Returns the new folder.
-        ''' </summary>
-        Public Shared Function UseScratchCopy() As String
-            Dim source As String = DataFolder
-            Dim target As String = Path.Combine(Path.GetTempPath(), "telneza-store-" & Guid.NewGuid().ToString("N"))
-            Directory.CreateDirectory(target)
-            If Directory.Exists(source) Then
-                For Each f As String In Directory.GetFiles(source)
-                    File.Copy(f, Path.Combine(target, Path.GetFileName(f)))
-                Next
-            End If
-            DataFolder = target
-            Return target
         End Function
 
         Public Shared Function TablePath(ByVal table As String) As String
