@@ -583,12 +583,12 @@ Module modGlobal
     End Function
 
     ''' <summary>
-    ''' A two-digit year in full, in the century the framework's CoreRoutines.getFullYear gives
-    ''' ("24" gives "2024", "98" gives "1998"); other values are returned as given.
+    ''' A numeric year of fewer than four digits widened by the framework's CoreRoutines.getFullYear
+    ''' ("24" gives "2024", "98" gives "1998", "7" gives "2007"); other values are returned as given.
     ''' </summary>
     Friend Function getFullYear(ByVal theYear As Object) As String
         Dim yy As String = Trim(CStr(theYear))
-        If yy.Length <> 2 OrElse Not IsNumeric(yy) Then Return yy
+        If yy.Length >= 4 OrElse Not IsNumeric(yy) Then Return yy
         Return CoreRoutines.getFullYear(yy)
     End Function
 

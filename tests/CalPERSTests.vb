@@ -264,13 +264,14 @@ Public Class CalPERSTests
 
     ''' <summary>
     ''' Last month open, the month before closed, the one before that reopened, the fourth without
-    ''' a period record: only the closed period may be submitted.
+    ''' a period record: only the closed period may be submitted. A one-digit year typed in the box is
+    ''' widened (9 gives 2009) and that year's period is looked up.
     ''' </summary>
     <Fact>
     Public Sub CreateXml_SubmitsTheJobForAClosedPeriodOnly()
         Dim store As String = Harness.NewStore()
         Dim last As Date = New Date(Date.Today.Year, Date.Today.Month, 1).AddMonths(-1)
-        Harness.WriteTable(store, "RETSYS.M_TRANS_CTL", {PeriodRecord(last, "O"), PeriodRecord(last.AddMonths(-1), "C"), PeriodRecord(last.AddMonths(-2), "R")})
+        Harness.WriteTable(store, "RETSYS.M_TRANS_CTL", {PeriodRecord(last, "O"), PeriodRecord(last.AddMonths(-1), "C"), PeriodRecord(last.AddMonths(-2), "R"), PeriodRecord(New Date(2009, last.Month, 1), "C")})
         Harness.Run(store, GetType(CalPERSTests), NameOf(CreateXmlScript), "modid=1 CARTXX")
 
         Dim job As String = Harness.ReadTable(store, "BACKEND.JOBS").Last()
@@ -286,6 +287,11 @@ Public Class CalPERSTests
         Assert.False(f.tsbSubmit.Enabled)
         f.SubmitData(Nothing)
         Assert.Equal("TELNEZA: Unable to continue because this Reporting Period is not Closed.", Harness.LastMessage())
+
+        f.qtxtYear.Text = "9"
+        Harness.CallPrivate(f.qtxtYear, "OnLeave", EventArgs.Empty)
+        Assert.True(Harness.WaitFor(Function() f.lblStatus.Text = "Reporting Period Status: Closed"), f.lblStatus.Text)
+        Assert.Equal("2009", f.qtxtYear.Text)
 
         For Each p As KeyValuePair(Of Integer, String) In {New KeyValuePair(Of Integer, String)(-2, "Reopened"), New KeyValuePair(Of Integer, String)(-3, "New"), New KeyValuePair(Of Integer, String)(-1, "Closed")}
             Dim month As Date = last.AddMonths(p.Key)
