@@ -417,14 +417,9 @@ Public Class EmployeeSearchTests
 
     Private Shared Sub SaveSearchScript()
         Dim a As frmEmployeeAdvancedSearchEx = OpenAdvancedSearch()
-        a.ucEmpType.SetValues(New String() {"CL"})
-        ' The name is asked in an input box.
-        Harness.ModalHandler = Sub(d As Form)
-                                   d.Controls.OfType(Of TextBox).Single.Text = "Classified staff"
-                                   d.DialogResult = DialogResult.OK
-                               End Sub
-        a.tsbSaveSettings.PerformClick()
-        Assert.Equal("Classified staff", CStr(a.tscmbSavedSearches.Items(a.tscmbSavedSearches.Items.Count - 1)))
+        SaveSearchAs(a, "CL", "Classified staff")
+        SaveSearchAs(a, "CE", "Certificated staff")
+        Assert.Equal(New Object() {" ", "Classified staff", "Certificated staff"}, a.tscmbSavedSearches.Items.Cast(Of Object).ToArray)
         a.tsbExit.PerformClick()
         Assert.False(a.Visible)
         Main().Close()
@@ -433,10 +428,23 @@ Public Class EmployeeSearchTests
     Private Shared Sub ReadSavedSearchScript()
         Dim a As frmEmployeeAdvancedSearchEx = OpenAdvancedSearch()
         Assert.Equal("", a.ucEmpType.GetValues(False)(0).Trim)
-        Dim index As Integer = a.tscmbSavedSearches.Items.IndexOf("Classified staff")
-        Assert.True(index > 0)
-        a.tscmbSavedSearches.SelectedIndex = index
+        ' Only the two saved names follow the blank entry: the eight unused slots list nothing.
+        Assert.Equal(New Object() {" ", "Classified staff", "Certificated staff"}, a.tscmbSavedSearches.Items.Cast(Of Object).ToArray)
+        a.tscmbSavedSearches.SelectedIndex = 1
         Assert.Equal("CL", a.ucEmpType.GetValues(False)(0).Trim)
+        ' A third search takes a new slot and overwrites none.
+        SaveSearchAs(a, "MG", "Management")
+        Assert.Equal(New Object() {" ", "Classified staff", "Certificated staff", "Management"}, a.tscmbSavedSearches.Items.Cast(Of Object).ToArray)
+    End Sub
+
+    ''' <summary>Picks the employee type and saves the search under the name, which is asked in an input box.</summary>
+    Private Shared Sub SaveSearchAs(ByVal a As frmEmployeeAdvancedSearchEx, ByVal empType As String, ByVal name As String)
+        a.ucEmpType.SetValues(New String() {empType})
+        Harness.ModalHandler = Sub(d As Form)
+                                   d.Controls.OfType(Of TextBox).Single.Text = name
+                                   d.DialogResult = DialogResult.OK
+                               End Sub
+        a.tsbSaveSettings.PerformClick()
     End Sub
 
 #End Region

@@ -73,8 +73,8 @@ Namespace TELTANORSystem.TELTANORNetBase
 
         ''' <summary>
         ''' Queues a settings update for UpdateSettings. clearPrevious removes the key's stored value
-        ''' and sub-keys (key.n) first; an empty section clears every setting of the module, an empty
-        ''' key the whole section. Returns 0 (queued).
+        ''' and sub-keys (key.n) first, as does a value of Nothing, which is not stored; an empty
+        ''' section clears every setting of the module, an empty key the whole section. Returns 0 (queued).
         ''' </summary>
         Public Shared Function AddSettingsUpdate(ByVal section As String, ByVal key As String, ByVal value As String, ByVal description As String, ByVal clearPrevious As Boolean) As Integer
             _Updates.Add(New SettingsUpdate With {.Section = section, .Key = key, .Value = value, .ClearPrevious = clearPrevious})
@@ -90,8 +90,8 @@ Namespace TELTANORSystem.TELTANORNetBase
                 ElseIf String.IsNullOrEmpty(u.Key) Then
                     BackEndXds.ClearSettings(user, _App, _Module, u.Section)
                 Else
-                    If u.ClearPrevious Then BackEndXds.ClearSettings(user, _App, _Module, u.Section, u.Key)
-                    BackEndXds.WriteSetting(user, _App, _Module, u.Section, u.Key, u.Value)
+                    If u.ClearPrevious OrElse u.Value Is Nothing Then BackEndXds.ClearSettings(user, _App, _Module, u.Section, u.Key)
+                    If u.Value IsNot Nothing Then BackEndXds.WriteSetting(user, _App, _Module, u.Section, u.Key, u.Value)
                 End If
             Next
             _Updates.Clear()
