@@ -47,6 +47,8 @@ Partial Public Class frmCARTAI
         SetupGender()
         GetRequiredFields()
         GetSettings()
+        ' The setter turns the mode into view without write access.
+        Mode = DATA_FORM_MODE.Change
         CurrentEmployee = _mainForm.SelectedEmployee
     End Sub
 

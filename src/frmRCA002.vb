@@ -196,6 +196,9 @@ Public Class frmRCA002
         GetSettings()
 
 
+        ' The mode comes before the employee; its setter makes it InquiryMode without write access.
+        Me.Mode = DATA_FORM_MODE.ChangeMode
+
         ' Set the form's employee first. Its setter blocks in GetRetMaster until _RetMasters is
         ' filled, and the control can only get that array through its GetRetMasters event.
         CurrentEmployee = EntryPoint._mainForm.SelectedEmployee
@@ -966,6 +969,9 @@ Public Class frmRCA002
     ' Summary
     ' Handle the EnableSaveButton Event from ucRCA002
     Private Sub RCA002_EnableSaveButton(ByVal enable As Boolean) Handles RCA002.EnableSaveButton
+
+        ' Save follows the mode: a changed row never enables it in InquiryMode.
+        If Me.Mode = DATA_FORM_MODE.InquiryMode Then enable = False
 
         tsmSaveAndReturn.Enabled = enable
         tsbSaveAndReturn.Enabled = enable

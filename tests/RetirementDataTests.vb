@@ -236,6 +236,23 @@ Public Class RetirementDataTests
         Assert.Equal(DATA_FORM_MODE.View, strs.Mode)
         Assert.False(strs.tsbSave.Enabled)
         Assert.True(strs.qgRetTrans.ReadOnly)
+        strs.Close()
+
+        ' my|CalPERS: a changed row does not enable Save either.
+        OpenNode("OP35")
+        Dim mp As frmRCA002 = Harness.OpenForm(Of frmRCA002)()
+        Assert.Equal("Inquiry", Harness.StatusText(mp, "DataAccessModePanel"))
+        mp.RCA002.qgDetails.CurrentCell = mp.RCA002.qgDetails.Rows(0).Cells(0)
+        mp.RCA002.EditCurrentRow()
+        mp.RCA002.qtbFirstName.Text = "THI"
+        mp.tsbUpdateRow.PerformClick()
+        Assert.False(mp.tsbSaveAndStay.Enabled Or mp.tsbSaveAndReturn.Enabled)
+        mp.Close()
+
+        OpenNode("OP36")
+        Dim ai As frmCARTAI = Harness.OpenForm(Of frmCARTAI)()
+        Assert.Equal("Inquiry", Harness.StatusText(ai, "DataAccessModePanel"))
+        Assert.False(ai.tsbSaveAndStay.Enabled Or ai.tsbSaveAndReturn.Enabled)
     End Sub
 
 #End Region
