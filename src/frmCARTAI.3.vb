@@ -69,7 +69,7 @@ Partial Public Class frmCARTAI
     Private Sub frm_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
         If Me.WindowState = FormWindowState.Normal Then
             ' Moves made while the form is hidden are not saved.
-            If Not Me.Visible Then Exit Sub
+            If Not Me.Visible OrElse Not Me.Created Then Exit Sub
             SaveFormLocSize(Me, SettingsCARTAIFormLocSize)
         End If
     End Sub

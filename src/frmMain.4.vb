@@ -392,8 +392,8 @@ Partial Public Class frmMain
 #Region "Handle form move/resize event"
     Private Sub frm_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
         If Me.WindowState = FormWindowState.Normal Then
-            ' Skips moves while the form is hidden, so those bounds are not saved.
-            If Not Me.Visible Then
+            ' Skips moves while the form is hidden or not yet created, so those bounds are not saved.
+            If Not Me.Visible OrElse Not Me.Created Then
                 Exit Sub
             End If
             With Me

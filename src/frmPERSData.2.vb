@@ -182,7 +182,7 @@ Partial Friend Class frmPERSData
         If Not Me.WindowState = FormWindowState.Normal Then Exit Sub
         ' Move also fires while the form is being set up and not yet shown. Those positions are
         ' not saved.
-        If Not Me.Visible Then Exit Sub
+        If Not Me.Visible OrElse Not Me.Created Then Exit Sub
         SaveFormLocSize(Me, SettingsPERSLocSize)
     End Sub
 

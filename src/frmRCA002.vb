@@ -255,7 +255,7 @@ Public Class frmRCA002
         If Me.WindowState = FormWindowState.Normal Then
             ' Load hides the form before restoring its saved bounds. This check stops the moves
             ' made during that restore from being written back as settings.
-            If Not Me.Visible Then Exit Sub
+            If Not Me.Visible OrElse Not Me.Created Then Exit Sub
             SaveFormLocSize(Me, SettingsRCA002FormLocSize)
         End If
     End Sub

@@ -184,7 +184,7 @@ Partial Friend Class frmSTRSData
         If Not Me.WindowState = FormWindowState.Normal Then Exit Sub
         ' Move can fire while the form is still hidden during setup. Saving then would store the
         ' starting position instead of the user's.
-        If Not Me.Visible Then Exit Sub
+        If Not Me.Visible OrElse Not Me.Created Then Exit Sub
         SaveFormLocSize(Me, SettingsSTRSLocSize)
     End Sub
     Private Sub DataForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown

@@ -190,7 +190,7 @@ Public Class frmXMLDownload
         If Me.WindowState = FormWindowState.Normal Then
             ' Move also fires while the form is being set up before it is shown. Those positions
             ' are not saved.
-            If Not Me.Visible Then Exit Sub
+            If Not Me.Visible OrElse Not Me.Created Then Exit Sub
 
             SaveFormLocSize(Me, SettingsXMLDownloadFormLocSize)
 

@@ -41,7 +41,7 @@ Public Class frmXMLDownloadFile
     Private Sub frm_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
         If Me.WindowState = FormWindowState.Normal Then
             ' Moves while the form is hidden are not saved.
-            If Not Me.Visible Then
+            If Not Me.Visible OrElse Not Me.Created Then
                 Exit Sub
             End If
             SaveFormLocSize(Me, SettingsXMLDownloadFileFormLocSize)

@@ -442,6 +442,8 @@ Public Class MainWindowTests
         Assert.False(f.tsmDefSearch0.Checked)
         f.tsmSortChronologically.PerformClick()
         Assert.True(f.tsmSortChronologically.Checked)
+        ' The user moves and resizes the main window.
+        f.Bounds = New Drawing.Rectangle(100, 50, 900, 700)
         f.mnuExit.PerformClick()
     End Sub
 
@@ -452,6 +454,7 @@ Public Class MainWindowTests
         Assert.True(f.tsmDefSearch2.Checked)
         Assert.Equal(2, f.tabSearch.SelectedIndex)
         Assert.True(f.tsmSortChronologically.Checked)
+        Assert.Equal(New Drawing.Rectangle(100, 50, 900, 700), f.Bounds)
     End Sub
 
 #End Region
