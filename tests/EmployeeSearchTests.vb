@@ -361,6 +361,21 @@ Public Class EmployeeSearchTests
         Assert.True(Harness.WaitFor(Function() Not a.Visible))
         Assert.Equal(New String() {"LOPEZ, MARIA"}, GridNames())
         Assert.Equal("234567890", Main().SelectedEmployee.SSN)
+
+        ' A job code, then a hire-date range, each alone: only the employees they fit.
+        a = OpenAdvancedSearch()
+        a.tsbClearFields.PerformClick()
+        a.ucJobCode.SetValues(New String() {"100100"})
+        a.tsbPerformSearch.PerformClick()
+        Assert.True(Harness.WaitFor(Function() Not a.Visible))
+        Assert.Equal(New String() {"SMITH, JOHN A"}, GridNames())
+        a = OpenAdvancedSearch()
+        a.tsbClearFields.PerformClick()
+        a.dtpHireDateStart.Value = New Date(1990, 1, 1)
+        a.dtpHireDateEnd.Value = New Date(2015, 12, 31)
+        a.tsbPerformSearch.PerformClick()
+        Assert.True(Harness.WaitFor(Function() Not a.Visible))
+        Assert.Equal(New String() {"JOHNSON, ROBERT", "SMITH, JOHN A"}, GridNames())
     End Sub
 
     <Fact>

@@ -2,10 +2,26 @@
 ' program's own Employee class, src/Employee.vb, whose header gives the request and record
 ' layouts): the employee search, the predefined employee lists of a user and the employees of a
 ' list. Tables:
-'   HRCART.EMPLOYEE         one EMP_DATA record (233) per employee
+'   HRCART.EMPLOYEE         one record per employee: the EMP_DATA record (1:233, what the
+'                           searches send), then the fields the advanced search reads:
+'                           street address(234:30) city(264:18) zip(282:10) state(292:2)
+'                           home phone: area code(294:3) number(297:7); codes: job code(304:6)
+'                           ethnic(310:2) race/ethnicity(312:2) race(314:3) job category(317:4)
+'                           termination reason(321:2); dates CCYYMMDD: hire(323) original hire(331)
+'                           rehire(339) TB expiration(347) fingerprint(355) evaluation due(363)
+'                           last check(371) seniority(379) P seniority(387) miscellaneous(395)
+'                           birth(403) longevity base(411) anniversary base(419); codes: pay
+'                           location(427:4) pay code(431:2) control group(433:4) retirement
+'                           system(437:2) bank transaction type(439:2) work calendar(441:4)
+'                           salary schedule(445:2) pay schedule(447:6) state deduction
+'                           profile(453:6) DPO flag(459:2); bank ABA number(461:10); five tax
+'                           authorities (federal, state, county, city, local) of 4 from 471:
+'                           status(1) exemptions(2) exempt code(1)                         (490)
 '   HRCART.EMP_LIST         district(1:2) user(3:20, "*" = every user) list file name(23:26)
 '                           description(49:40)
 '   HRCART.EMP_LIST_MEMBER  list file name(1:26) employee district(27:2) SSN(29:9)
+' The advanced search's payroll selection reads the payments of the payroll-history files
+' (HRXSUB.PAY_HIST_FILE, PayrollLoadHandlers).
 Namespace TELTANORSystem.BackEnd
 
     Public NotInheritable Class EmployeeHandlers
@@ -14,6 +30,7 @@ Namespace TELTANORSystem.BackEnd
         Public Const LIST_TABLE As String = "HRCART.EMP_LIST"
         Public Const MEMBER_TABLE As String = "HRCART.EMP_LIST_MEMBER"
         Public Const EMP_DATA_SIZE As Integer = 233
+        Private Const EMPLOYEE_SIZE As Integer = 490
         Private Const LIST_SIZE As Integer = 66
         ' Length of the extended advanced search spec (EMPLOYEE_SEARCH_SPEC_EX); the plain spec is shorter.
         Private Const SPEC_EX_SIZE As Integer = 1194
@@ -27,7 +44,7 @@ Namespace TELTANORSystem.BackEnd
         ''' The employees matching the search spec: category (SSN with "?" wildcards, external
         ''' reference, last name), district, every district (" A", filter "N") or every district
         ''' the user may access (" a", CHGDIS), active/terminated, and for an
-        ''' advanced search the gender and the code criteria the employee record holds.
+        ''' advanced search its criteria.
         ''' </summary>
         <BackEndCommand("09", "01", TaskModule:="HRCART")>
         Public Shared Sub Search(ByVal req As BackEndRequest)
@@ -44,7 +61,7 @@ Namespace TELTANORSystem.BackEnd
 
             req.Reply.RecordSize = EMP_DATA_SIZE
             req.Reply.Start()
-            For Each r As String In BackEndStore.ReadRecords(EMPLOYEE_TABLE, EMP_DATA_SIZE)
+            For Each r As String In BackEndStore.ReadRecords(EMPLOYEE_TABLE, EMPLOYEE_SIZE)
                 If accessibleOnly Then
                     If Not DistrictAllowed(BackEndStore.Field(r, 1, 2), allowed) Then Continue For
                 ElseIf Not allDistricts AndAlso BackEndStore.Field(r, 1, 2) <> district Then
@@ -62,7 +79,7 @@ Namespace TELTANORSystem.BackEnd
                         If Not NameMatches(r, value) Then Continue For
                 End Select
                 If advanced AndAlso Not AdvancedMatches(r, spec) Then Continue For
-                req.Reply.Record(r)
+                req.Reply.Record(r.Substring(0, EMP_DATA_SIZE))
             Next
             If req.Reply.RecordCount = 0 Then
                 req.Reply.Fail("No employees matching the specification were found")
@@ -136,25 +153,181 @@ Namespace TELTANORSystem.BackEnd
         End Function
 
         ''' <summary>
-        ''' The advanced criteria the employee record can answer: gender, and the employee type,
-        ''' report code, leave group, work location and bargaining unit codes (the extended spec:
-        ''' operator EQ/NE/IB/NI = 0-3 and up to ten codes; the plain spec: one code each).
+        ''' The advanced criteria: gender, then for the extended spec every criterion of
+        ''' ExCriteria and the payroll selection; for the plain spec the employee type, report
+        ''' code, leave group, work location and bargaining unit (one code each).
         ''' </summary>
         Private Shared Function AdvancedMatches(ByVal r As String, ByVal spec As String) As Boolean
             Dim gender As String = BackEndStore.Field(spec, 134, 1)
             If gender.Trim <> "" AndAlso BackEndStore.Field(r, 190, 1) <> gender Then Return False
             If spec.Length >= SPEC_EX_SIZE Then
-                Return CodeMatches(BackEndStore.Field(r, 188, 2), spec, 135, 2) _
-                    AndAlso CodeMatches(BackEndStore.Field(r, 220, 2), spec, 219, 2) _
-                    AndAlso CodeMatches(BackEndStore.Field(r, 222, 2), spec, 241, 2) _
-                    AndAlso CodeMatches(BackEndStore.Field(r, 200, 4), spec, 339, 4) _
-                    AndAlso CodeMatches(BackEndStore.Field(r, 218, 2), spec, 423, 2)
+                Return ExCriteria.All(Function(c) CriterionMatches(c, r, spec)) AndAlso PaidInPayroll(r, spec)
             End If
             Return OneCodeMatches(BackEndStore.Field(r, 188, 2), BackEndStore.Field(spec, 135, 2)) _
                 AndAlso OneCodeMatches(BackEndStore.Field(r, 220, 2), BackEndStore.Field(spec, 143, 2)) _
                 AndAlso OneCodeMatches(BackEndStore.Field(r, 222, 2), BackEndStore.Field(spec, 145, 2)) _
                 AndAlso OneCodeMatches(BackEndStore.Field(r, 200, 4), BackEndStore.Field(spec, 149, 4)) _
                 AndAlso OneCodeMatches(BackEndStore.Field(r, 218, 2), BackEndStore.Field(spec, 157, 2))
+        End Function
+
+        ''' <summary>The kinds of criteria of the extended spec, each answered by one rule.</summary>
+        Private Enum CriterionKind
+            ''' <summary>Operator EQ/NE/IB/NI (0-3) and ten codes (CodeMatches).</summary>
+            CodeList
+            ''' <summary>Start and end MM/DD/YYYY around the record's CCYYMMDD date (RangeMatches).</summary>
+            DateRange
+            ''' <summary>Start and end MM/DD around the month and day (MMDD) of the record's date.</summary>
+            MonthDayRange
+            ''' <summary>Start and end numbers around the record's zero-filled number.</summary>
+            NumberRange
+            ''' <summary>The record's text holds the text given (TextMatches).</summary>
+            Text
+        End Enum
+
+        ''' <summary>
+        ''' A criterion of the extended spec and the employee record's field it reads: the spec's
+        ''' position and width (of a range: its start, the end follows), the record's position and
+        ''' width.
+        ''' </summary>
+        Private Structure Criterion
+            Public Kind As CriterionKind
+            Public SpecPosition, SpecWidth, RecordPosition, RecordWidth As Integer
+
+            Public Sub New(ByVal theKind As CriterionKind, ByVal theSpecPosition As Integer, ByVal theSpecWidth As Integer, ByVal theRecordPosition As Integer, ByVal theRecordWidth As Integer)
+                Kind = theKind
+                SpecPosition = theSpecPosition
+                SpecWidth = theSpecWidth
+                RecordPosition = theRecordPosition
+                RecordWidth = theRecordWidth
+            End Sub
+        End Structure
+
+        ''' <summary>The criteria of EMPLOYEE_SEARCH_SPEC_EX (src/Employee.vb) in its field order.</summary>
+        Private Shared ReadOnly ExCriteria() As Criterion = {
+            New Criterion(CriterionKind.Text, 50, 30, 234, 30),             ' street address
+            New Criterion(CriterionKind.Text, 80, 18, 264, 18),             ' city
+            New Criterion(CriterionKind.Text, 98, 10, 282, 10),             ' zip
+            New Criterion(CriterionKind.Text, 108, 2, 292, 2),              ' state
+            New Criterion(CriterionKind.Text, 110, 3, 204, 3),              ' work phone area code
+            New Criterion(CriterionKind.Text, 113, 7, 207, 7),              ' work phone number
+            New Criterion(CriterionKind.Text, 120, 4, 214, 4),              ' work phone extension
+            New Criterion(CriterionKind.Text, 124, 3, 294, 3),              ' home phone area code
+            New Criterion(CriterionKind.Text, 127, 7, 297, 7),              ' home phone number
+            New Criterion(CriterionKind.CodeList, 135, 2, 188, 2),          ' employee type
+            New Criterion(CriterionKind.CodeList, 157, 6, 304, 6),          ' job code
+            New Criterion(CriterionKind.CodeList, 219, 2, 220, 2),          ' report code
+            New Criterion(CriterionKind.CodeList, 241, 2, 222, 2),          ' leave group
+            New Criterion(CriterionKind.CodeList, 263, 2, 310, 2),          ' ethnic code
+            New Criterion(CriterionKind.CodeList, 285, 2, 312, 2),          ' race/ethnicity
+            New Criterion(CriterionKind.CodeList, 307, 3, 314, 3),          ' race
+            New Criterion(CriterionKind.CodeList, 339, 4, 200, 4),          ' work location
+            New Criterion(CriterionKind.CodeList, 381, 4, 317, 4),          ' job category
+            New Criterion(CriterionKind.CodeList, 423, 2, 218, 2),          ' bargaining unit
+            New Criterion(CriterionKind.CodeList, 445, 2, 321, 2),          ' termination reason
+            New Criterion(CriterionKind.DateRange, 467, 10, 323, 8),        ' hire date
+            New Criterion(CriterionKind.DateRange, 487, 10, 331, 8),        ' original hire date
+            New Criterion(CriterionKind.DateRange, 507, 10, 339, 8),        ' rehire date
+            New Criterion(CriterionKind.DateRange, 527, 10, 192, 8),        ' termination date
+            New Criterion(CriterionKind.DateRange, 547, 10, 347, 8),        ' TB expiration date
+            New Criterion(CriterionKind.DateRange, 567, 10, 355, 8),        ' fingerprint date
+            New Criterion(CriterionKind.DateRange, 587, 10, 363, 8),        ' evaluation due date
+            New Criterion(CriterionKind.DateRange, 607, 10, 371, 8),        ' last check date
+            New Criterion(CriterionKind.DateRange, 627, 10, 379, 8),        ' seniority date
+            New Criterion(CriterionKind.DateRange, 647, 10, 387, 8),        ' P seniority date
+            New Criterion(CriterionKind.DateRange, 667, 10, 395, 8),        ' miscellaneous date
+            New Criterion(CriterionKind.DateRange, 687, 10, 403, 8),        ' birth date
+            New Criterion(CriterionKind.MonthDayRange, 707, 5, 407, 4),     ' birth month/day
+            New Criterion(CriterionKind.DateRange, 717, 10, 411, 8),        ' longevity base date
+            New Criterion(CriterionKind.MonthDayRange, 737, 5, 415, 4),     ' longevity base month/day
+            New Criterion(CriterionKind.DateRange, 747, 10, 419, 8),        ' anniversary base date
+            New Criterion(CriterionKind.MonthDayRange, 767, 5, 423, 4),     ' anniversary base month/day
+            New Criterion(CriterionKind.CodeList, 777, 4, 427, 4),          ' pay location
+            New Criterion(CriterionKind.CodeList, 819, 2, 431, 2),          ' pay code
+            New Criterion(CriterionKind.CodeList, 841, 4, 433, 4),          ' control group
+            New Criterion(CriterionKind.CodeList, 883, 2, 437, 2),          ' retirement system
+            New Criterion(CriterionKind.CodeList, 905, 2, 439, 2),          ' bank transaction type
+            New Criterion(CriterionKind.CodeList, 927, 4, 441, 4),          ' work calendar
+            New Criterion(CriterionKind.CodeList, 969, 2, 445, 2),          ' salary schedule
+            New Criterion(CriterionKind.CodeList, 991, 6, 447, 6),          ' pay schedule
+            New Criterion(CriterionKind.CodeList, 1053, 6, 453, 6),         ' state deduction profile
+            New Criterion(CriterionKind.CodeList, 1115, 2, 459, 2),         ' DPO flag
+            New Criterion(CriterionKind.Text, 1137, 10, 461, 10),           ' bank ABA number
+            New Criterion(CriterionKind.Text, 1165, 1, 471, 1),             ' federal: status
+            New Criterion(CriterionKind.NumberRange, 1166, 2, 472, 2),      '   exemptions
+            New Criterion(CriterionKind.Text, 1170, 1, 474, 1),             '   exempt code
+            New Criterion(CriterionKind.Text, 1171, 1, 475, 1),             ' state
+            New Criterion(CriterionKind.NumberRange, 1172, 2, 476, 2),
+            New Criterion(CriterionKind.Text, 1176, 1, 478, 1),
+            New Criterion(CriterionKind.Text, 1177, 1, 479, 1),             ' county
+            New Criterion(CriterionKind.NumberRange, 1178, 2, 480, 2),
+            New Criterion(CriterionKind.Text, 1182, 1, 482, 1),
+            New Criterion(CriterionKind.Text, 1183, 1, 483, 1),             ' city
+            New Criterion(CriterionKind.NumberRange, 1184, 2, 484, 2),
+            New Criterion(CriterionKind.Text, 1188, 1, 486, 1),
+            New Criterion(CriterionKind.Text, 1189, 1, 487, 1),             ' local
+            New Criterion(CriterionKind.NumberRange, 1190, 2, 488, 2),
+            New Criterion(CriterionKind.Text, 1194, 1, 490, 1)}
+
+        ''' <summary>One criterion of the spec against the employee record, by its kind's rule.</summary>
+        Private Shared Function CriterionMatches(ByVal c As Criterion, ByVal r As String, ByVal spec As String) As Boolean
+            Dim value As String = BackEndStore.Field(r, c.RecordPosition, c.RecordWidth)
+            Select Case c.Kind
+                Case CriterionKind.CodeList
+                    Return CodeMatches(value, spec, c.SpecPosition, c.SpecWidth)
+                Case CriterionKind.Text
+                    Return TextMatches(value, BackEndStore.Field(spec, c.SpecPosition, c.SpecWidth))
+                Case Else
+                    Return RangeMatches(value, RangeKey(c.Kind, BackEndStore.Field(spec, c.SpecPosition, c.SpecWidth), c.RecordWidth),
+                                        RangeKey(c.Kind, BackEndStore.Field(spec, c.SpecPosition + c.SpecWidth, c.SpecWidth), c.RecordWidth))
+            End Select
+        End Function
+
+        ''' <summary>A text criterion: blank, or found in the record's field (any case).</summary>
+        Private Shared Function TextMatches(ByVal value As String, ByVal wanted As String) As Boolean
+            Return wanted.Trim = "" OrElse value.ToUpper.Contains(wanted.Trim.ToUpper)
+        End Function
+
+        ''' <summary>
+        ''' A range in the record's form: no bound where the start or the end is blank, no
+        ''' criterion where both are; a blank record field is in no range.
+        ''' </summary>
+        Private Shared Function RangeMatches(ByVal value As String, ByVal low As String, ByVal high As String) As Boolean
+            If low = "" AndAlso high = "" Then Return True
+            If value.Trim = "" Then Return False
+            Return (low = "" OrElse String.CompareOrdinal(value, low) >= 0) AndAlso (high = "" OrElse String.CompareOrdinal(value, high) <= 0)
+        End Function
+
+        ''' <summary>
+        ''' A start or end of a range as the record holds it: the date MM/DD/YYYY as CCYYMMDD, the
+        ''' month and day MM/DD as MMDD, a number zero-filled to the width; blank stays "".
+        ''' </summary>
+        Private Shared Function RangeKey(ByVal kind As CriterionKind, ByVal text As String, ByVal width As Integer) As String
+            Dim digits As String = New String(text.Where(Function(ch) Char.IsDigit(ch)).ToArray)
+            If digits = "" Then Return ""
+            If kind = CriterionKind.DateRange Then Return Right(digits, 4) & Left(digits, 4)
+            Return digits.PadLeft(width, "0"c)
+        End Function
+
+        ''' <summary>
+        ''' The payroll selection (pay name(1147:6), fiscal year(1153:2), date paid
+        ''' MM/DD/YYYY(1155:10)): with a pay name, the employee is among the payments of a
+        ''' payroll-history file of its district with that pay name, of that year and paid on that
+        ''' date where they are given.
+        ''' </summary>
+        Private Shared Function PaidInPayroll(ByVal r As String, ByVal spec As String) As Boolean
+            Dim payName As String = BackEndStore.Field(spec, 1147, 6).Trim
+            If payName = "" Then Return True
+            Dim year As String = BackEndStore.Field(spec, 1153, 2).Trim
+            Dim paid As String = RangeKey(CriterionKind.DateRange, BackEndStore.Field(spec, 1155, 10), 8)
+            For Each f As String In BackEndStore.ReadTable(PayrollLoadHandlers.PAY_FILE_TABLE)
+                If BackEndStore.Field(f, 1, 2) <> BackEndStore.Field(r, 1, 2) OrElse BackEndStore.Field(f, 45, 6).Trim <> payName Then Continue For
+                If year <> "" AndAlso BackEndStore.Field(f, 43, 2) <> year Then Continue For
+                If paid <> "" AndAlso BackEndStore.Field(f, 51, 8) <> paid Then Continue For
+                For p As Integer = 59 To f.Length - 8 Step 9
+                    If BackEndStore.Field(f, p, 9) = BackEndStore.Field(r, 3, 9) Then Return True
+                Next
+            Next
+            Return False
         End Function
 
         Private Shared Function OneCodeMatches(ByVal code As String, ByVal wanted As String) As Boolean

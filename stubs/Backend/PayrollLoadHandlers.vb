@@ -5,7 +5,9 @@
 ' the file ID (MMDDYY on an MPE host); the screens send the IDs without "PA".
 '
 ' Tables (the user's district in columns 1-2):
-'   HRXSUB.PAY_HIST_FILE  district(1:2) file name(3:10) description(13:30)                    (42)
+'   HRXSUB.PAY_HIST_FILE  district(1:2) file name(3:10) description(13:30), then the payroll's
+'                         fiscal year(43:2) pay name(45:6) date paid CCYYMMDD(51:8) and the SSNs
+'                         of its payments (59:9 each; the employee search's payroll selection)
 '   RETSYS.LOAD_LOG       district(1:2) retirement type(3:1) then the 73-character logged-file
 '                         record: file name(4:10) process(14:20) audit id(34:8)
 '                         date MM/dd/yyyy(42:10) time HH:mm(52:5) rfu(57:20)                 (76)
