@@ -571,8 +571,9 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
         Try
             ' Saved searches start at list index 1 but at array element 0. List item 3 loads
-            ' element 2.
-            SearchSpec = _SavedSearchesValuesArray(theSavedSearchIdx - 1)
+            ' element 2. A clone is loaded, as saving stores one, so later edits and searches on
+            ' the dialog do not change the saved search.
+            SearchSpec = CType(_SavedSearchesValuesArray(theSavedSearchIdx - 1).Clone, Employee.EMPLOYEE_SEARCH_SPEC_EX)
             ' The saved search's district is compared with the one now selected. DisplayDataEx is
             ' told whether they match.
             Dim isSameDist As Boolean = (SelectedDist = SearchSpec.District)

@@ -428,6 +428,7 @@ Public Class EmployeeSearchTests
         Dim store As String = Harness.NewStore()
         Harness.Run(store, GetType(EmployeeSearchTests), NameOf(SaveSearchScript))
         Harness.Run(store, GetType(EmployeeSearchTests), NameOf(ReadSavedSearchScript))
+        Harness.Run(store, GetType(EmployeeSearchTests), NameOf(PickSavedSearchScript))
     End Sub
 
     Private Shared Sub SaveSearchScript()
@@ -450,6 +451,20 @@ Public Class EmployeeSearchTests
         ' A third search takes a new slot and overwrites none.
         SaveSearchAs(a, "MG", "Management")
         Assert.Equal(New Object() {" ", "Classified staff", "Certificated staff", "Management"}, a.tscmbSavedSearches.Items.Cast(Of Object).ToArray)
+        ' A search run after picking a saved one, and not saved, leaves the saved one as it was.
+        a.tscmbSavedSearches.SelectedIndex = 1
+        a.tsbClearFields.PerformClick()
+        a.ucJobCode.SetValues(New String() {"100100"})
+        a.tsbPerformSearch.PerformClick()
+        Assert.True(Harness.WaitFor(Function() Not a.Visible))
+        Main().Close()
+    End Sub
+
+    Private Shared Sub PickSavedSearchScript()
+        Dim a As frmEmployeeAdvancedSearchEx = OpenAdvancedSearch()
+        a.tscmbSavedSearches.SelectedIndex = 1
+        Assert.Equal("CL", a.ucEmpType.GetValues(False)(0).Trim)
+        Assert.Equal("", a.ucJobCode.GetValues(False)(0).Trim)
     End Sub
 
     ''' <summary>Picks the employee type and saves the search under the name, which is asked in an input box.</summary>
