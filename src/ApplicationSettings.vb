@@ -23,6 +23,26 @@ Friend NotInheritable Class ApplicationSettings
     Private _ID As String
     Private Shared _BFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
     Private Shared _SerializationFolder As String = TELTANORGlobal.TELTANORPathDataQCCUser & "\Data\"
+
+    Private NotInheritable Class ApplicationSettingsBinder
+        Inherits System.Runtime.Serialization.SerializationBinder
+
+        Private Shared ReadOnly _allowedTypes As Type() = { _
+            GetType(ApplicationSettings), _
+            GetType(ApplicationSettingsCategory), _
+            GetType(ApplicationSettingsAccess), _
+            GetType(Dictionary(Of String, String)), _
+            GetType(KeyValuePair(Of String, String)), _
+            GetType(KeyValuePair(Of String, String)()), _
+            EqualityComparer(Of String).Default.GetType()}
+
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+            For Each allowed As Type In _allowedTypes
+                If String.Equals(allowed.FullName, typeName, StringComparison.Ordinal) Then Return allowed
+            Next
+            Throw New System.Runtime.Serialization.SerializationException("Unexpected type in settings file: " & typeName)
+        End Function
+    End Class
 #End Region
 
 #Region " Settings "
@@ -186,6 +206,7 @@ Friend NotInheritable Class ApplicationSettings
             End Try
 
             Try
+                _BFormatter.Binder = New ApplicationSettingsBinder()
                 result = DirectCast(_BFormatter.Deserialize(fi), ApplicationSettings)
             Catch ex As Exception
                 result = Nothing
