@@ -178,7 +178,7 @@
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
