@@ -269,6 +269,8 @@ Partial Public Class AuditInfoManager
         Dim taskinf As ServerTaskInfo
         Dim comd As ServerCommandInfo
 
+        If _IsSearching Then Return Nothing
+
         ' Detail replies arrive in several messages. They are cached and read all together from
         ' _SCB.Records when status 03 arrives.
         _SCB.Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS
@@ -280,6 +282,7 @@ Partial Public Class AuditInfoManager
 
         taskinf = New ServerTaskInfo("HRE", "HRPPMN", "GENERAL")
         comd = New ServerCommandInfo(taskinf, "12", "08", "00", "N", ParamBuffer)
+        _GetAuditDetailResult = Nothing
         _IsSearching = True
         With SearchSocket
             .SendCommand(taskinf, comd)
@@ -553,7 +556,7 @@ Partial Public Class AuditInfoManager
             Dim SingleRecordArray(,) As String = Nothing
             Dim FoundRow As Integer = 0
 
-            If bIsMultiRecord Then
+            If bIsMultiRecord AndAlso DataRecords IsNot Nothing Then
                 ' Sized for the worst case where every data record has a distinct key. It is
                 ' trimmed to the rows actually used at the end.
                 ReDim TwoDArray(UBound(DataRecords), ColumnDescriptors.Length - 1)
@@ -613,7 +616,7 @@ Partial Public Class AuditInfoManager
             End Try
 
             'Resize the array and free up some space
-            If bIsMultiRecord Then
+            If bIsMultiRecord AndAlso DataRecords IsNot Nothing Then
                 ReDim mTwoDArrayOfRecords(DataRowIdx - 1, ColumnDescriptors.Length - 1)
                 ' Array.Copy treats both 2D arrays as one flat, row-major run. Both have the same
                 ' column count, so copying DataRowIdx * columns elements keeps exactly the first
