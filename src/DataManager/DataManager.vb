@@ -185,6 +185,7 @@ Public Class DataManager
         SearchSocket.TaskInfo = New ServerTaskInfo(_Application, _Module, _Task)
         Dim sc As New ServerCommandInfo(SearchSocket.TaskInfo, _MessageCommand, _MessageOption, "00", "N", theRequestBuffer)
         _IsProcessing = True
+        _Error = False
         ' Cleared before sending, so a timeout or a failed status returns Nothing to the caller.
         _DataRecords = Nothing
         With SearchSocket
