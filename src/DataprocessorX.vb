@@ -138,6 +138,7 @@ Public Class DataprocessorX
         AccumEventFlag = True
 
         remAccumEventHandels()
+        _IsProcessing = False
 
     End Sub
 
@@ -182,8 +183,8 @@ Public Class DataprocessorX
         'Flag to indicate to error popup message
         Dim ShowErrFlag As Boolean = False
 
-        ' CInt throws if the header size is not numeric, whatever the status.
-        iRecordSize = CInt(MH.strRec_Size)
+        ' A header size that is not numeric leaves the size at zero, whatever the status.
+        Integer.TryParse(MH.strRec_Size, iRecordSize)
 
         Select Case MH.strStatus
             ' "03" is treated as success and "04" as failure. Any other status only ends the wait,
@@ -227,7 +228,7 @@ Public Class DataprocessorX
                         ' and PositionLenDict gives the full segment length including the code.
                         ' With "AB" mapped to 6, "AB1234CD..." yields "AB1234" and parsing
                         ' continues on "CD...".
-                        Do While RecordQueried(i).Length > 0
+                        Do While RecordQueried(i) IsNot Nothing AndAlso RecordQueried(i).Length > 0
                             tmpCode = Mid(RecordQueried(i), 1, 2)
                             ' A code with fewer than two non-blank characters ends this record,
                             ' and any remaining text is discarded.
