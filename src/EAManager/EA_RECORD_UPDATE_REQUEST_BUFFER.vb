@@ -147,7 +147,7 @@ Public Class EA_RECORD_UPDATE_REQUEST_BUFFER
                 theAvailableBonusArraySlots = 20
                 ' A null list leaves all 20 slots blank.
                 If Not .EOBBonusCodes Is Nothing Then
-                    If .EOBBonusCodes.Length < 20 Then
+                    If .EOBBonusCodes.Length <= 20 Then
                         theAvailableBonusArraySlots = 20 - (.EOBBonusCodes.Length)
                         For i = 0 To .EOBBonusCodes.Length - 1
                             theBonusCodeString = (.EOBBonusCodes(i)).ToString
