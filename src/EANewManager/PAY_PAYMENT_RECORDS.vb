@@ -145,6 +145,7 @@ Public Class PAY_PAYMENT_RECORDS
             Dim _numPP02PNDATA_GLOBAL As Integer = 0
             Dim _numPP02PNDATA_DISTRICT As Integer = 0
             Dim _idx As String = ""
+            _PP02PXDATA_DISTRICT = Nothing
             'extract user setting in PP02PNDATA_GLOBAL & PP02PXDATA_DISTRICT
             For ctr As Integer = 0 To _PP02PXDATA.Length - 1
                 'get sorting index
@@ -254,6 +255,7 @@ Public Class PAY_PAYMENT_RECORDS
                         SetFieldPriority("PaySchedule", PayScheduleResult)
                         sCommand.Append("PaySchedule Asc")
                     End If
+                End If
                     'Sort Method Option 2Sort Method Option 2 - Default order [Pay Rate ], [Pay Table ], [Pay Type],
                     '[ Beginning (Path) Date ],[ Ending (Path) Date ]
                     ' point 2: sort member data by ->Pay Rate value: ['H'-> Hour ]['L' -> Lumpsum][....]
@@ -278,7 +280,6 @@ Public Class PAY_PAYMENT_RECORDS
                             sCommand.Append("PayrollBeg Asc, PayrollEnd Asc")
                         End If
                     End If
-                End If
         End Select
         ' If no rule produced a sort key, the records keep their current order.
         If sCommand.Length > 0 Then Sort(sCommand.ToString)
@@ -343,7 +344,7 @@ Public Class PAY_PAYMENT_RECORDS
                         ' priority list. This makes the "PayType Asc" or "PaySchedule Asc" sort
                         ' follow the configured order, not A-Z. Values not in the list are left
                         ' unchanged.
-                        value = " ~" + vTemp.ToString + "~" + value
+                        value = " ~" + vTemp.ToString.PadLeft(_payType.Length.ToString.Length, "0"c) + "~" + value
                         needUpdate = True
                     End If
                 End If
@@ -377,16 +378,12 @@ Public Class PAY_PAYMENT_RECORDS
                                 Or _propInfo(colCtr).Name.ToUpper = "PAYSCHEDULE" Then
                             Dim temp As String = value.ToString
                             Dim trimTemp As String = ""
-                            ' Only the markers " ~0~" to " ~9~" are removed, and only the first
-                            ' one found. A blank value marked " ~n~ " comes back as a single
-                            ' space.
-                            For k As Integer = 0 To 9
-                                trimTemp = " ~" + k.ToString + "~"
-                                If temp.IndexOf(trimTemp) <> -1 Then
-                                    value = temp.Replace(trimTemp, "")
-                                    Exit For
-                                End If
-                            Next
+                            ' Only a leading " ~n~" marker is removed. A blank value marked " ~n~ "
+                            ' comes back as a single space.
+                            If temp.StartsWith(" ~") AndAlso temp.IndexOf("~", 2) <> -1 Then
+                                trimTemp = temp.Substring(0, temp.IndexOf("~", 2) + 1)
+                                value = temp.Substring(trimTemp.Length)
+                            End If
                         End If
                         aType.InvokeMember(_propInfo(colCtr).Name, _
                                        System.Reflection.BindingFlags.SetProperty, Nothing, objPAY_PAYMENT_RECORD, New Object() {value})
@@ -461,7 +458,7 @@ Public Class PAY_PAYMENT_RECORDS
         If Me.Count <= 0 Then Return True
         _IsBusy = True
         Dim SaveString As String = GetSaveString(theDI0SSN, theFY, _
-            " ", "    ")
+            writeAudit, formID)
         '12/2/09 - Caching must be turned off in this case. Caching allows commands to be sent in succession
         _SCB.Caching = MySocketCallBack.CACHING_MODE.NO_CACHING
 
