@@ -192,12 +192,11 @@ Friend NotInheritable Class EmployeeLoader
       ' A color not assigned to any displayed employee gets the default fore color.
       If Not _HatchColorDictionary.ContainsValue(theHatchColor) Then Return _DefaultEmployeeForeColor
 
-      ' index counts entries of _HatchColorDictionary. The fore color is therefore picked by the
-      ' position of the employee's entry in that dictionary, not by the hatch color's position in
-      ' its palette, and both palettes' fore color arrays are indexed this way.
-      For Each kvp In _HatchColorDictionary
+      ' index counts positions in the palette, so the fore color is picked by the hatch color's
+      ' position in its palette, and both palettes' fore color arrays are indexed this way.
+      For Each hc As System.Drawing.Color In _HatchColors
 
-        If kvp.Value = theHatchColor Then
+        If hc = theHatchColor Then
 
           Return _HatchForeColors(index)
 
@@ -211,9 +210,9 @@ Friend NotInheritable Class EmployeeLoader
 
       If Not _HatchColorDictionary.ContainsValue(theHatchColor) Then Return _DefaultEmployeeForeColor
 
-      For Each kvp In _HatchColorDictionary
+      For Each hc As System.Drawing.Color In _Hatch16Colors
 
-        If kvp.Value = theHatchColor Then
+        If hc = theHatchColor Then
 
           Return _Hatch16ForeColors(index)
 
@@ -418,8 +417,12 @@ Friend NotInheritable Class EmployeeLoader
 
       End With
 
-      ' Re-enables the main form after a close. An exception earlier in this Try skips it and the
-      ' menu refreshes.
+    Catch ex As Exception
+    End Try
+
+    Try
+
+      ' Re-enables the main form after a close, even when the bookkeeping above threw.
       EntryPoint._mainForm.Enabled = True
       EntryPoint._mainForm.RefreshSubMenus(EmployeeLoader._DisplayedDataForms)
       EmployeeLoader.UpdateDataformToolbarCombo()
@@ -467,6 +470,9 @@ Friend NotInheritable Class EmployeeLoader
       Return Nothing
 
     End Try
+
+    ' Catches the single Nothing element of an empty pool's array.
+    If firstEmployee Is Nothing Then Return Nothing
 
     ' If the sender is anything other than a dataform, just return the first employee
     If senderDF Is Nothing Then Return firstEmployee
@@ -658,10 +664,11 @@ Friend NotInheritable Class EmployeeLoader
         ' do NOT update the name of the dataform that issued the request.
         '  The calling form will take care of itself.
 
-      Else
+      ElseIf TypeOf savedDataForm.CurrentDataObject Is Employee AndAlso _
+             CType(savedDataForm.CurrentDataObject, Employee).SSN = emp.SSN Then
 
-        ' Every registered form except callingForm gets emp, whatever employee it showed before.
-        ' The dictionary keys and hatch colors are not updated.
+        ' Only other forms showing the same SSN get emp, so their dictionary keys and hatch
+        ' colors stay valid.
         savedDataForm.CurrentDataObject = emp
 
       End If
@@ -683,7 +690,9 @@ Friend NotInheritable Class EmployeeLoader
 
     ' IndexOf compares with Equals. A form holding an Employee not found in the array counts as
     ' deleted.
-    Dim lngIndex As Integer = Array.IndexOf(EmployeeLoader._EmployeePoolArray, CType(senderDF.CurrentDataObject, Employee))
+    Dim curEmployee As Employee = Nothing
+    If senderDF IsNot Nothing Then curEmployee = CType(senderDF.CurrentDataObject, Employee)
+    Dim lngIndex As Integer = Array.IndexOf(EmployeeLoader._EmployeePoolArray, curEmployee)
 
     ' Case (a): Somehow this employee has been deleted. DO an Employee.first instead
     If lngIndex < 0 Then Return GetFirstEmployee(requester)
@@ -877,7 +886,9 @@ Friend NotInheritable Class EmployeeLoader
 
     Dim nextEmployee As Employee
 
-    Dim lngIndex As Integer = Array.IndexOf(EmployeeLoader._EmployeePoolArray, CType(senderDF.CurrentDataObject, Employee))
+    Dim curEmployee As Employee = Nothing
+    If senderDF IsNot Nothing Then curEmployee = CType(senderDF.CurrentDataObject, Employee)
+    Dim lngIndex As Integer = Array.IndexOf(EmployeeLoader._EmployeePoolArray, curEmployee)
 
     ' Case (a): Somehow this employee has been deleted. DO an Employee.first instead
     If lngIndex < 0 Then Return GetFirstEmployee(requester)
@@ -1449,12 +1460,12 @@ Friend NotInheritable Class EmployeeLoader
       If frm.IsDirty Then
 
 
-        ' saveChangesPrompted is never set in this method, so the question is asked again for
-        ' every dirty form. Cancel keeps only that form open, and the loop goes on closing the
-        ' rest.
+        ' The question is asked once and its answer is reused for every dirty form. Cancel keeps
+        ' the dirty forms open, and the loop goes on closing the rest.
         If saveChangesPrompted = False Then
 
           dr = MessageBox.Show(STR_SaveDialog, STR_SaveDialogHeading, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+          saveChangesPrompted = True
 
         End If
 
@@ -1769,6 +1780,7 @@ Friend NotInheritable Class EmployeeLoader
 
     For Each kvp As KeyValuePair(Of String, Employee) In EmployeeLoader._DisplayedEmployees
       Dim dfArr As IDataForm() = EmployeeLoader.GetAllDataFormsForEmployee(kvp.Value)
+      If dfArr Is Nothing Then Continue For
 
       For Each df As IDataForm In dfArr
         curForm = CType(df, Form)
