@@ -29,11 +29,10 @@ Public Class FavoritesManager
         Catch ex As Exception
             Return False
         Finally
+            fs.Close()
             Try
                 File.Encrypt(SavePath)
             Catch
-            Finally
-                fs.Close()
             End Try
         End Try
         Return True
@@ -211,7 +210,7 @@ Public Class FavoritesManager
                                 End If
                             End If
                             f.Nodes.Add(tn)
-                            If CType(tn.Tag, String).Contains("M") Then
+                            If tn.Tag IsNot Nothing AndAlso CType(tn.Tag, String).Contains("M") Then
                                 CType(tn, MacroNode).ShowLinks()
                             End If
                         Next
@@ -246,7 +245,7 @@ Public Class FavoritesManager
                                 End If
                             End If
                             fnew.Nodes.Add(tn)
-                            If CType(tn.Tag, String).Contains("M") Then
+                            If tn.Tag IsNot Nothing AndAlso CType(tn.Tag, String).Contains("M") Then
                                 CType(tn, MacroNode).ShowLinks()
                             End If
 
@@ -260,6 +259,7 @@ Public Class FavoritesManager
                 End If
             End With
         Catch ex As Exception
+            MsgBox("Favorites could not be fully displayed: " & ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Favorites")
             Return
         End Try
 
