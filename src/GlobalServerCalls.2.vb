@@ -46,7 +46,8 @@ Partial Public NotInheritable Class GlobalServerCalls
         'do a GETNEXT with key = district + year + Position
         '--------------------------------------------------
         Dim strKEY As String = ""
-        ' Key layout is 8 characters: district zero-padded to 3 in positions 1-3, then year in
+        ' Key layout is 8 characters, or 13 with a position in 8-13: district zero-padded to 3
+        ' in positions 1-3, then year in
         ' 4-7. Mid assignment never lengthens the string and writes at most the given count,
         ' so a district of "7" becomes "007" and a longer district keeps only its first three
         ' characters. If District or Year is Nothing, the exception is swallowed and the key
@@ -57,6 +58,7 @@ Partial Public NotInheritable Class GlobalServerCalls
             Mid(strKEY, 1, 3) = District.PadLeft(3, "0"c)
             Mid(strKEY, 4, 4) = Year
             If Position.Trim <> "" Then
+                strKEY = strKEY.PadRight(13, " "c)
                 Mid(strKEY, 8, 6) = Position
             End If
         Catch ex As System.Exception
