@@ -55,6 +55,11 @@ Partial Public NotInheritable Class GlobalServerCalls
                         RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetLinkedPaySchedules
                         RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
+                    Case Else
+
+                        RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetLinkedPaySchedules
+                        RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
+
                 End Select
 
                 ' Cleared for every status, including 04 and any status not listed.
@@ -371,8 +376,8 @@ Partial Public NotInheritable Class GlobalServerCalls
     Friend Shared Function GetAllSalarySchedules(ByRef SearchSocket As TELTANORSocketProxy, ByVal District As String, ByVal Year As String, ByVal Mode As PlacementMode) As SalarySchedule()
         Try
             ' The cache is keyed on district, year and mode. A repeat call with the same three
-            ' returns the stored array without contacting the server.
-            If _SalScheduleDist = District And _SalScheduleYear = Year And _SalScheduleMode = Mode Then
+            ' returns the stored array, when one is held, without contacting the server.
+            If _SalScheduleDist = District And _SalScheduleYear = Year And _SalScheduleMode = Mode And Not _SalSchedule Is Nothing Then
                 'use local object
                 Return _SalSchedule
             End If
@@ -400,7 +405,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         End Try
 
         ' The key is stored before the request is sent. A later call with the same arguments
-        ' returns whatever this reply leaves, including Nothing.
+        ' returns what this reply leaves, or asks the server again if that is Nothing.
         _SalScheduleDist = District
         _SalScheduleYear = Year
         _SalScheduleMode = Mode
@@ -561,6 +566,7 @@ Partial Public NotInheritable Class GlobalServerCalls
             End Select
 
         Catch ex As Exception
+            _GetPayCodeResults = Nothing
         Finally
             _IsProcessing = False
         End Try
