@@ -87,7 +87,7 @@ Partial Public NotInheritable Class GlobalServerCalls
             Records = _SCB.Records
 
             ' Only the first record is used.
-            If (Records(LBound(Records)) IsNot Nothing) Then
+            If (Records IsNot Nothing) AndAlso (Records.Length > 0) AndAlso (Records(LBound(Records)) IsNot Nothing) Then
                 _getRetirementStateInfo = New RetirementStateInfo(Records(0))
             End If
 
@@ -200,6 +200,8 @@ Partial Public NotInheritable Class GlobalServerCalls
 
             Catch ex As Exception
                 'can't find the entry send error msg
+                ReDim _GetDMasterPERSResults(0)
+                _GetDMasterPERSResultErrorMsg = ex.Message
             End Try
             ' This flag is cleared even if parsing threw, so the waiting caller is released.
             _IsProcessing = False
@@ -239,13 +241,15 @@ Partial Public NotInheritable Class GlobalServerCalls
         ' Batch size is the number of whole records that fit in 8000 characters, with Int dropping
         ' the fraction. For example, 79 fields per record gives n = 80 and numrec = 100.
         Dim numrec As Integer = Int(8000 / n)
-        ' Only an update larger than one message's limit is split into two sends.
+        ' Only an update larger than one message's limit is split into several sends.
         If reccount > numrec Then
             Dim str2 As New System.Text.StringBuilder(32 + numrec * n)
+            Do
+            str2.Length = 0
             ' The header is ssn9, a three-digit record count and 20 spaces. With a 9-character
             ' ssn9 that is 32 characters, which is the reserved capacity.
             str2.Append(ssn9 & Format(numrec, "000") & Space(20))
-            For i = 0 To numrec - 1
+            For i = i To i + numrec - 1
                 str2.Append(updaterecs(i).UpdateType & updaterecs(i).Value.AsString(_MySocketProxy.ServerDataType))
             Next
             aStr = str2.ToString
@@ -255,6 +259,10 @@ Partial Public NotInheritable Class GlobalServerCalls
             ' handler runs.
             _IsProcessing = False
             _IsSearching = True
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessUpdateDMasterPERS
+            AddHandler _SCB.NotifyReceiveComplete, AddressOf ProcessUpdateDMasterPERS
+            RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
+            AddHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
             SearchSocket.SendCommand(svrtask, cmdInfo)
 
             While _IsSearching
@@ -263,22 +271,27 @@ Partial Public NotInheritable Class GlobalServerCalls
             While _IsProcessing
                 System.Windows.Forms.Application.DoEvents()
             End While
-            ' When the server rejects the first batch, the second batch is never sent and False is
+            ' When the server rejects a batch, the remaining batches are never sent and False is
             ' returned.
             If _UpdateDMasterPERSResultErrorMsg <> "" Then Return False
+            Loop While updaterecs.Length - i > numrec
 
-            str2 = New System.Text.StringBuilder(32 + (updaterecs.Length - numrec) * n)
-            ' The second header counts every array element after the first batch. Format pads to
+            str2 = New System.Text.StringBuilder(32 + (updaterecs.Length - i) * n)
+            ' The last header counts every array element after the full batches. Format pads to
             ' at least three digits, so 7 becomes "007".
-            str2.Append(ssn9 & Format(updaterecs.Length - numrec, "000") & Space(20))
-            ' i keeps its value from the first loop, which ends at numrec. This batch therefore
-            ' starts at the first record that was not sent and runs to the end of the array.
+            str2.Append(ssn9 & Format(updaterecs.Length - i, "000") & Space(20))
+            ' i keeps its value from the loop above, which ends after the last full batch. This batch
+            ' therefore starts at the first record that was not sent and runs to the end of the array.
             For i = i To updaterecs.Length - 1
                 str2.Append(updaterecs(i).UpdateType & updaterecs(i).Value.AsString(_MySocketProxy.ServerDataType))
             Next
             aStr = str2.ToString
             cmdInfo = New ServerCommandInfo(svrtask, STR_04, STR_04, "00", "N", aStr)
             _IsSearching = True
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessUpdateDMasterPERS
+            AddHandler _SCB.NotifyReceiveComplete, AddressOf ProcessUpdateDMasterPERS
+            RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
+            AddHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
             SearchSocket.SendCommand(svrtask, cmdInfo)
         Else
             Dim str2 As New System.Text.StringBuilder(32 + reccount * n)
