@@ -102,10 +102,10 @@ Partial Public NotInheritable Class GlobalServerCalls
             End With
 
         Catch ex As Exception
-
+            _GetDPERSAPPTResultErrorMsg = ex.Message
         Finally
             ' Clearing this flag in Finally lets the caller's wait loop end even when parsing
-            ' throws. The exception itself is swallowed.
+            ' throws. The exception's message is kept in the error text.
             _IsProcessing = False
         End Try
 
