@@ -284,7 +284,9 @@ Partial Public NotInheritable Class GlobalServerCalls
         _SCB.ResetRecords()
         _SCB.SuppressStatus = True
 
+        RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessCallForSTRSLoadHistory
         AddHandler _SCB.NotifyReceiveComplete, AddressOf ProcessCallForSTRSLoadHistory
+        RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
         AddHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
         _IsProcessing = True
 
@@ -410,7 +412,7 @@ Partial Public NotInheritable Class GlobalServerCalls
     Private Shared Sub ProcessGetCommentTypes(ByVal sender As Object, _
             ByRef MH As MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As ServerRequestStatus)
 
-        If MH.strCmd <> "03" And MH.strOption <> "06" Then Exit Sub
+        If MH.strCmd <> "03" Or MH.strOption <> "06" Then Exit Sub
 
         Try
 
@@ -443,7 +445,8 @@ Partial Public NotInheritable Class GlobalServerCalls
             End Select
 
         Catch ex As Exception
-
+            _GetCommentTypeResultErrorMsg = ex.Message
+            _GetCommentTypeResults = Nothing
 
         Finally
             ' Finally runs even after the Exit Sub in the "03" branch. Once a reply gets past the
@@ -511,7 +514,7 @@ Partial Public NotInheritable Class GlobalServerCalls
     Private Shared Sub ProcessGetRetAC(ByVal sender As Object, _
             ByRef MH As MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As ServerRequestStatus)
 
-        If MH.strCmd <> "03" And MH.strOption <> "07" Then Exit Sub
+        If MH.strCmd <> "03" Or MH.strOption <> "07" Then Exit Sub
 
         Try
             Dim RecArray() As String
@@ -548,6 +551,8 @@ Partial Public NotInheritable Class GlobalServerCalls
             End Select
 
         Catch ex As Exception
+            _GetRetACResultErrorMsg = ex.Message
+            _GetRetACResults = Nothing
 
         Finally
             _IsProcessing = False
@@ -695,13 +700,32 @@ Partial Public NotInheritable Class GlobalServerCalls
         End Try
 
         Try
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetCommentTypes
+        Catch ex As Exception
+
+        End Try
+
+        Try
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessCallForSTRSLoadHistory
+        Catch ex As Exception
+
+        End Try
+
+        Try
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessCallForPERSLoadHistory
+        Catch ex As Exception
+
+        End Try
+
+        Try
             RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
         Catch ex As Exception
 
         End Try
 
-        ' Clearing the shared flag ends whichever wait loop is spinning on _IsProcessing.
+        ' Clearing the shared flags ends whichever wait loop is spinning on _IsProcessing or _IsSearching.
         _IsProcessing = False
+        _IsSearching = False
     End Sub
 
 #End Region
