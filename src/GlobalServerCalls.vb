@@ -148,6 +148,9 @@ Partial Public NotInheritable Class GlobalServerCalls
         'Only set up for option "24"
         If (MH.strOption <> "24") Then Exit Sub
 
+        RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessSoftwareDateReturn
+        RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
+
 
         ' Only status "02" carries dates. Any other status leaves the previously stored software
         ' and fiscal year dates unchanged.
