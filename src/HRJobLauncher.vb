@@ -116,6 +116,9 @@ Partial Public Class HRJobLauncher
             RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
         Catch ex As Exception
         End Try
+        _StatusMessage = "Error launching Job! "
+        _ReportMessage = _StatusMessage
+        _ErrorDescription = "Server timeout"
         _IsSubmitting = False
         _IsProcessing = False
     End Sub
