@@ -107,6 +107,7 @@ Public Class HotkeyManager
             End If
         Next
 
+        If _theMenuStrip Is Nothing Then Return False
         If _HotKeyToolStripItem Is Nothing Then
             With _theMenuStrip
                 _HotKeyToolStripItem = .Items.Add("Hot Keys")
@@ -136,6 +137,7 @@ Public Class HotkeyManager
         Next
 
         If Not theForm Is Nothing Then theForm.Activate()
+        Return True
 
     End Function
     Public Sub ResetHotKeys()
@@ -212,6 +214,7 @@ Public Class HotkeyManager
         Static _AllMenuItems As New ArrayList
         If reset Then _AllMenuItems = New ArrayList
         For Each MenuItem As ToolStripItem In theMenuStrip.Items
+            If Not TypeOf MenuItem Is ToolStripMenuItem Then Continue For
             _AllMenuItems.AddRange(GetAllMenuItemsOnToolStripItem(MenuItem, True))
         Next
         Return _AllMenuItems
