@@ -21,7 +21,7 @@ Imports System.Text
             If .ValidKeys Is Nothing Then Exit Sub
             For Each aKey In .ValidKeys
                 If aKey = Keys.Control Or aKey = Keys.Shift Or aKey = Keys.Alt Or aKey = Keys.None Then Continue For
-                If Array.IndexOf(_ValidKeys, aKey) >= 0 Then
+                If (._KeyValue And Keys.KeyCode) = aKey Then
                     .OtherKey = aKey
                 End If
             Next
@@ -100,6 +100,8 @@ Imports System.Text
         Dim filePath As String = Nothing
         Dim aStream As System.IO.FileStream = Nothing
 
+        If oneKeyCombination Is Nothing Then Return False
+
         Try
 
             filePath = _SerializationFolder & code & ".key"
@@ -108,8 +110,6 @@ Imports System.Text
         Catch ex As Exception
             Return False
         End Try
-
-        If oneKeyCombination Is Nothing Then Return False
 
         Try
 
