@@ -99,7 +99,7 @@ Public Class LargeStringSaver
         If _theArrayofValues Is Nothing Then
             _noOfSubStrings = 1
             j = TELTANORSystem.TELTANORNetBase.QSSXDSProxy.AddSettingsUpdate(LARGESECTION, _theCompositeKey, _noOfSubStrings.ToString, theDescription, True)
-            j = TELTANORSystem.TELTANORNetBase.QSSXDSProxy.AddSettingsUpdate(LARGESECTION, _userDefinedKey & "." & _noOfSubStrings.ToString, theValue, theDescription & "_" & "1", False)
+            j = TELTANORSystem.TELTANORNetBase.QSSXDSProxy.AddSettingsUpdate(LARGESECTION, _theCompositeKey & "." & _noOfSubStrings.ToString, theValue, theDescription & "_" & "1", False)
             Call TELTANORSystem.TELTANORNetBase.QSSXDSProxy.UpdateSettings()
             Return True
         End If
@@ -196,7 +196,7 @@ Public Class LargeStringSaver
             Throw New ApplicationException("Key length can't be more than 14 characters")
         End If
 
-        i = TELTANORSystem.TELTANORNetBase.QSSXDSProxy.AddSettingsUpdate("GENERAL", Nothing, Nothing, Nothing, _clearPrevious)
+        i = TELTANORSystem.TELTANORNetBase.QSSXDSProxy.AddSettingsUpdate(LARGESECTION, _userDefinedSection & "." & _userDefinedKey, Nothing, Nothing, _clearPrevious)
         Call TELTANORSystem.TELTANORNetBase.QSSXDSProxy.UpdateSettings()
         Return True
     End Function
@@ -228,7 +228,7 @@ Public Class LargeStringSaver
         Next
 
 
-        _returnString = sb.ToString
+        If x = 0 Then _returnString = _defaultReturnValue Else _returnString = sb.ToString
 
         _waitingForSettings = False
 
