@@ -368,6 +368,7 @@ Public Class LinkNode
                                                             )
         ' Removed first so that later receive notifications do not parse the records again.
         RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessLinkNodeRetrieval
+        RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
         ' _IsProcessing is raised before _IsFinding is cleared, so RetrieveAll's second wait
         ' loop is already armed when its first loop ends.
@@ -385,6 +386,10 @@ Public Class LinkNode
             End If
 
             RecordsArr = SplitRecords(Records, BUFFER_LENGTH)
+            If RecordsArr Is Nothing Then
+                _IsProcessing = False
+                Exit Sub
+            End If
 
             'Erase the search results and redim preserve them
             ReDim _SearchResults(0)
@@ -420,8 +425,8 @@ Public Class LinkNode
                     ReDim Preserve arrTemp(RecCount - 1)
                     strTemp = Mid(RecordBuffers(i), StartChar, RecordLen)
                     arrTemp(RecCount - 1) = Mid(RecordBuffers(i), StartChar, RecordLen)
-                    StartChar = StartChar + RecordLen
                 End If
+                StartChar = StartChar + RecordLen
             Next j
         Next i
 
@@ -474,6 +479,11 @@ Public Class LinkNode
             .Category_2 = Me.Category_2
             .Category_3 = Me.Category_3
             .Category_RFU = Me.Category_RFU
+            .ModuleOrTaskFlag = Me.ModuleOrTaskFlag
+            .ModuleOrTaskName = Me.ModuleOrTaskName
+            .HotKey = Me.HotKey
+            .Enabled = Me.Enabled
+            .Writable = Me.Writable
             .SecurityFlag = Me.SecurityFlag
             .ToolTipText = Me.ToolTipText
             .TitleBarDescription = Me.TitleBarDescription
