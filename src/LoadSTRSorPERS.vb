@@ -31,6 +31,7 @@ Public Class LoadSTRSorPERS
     Private _LoadSTRSorPERSData As M_TRANS_CTL
     Private _IsChecking As Boolean = False
     Private _IsSubmitting As Boolean = False
+    Private _SubmitOK As Boolean = False
 
 #End Region
 
@@ -111,6 +112,7 @@ Public Class LoadSTRSorPERS
                 ' through _ResultsReturned before ShowDialog returns.
                 _frmPERSorSTRSLoadVerifyFiles = New frmPERSorSTRSLoadVerifyFiles(_CheckLogFilesLogged)
                 _frmPERSorSTRSLoadVerifyFiles.ShowDialog()
+                _frmPERSorSTRSLoadVerifyFiles.Dispose()
 
                 'If the user checked any logged files as NOT LOADED, then remove them from the submittal file list.
                 For loggedfilecount As Integer = 0 To _CheckLogFilesLogged.Length - 1
@@ -147,6 +149,7 @@ Public Class LoadSTRSorPERS
             AddHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
             AddHandler _SCB.NotifyErrorInfo, AddressOf HandleError
 
+            _SubmitOK = False
             _IsSubmitting = True
 
             ' The job time is recorded before the submit command is sent.
@@ -163,7 +166,7 @@ Public Class LoadSTRSorPERS
             'now check if the job completed
             CheckJobComplete()
             'If the job Log fails to update, the user will have chance to manually update while still in the Job.
-            LogJob(GetSocket)
+            If _SubmitOK Then LogJob(GetSocket)
         End If
     End Sub
 
@@ -327,6 +330,7 @@ Public Class LoadSTRSorPERS
         Else
             ' For a successful submit, strInfo is what is shown as the job number.
             MsgBox("Job Number:" & strInfo)
+            _SubmitOK = True
             __LastJobNumber = Trim(strInfo)
             __LastStreamFile = _CheckPayrollFileParms.StreamFile
             '5/2/2007 display the job processing info on the form
@@ -423,10 +427,9 @@ Public Class LoadSTRSorPERS
         Else
             For N As Integer = LBound(A) To UBound(A)
                 Dim POS As Integer = 1
-                ' The division gives a Double that is rounded to the nearest integer, ties to
-                ' even. A length of 270 with L = 100 gives 3 pieces, the last one 70 characters
-                ' long. A length of 250 gives 2, dropping the last 50.
-                J = A(N).Length / L
+                ' The piece count is rounded up. A length of 270 with L = 100 gives 3 pieces, the
+                ' last one 70 characters long. A length of 250 gives 3, the last one 50 long.
+                J = (A(N).Length + L - 1) \ L
                 For T As Integer = 0 To J - 1
                     I = I + 1
                     ReDim Preserve B(I - 1)
