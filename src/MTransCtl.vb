@@ -111,7 +111,7 @@ Public Class MTransCtl
             ' Only O, C or R are sent, compared without case and ignoring surrounding spaces. The
             ' letter is padded to the 2-character field.
             If Trim(UCase(Status)) = "O" OrElse Trim(UCase(Status)) = "C" OrElse Trim(UCase(Status)) = "R" Then
-                item = UCase(Status) & Space(1)
+                item = Trim(UCase(Status)) & Space(1)
             Else
                 item = Space(2)
             End If
@@ -252,6 +252,7 @@ Public Class MTransCtl
         _IsGettingRecords = False
         _IsUpdating = False
         _IsProcessing = False
+        _IsGettingMultipleRecords = False
         _mainForm.DisplayStatus("Server timed out")
 
     End Sub
@@ -284,6 +285,7 @@ Public Class MTransCtl
         _IsUpdating = False
         _IsProcessing = False
         _IsGettingRecords = False
+        _IsGettingMultipleRecords = False
         _mainForm.DisplayStatus("Error " & errnum.ToString & " returned from server: " & errdesc)
     End Sub
 
@@ -363,6 +365,7 @@ Public Class MTransCtl
                 _IsProcessing = False
                 RaiseEvent NotifyRecordUpdated(False, strInfo)
             Case Else
+                _IsUpdating = False
                 TELTANORGlobal.CloseProgress()
                 _IsProcessing = False
                 RaiseEvent NotifyRecordUpdated(False, strInfo)
