@@ -21,7 +21,7 @@ Public Class PERSTrans
     Public Sub New()
 
 
-        ' Created once. GetAllRecords resets it in place rather than replacing it.
+        ' GetAllRecords resets it in place, and creates it again only after a failed load.
         Me._AllRecords_Dataset = New DataSet
 
 
@@ -89,6 +89,8 @@ Public Class PERSTrans
             ' decide which receive handler to detach.
             If _IsGettingAllRecords Then
                 RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessRecords
+            ElseIf Me._IsAdding Then
+                RemoveHandler _SCB.NotifyReceiveComplete, AddressOf AddDone
             ElseIf Me._IsUpdating Then
                 RemoveHandler _SCB.NotifyReceiveComplete, AddressOf UpdateDone
             ElseIf _IsDeleting Then
@@ -113,6 +115,8 @@ Public Class PERSTrans
         Me._IsGettingAllRecords = False
         Me._IsUpdating = False
         Me._IsProcessing = False
+        Me._IsDeleting = False
+        Me._IsAdding = False
 
         _mainForm.DisplayStatus("Server timed out")
 
@@ -126,6 +130,8 @@ Public Class PERSTrans
         Try
             If _IsGettingAllRecords Then
                 RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessRecords
+            ElseIf Me._IsAdding Then
+                RemoveHandler _SCB.NotifyReceiveComplete, AddressOf AddDone
             ElseIf Me._IsUpdating Then
                 RemoveHandler _SCB.NotifyReceiveComplete, AddressOf UpdateDone
             ElseIf _IsDeleting Then
@@ -148,6 +154,8 @@ Public Class PERSTrans
         Me._IsGettingAllRecords = False
         Me._IsUpdating = False
         Me._IsProcessing = False
+        Me._IsDeleting = False
+        Me._IsAdding = False
 
         _mainForm.DisplayStatus("Error " & errnum.ToString & " returned from server: " & errdesc)
 
@@ -443,6 +451,8 @@ Public Class PERSTrans
     Protected Friend Sub ProcessPERSTransRequest(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
 
         RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessPERSTransRequest
+        RemoveHandler _SCB.NotifyErrorInfo, AddressOf HandleError
+        RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
         ' Raised before _IsSearching is cleared, so GetPERSTransRecord keeps waiting in its second
         ' loop until _PERSTransData has been filled.
@@ -499,7 +509,8 @@ Public Class PERSTrans
         _SCB.Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS
         _SCB.ResetRecords()
         ' Reset drops all tables, so the table is rebuilt on each call. The DataSet object itself
-        ' is kept, so the reference handed out by AllRecords does not change.
+        ' is kept unless an earlier load failed, so the reference handed out by AllRecords does not change.
+        If Me._AllRecords_Dataset Is Nothing Then Me._AllRecords_Dataset = New DataSet
         Me._AllRecords_Dataset.Reset()
 
         AddHandler _SCB.NotifyReceiveComplete, AddressOf ProcessRecords
@@ -702,7 +713,7 @@ Public Class PERSTrans
         AddHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
         AddHandler _SCB.NotifyErrorInfo, AddressOf HandleError
 
-        Me._IsUpdating = True
+        Me._IsAdding = True
 
         _mainForm.DisplayStatus("Processing PERSTrans Add")
 
