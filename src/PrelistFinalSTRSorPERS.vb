@@ -205,7 +205,15 @@ Public Class PrelistFinalSTRSorPERS
         _LastJobNumber = ""
         With GetSocket
             .TaskInfo = New QSSSystem.ConstantsAndStructures.QSSDataStructures.ServerTaskInfo("HRE", "HRCART", "GENERAL")
-            .SendCommand(New QSSSystem.ConstantsAndStructures.QSSDataStructures.ServerCommandInfo(GetSocket.TaskInfo, "02", "01", "00", "N", _myFileParms.SubmitInfo))
+            Try
+                .SendCommand(New QSSSystem.ConstantsAndStructures.QSSDataStructures.ServerCommandInfo(GetSocket.TaskInfo, "02", "01", "00", "N", _myFileParms.SubmitInfo))
+            Catch
+                RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessSubmit
+                RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
+                RemoveHandler _SCB.NotifyErrorInfo, AddressOf HandleError
+                _IsSubmitting = False
+                Throw
+            End Try
         End With
 
 
@@ -303,6 +311,7 @@ Public Class PrelistFinalSTRSorPERS
 
 
         Lines = SplitRecords(Recs, RecSize)
+        If Lines Is Nothing Then Lines = New String() {}
 
         If __MPE Then
         End If
@@ -352,7 +361,7 @@ Public Class PrelistFinalSTRSorPERS
             For I = LBound(A) To UBound(A)
                 K = 1
                 ' A 300-character record with L 100 gives 3 pieces.
-                S = CInt(A(I).Length() / L)
+                S = (A(I).Length() + L - 1) \ L
 
                 For J = 0 To S - 1
                     V = V + 1
