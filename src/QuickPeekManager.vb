@@ -86,6 +86,7 @@ Public Class QuickPeekManager
         End With
 
         REM  Async
+        _QuickPeekDetail = Nothing
         _IsProcessing = True
         _SearchSocket.SendCommand(_SearchSocket.TaskInfo, _SearchSocket.CommandInfo)
 
@@ -147,6 +148,7 @@ Public Class QuickPeekManager
         End With
 
         REM  Async
+        _QuickPeekResults = Nothing
         _IsProcessing = True
         _SearchSocket.SendCommand(_SearchSocket.TaskInfo, _SearchSocket.CommandInfo)
 
@@ -161,8 +163,8 @@ Public Class QuickPeekManager
         Catch ex As Exception
 
         End Try
-        ' The caller receives the shared array itself, which the next GetQuickPeeks call resizes
-        ' and refills.
+        ' The caller receives the shared array itself. The next GetQuickPeeks call clears the
+        ' field and builds a new array.
         Return _QuickPeekResults
 
     End Function
@@ -197,6 +199,7 @@ Public Class QuickPeekManager
         Else
             gridView.ShowDialog()
         End If
+        gridView.Dispose()
 
     End Sub
 
@@ -237,6 +240,7 @@ Public Class QuickPeekManager
                                         ' which DisplayQuickPickDetails reports as no records
                                         ' found.
                                         _QuickPeekDetail = New QUICKPEEK_DETAIL()
+                                        _IsProcessing = False
                                         Exit Sub
                                     End If
 
@@ -300,6 +304,7 @@ Public Class QuickPeekManager
                                         ' default QUICK_PEEK. Its ServerSupportFlag is False, so
                                         ' ShouldQPBeDisplayed returns False for it.
                                         ReDim _QuickPeekResults(0)
+                                        _IsProcessing = False
                                         Exit Sub
                                     End If
 
@@ -349,11 +354,12 @@ Public Class QuickPeekManager
     End Sub
 
     ''' <summary>
-    ''' A timeout only ends the wait. The result fields keep whatever values they held before.
+    ''' A timeout only ends the wait. The result fields keep the values set before the request was sent.
     ''' </summary>
     Private Shared Sub HandleTimeOut(ByVal sender As Object)
         Try
             RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetQuickPeeks
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetQuickPeekDetails
         Catch ex As Exception
 
         End Try
