@@ -149,9 +149,13 @@ Public Class RecentlyViewedEmployeesManager
         If _RecentlyViewedEmployees Is Nothing Then Return
         Dim emps As Employee()
         emps = _RecentlyViewedEmployees.ToArray
-        For Each emp As Employee In emps
-            If emp.SSN = newEmp.SSN Then
-                emp = newEmp
+        For i As Integer = 0 To emps.Length - 1
+            If emps(i).SSN = newEmp.SSN Then
+                emps(i) = newEmp
+                _RecentlyViewedEmployees.Clear()
+                For j As Integer = emps.Length - 1 To 0 Step -1
+                    _RecentlyViewedEmployees.Push(emps(j))
+                Next
                 Return
             End If
         Next
@@ -259,13 +263,12 @@ Public Class RecentlyViewedEmployeesManager
         Catch ex As Exception
             Return False
         Finally
+            theFStream.Close()
             Try
                 ' File.Encrypt ties the file to the current Windows account, so another account
                 ' cannot read it.
                 File.Encrypt(encFileName)
             Catch ex As Exception
-            Finally
-                theFStream.Close()
             End Try
         End Try
         Return True
