@@ -107,6 +107,7 @@ Public NotInheritable Class RequiredFieldsHighlighter
             ' Raised only after every form was handled. An exception skips it.
             RaiseEvent PinkChanged(Highlight)
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
