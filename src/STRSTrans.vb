@@ -264,7 +264,7 @@ Partial Public Class STRSTrans
 
     ''' <summary>
     ''' Runs when the server does not answer in time. Only one completion handler is detached,
-    ''' chosen by the first flag set, in the order GettingAll, Updating, Deleting, otherwise search.
+    ''' chosen by the first flag set, in the order GettingAll, Updating, Deleting, Adding, otherwise search.
     ''' </summary>
     Private Sub HandleTimeout(ByVal sender As Object)
         Try
@@ -274,6 +274,8 @@ Partial Public Class STRSTrans
                 RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf UpdateDone
             ElseIf _IsDeleting Then
                 RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf DeleteDone
+            ElseIf _IsAdding Then
+                RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf AddDone
             Else
                 RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessSTRSTransRequest
             End If
@@ -288,6 +290,8 @@ Partial Public Class STRSTrans
         _IsSearching = False
         _IsGettingAllRecords = False
         _IsUpdating = False
+        _IsDeleting = False
+        _IsAdding = False
         _IsProcessing = False
         EntryPoint._mainForm.DisplayStatus("Server timed out")
     End Sub
@@ -302,6 +306,8 @@ Partial Public Class STRSTrans
                 RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf UpdateDone
             ElseIf _IsDeleting Then
                 RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf DeleteDone
+            ElseIf _IsAdding Then
+                RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf AddDone
             Else
                 RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessSTRSTransRequest
             End If
@@ -315,6 +321,8 @@ Partial Public Class STRSTrans
         _IsSearching = False
         _IsGettingAllRecords = False
         _IsUpdating = False
+        _IsDeleting = False
+        _IsAdding = False
         _IsProcessing = False
         EntryPoint._mainForm.DisplayStatus("Error " & errnum.ToString & " returned from server: " & errdesc)
     End Sub
@@ -329,7 +337,7 @@ Partial Public Class STRSTrans
         AddHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf AddDone
         AddHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
         AddHandler EntryPoint._SCB.NotifyErrorInfo, AddressOf HandleError
-        _IsUpdating = True
+        _IsAdding = True
         EntryPoint._mainForm.DisplayStatus("Processing STRSTrans Add")
         ' The record text is padded with spaces or cut to exactly RecordSize characters. For a
         ' size of 100 and 90 characters of data, 10 spaces are appended.
@@ -576,6 +584,8 @@ Partial Public Class STRSTrans
         Dim ShowProgress As Boolean
 
         RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessSTRSTransRequest
+        RemoveHandler EntryPoint._SCB.NotifyErrorInfo, AddressOf HandleError
+        RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
         _IsProcessing = True
         _IsSearching = False
 
