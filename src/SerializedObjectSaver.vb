@@ -421,6 +421,12 @@ Public Class SerializedObjectSaver
 
         segment = ""
 
+        RemoveHandler EntryPoint._SCB.NotifyProcessCommand, AddressOf ProcessCommand
+        AddHandler EntryPoint._SCB.NotifyProcessCommand, AddressOf ProcessCommand
+
+        RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
+        AddHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
+
         With _mySocketProxy
             serverCommand = New ServerCommandInfo(_mySocketProxy.TaskInfo, "08", "02", "03", "Y", segment)
             serverCommand.RecordSize = GetFixedLengthString(segment.Length.ToString, 4, "0", False)
