@@ -223,7 +223,7 @@ Friend NotInheritable Class UserSecurityManager
          _theBuffer = TELTANORClass.ProcessRequestForUSERSEC("PDMODE", 1, 70).PadRight(50, " "c)
          _isPlanMode = False
          _ValidTypes = Nothing
-         _OverideAmount = Nothing
+         _OverideAmount = ""
          FromString(_theBuffer)
       End Sub
 
@@ -1389,7 +1389,7 @@ Friend NotInheritable Class UserSecurityManager
          If String.IsNullOrEmpty(theString) Then Return
          Try
             PhoneTypeCode = theString.Substring(0, 1)
-            PhoneTypeDescription = theString.Substring(2, 9)
+            PhoneTypeDescription = theString.Substring(2)
          Catch ex As Exception
          End Try
       End Sub
@@ -1477,7 +1477,7 @@ Friend NotInheritable Class UserSecurityManager
          If String.IsNullOrEmpty(theString) Then Return
          Try
             PhoneTypeCode = theString.Substring(0, 1)
-            PhoneTypeDescription = theString.Substring(2, 9)
+            PhoneTypeDescription = theString.Substring(2)
          Catch ex As Exception
          End Try
       End Sub
@@ -1774,10 +1774,10 @@ Friend NotInheritable Class UserSecurityManager
          Dim theData() As String = SplitStringIntoFixedSizeStringArray(theString, 3)
          If theData Is Nothing Then Exit Sub
          If theData.Length = 0 Then Exit Sub
-         ' The loop starts at 1, so slot 0 of DataFormIDs always holds "MA ".
-         For I As Integer = 1 To theData.Length - 1
-            ReDim Preserve _DataFormIDs(I)
-            _DataFormIDs(I) = theData(I)
+         ' Entries are stored from slot 1, so slot 0 of DataFormIDs always holds "MA ".
+         For I As Integer = 0 To theData.Length - 1
+            ReDim Preserve _DataFormIDs(I + 1)
+            _DataFormIDs(I + 1) = theData(I)
          Next
       End Sub
       Public Sub Initialize()
