@@ -931,7 +931,7 @@ Partial Public Class W4Manager
             Return True
         End If
 
-        Dim codeList As String = Join(validCodes, ", ")
+        Dim codeList As String = Join(validCodes, ", ") & ", "
         codeList = codeList.Substring(0, codeList.Length - 2)
         opErrStr = "The valid DPOP codes are " & codeList
         Return False
@@ -2202,7 +2202,6 @@ Cleanup:
                     theFY = CStr(CInt(theFY) - 1).Substring(2)
                     defPayBalRequest = New DEF_PAY_BAL_REQUEST_BUFFER(theDI0SSN, theFY, theDefPayBalFlag)
                     theW4Rec.DefPayBal = GetDefPayBalance(SearchSocket, defPayBalRequest, Nothing)
-                    theW4Rec.DefPayBal = "0.00"
                 End If
             End If
             ' Both values are sized to 2 characters here. SMF_REQUEST_BUFFER fixes them to 2
@@ -2410,7 +2409,7 @@ Cleanup:
 #End Region
 
     ''' <summary>
-    ''' Ends whichever query is waiting on _IsSearching. That query's result stays at the value
+    ''' Ends whichever query or save is waiting on _IsSearching or _IsProcessing. That query's result stays at the value
     ''' it was reset to before sending, so the caller sees no record. Only the timeout handler
     ''' is removed here; each Get function removes its receive handler after its wait loop.
     ''' </summary>
@@ -2422,6 +2421,7 @@ Cleanup:
         End Try
         _GetW4RecordErrInfo = "Server timed out"
         _IsSearching = False
+        _IsProcessing = False
     End Sub
 
 End Class
