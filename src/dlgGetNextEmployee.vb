@@ -19,7 +19,7 @@ Public Class dlgGetNextEmployee
                 ' Finally re-enables it, including on the early Exit Sub paths.
                 .OK_Button.Enabled = False
                 If Not .ValidateData Then Exit Sub
-                .CurrEmployee = GetEmployeeFromID(.txtID.Text)
+                .CurrEmployee = GetEmployeeFromID(Trim(.txtID.Text))
                 If .CurrEmployee Is Nothing Then
                     .ShowError(sender, e, "No employee with that ID was found")
                     Exit Sub
@@ -28,6 +28,7 @@ Public Class dlgGetNextEmployee
                 .DialogResult = Windows.Forms.DialogResult.OK
                 .Close()
             Catch ex As Exception
+                .ShowError(sender, e, "The search could not be completed: " & ex.Message)
             Finally
                 .OK_Button.Enabled = True
             End Try
@@ -151,8 +152,8 @@ Public Class dlgGetNextEmployee
     End Property
 
     ''' <summary>
-    ''' Returns Nothing when nothing matches or any step throws. A missing district selection, for
-    ''' example, is caught here and ends as Nothing.
+    ''' Returns Nothing when nothing matches. If any step throws, for example on a missing district
+    ''' selection, the error is passed on to the caller after the progress display is closed.
     ''' </summary>
     Private Shared Function GetEmployeeFromID(ByVal id As String) As Employee
         ' The flag is Shared, so every instance of this dialog waits here while another search
@@ -163,6 +164,7 @@ Public Class dlgGetNextEmployee
         IsSearching = True
         Dim searchSpec As New Employee.EMPLOYEE_SEARCH_SPEC
         Dim retEmployee As Employee = Nothing
+        Dim searchError As Exception = Nothing
         Try
             searchSpec.District = _mainForm.cboDistricts.SelectedItem.ToString
             searchSpec.FiscalYear = UserYear
@@ -184,6 +186,7 @@ Public Class dlgGetNextEmployee
                 retEmployee = Employee.FromStructure(empData(0))
             End If
         Catch ex As Exception
+            searchError = ex
         Finally
             ' Reset in Finally so that a failed search cannot leave later searches waiting
             ' forever.
@@ -195,6 +198,7 @@ Public Class dlgGetNextEmployee
             CloseProgress()
         Catch ex As Exception
         End Try
+        If searchError IsNot Nothing Then Throw searchError
         Return retEmployee
     End Function
 
