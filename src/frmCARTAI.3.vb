@@ -284,8 +284,11 @@ Partial Public Class frmCARTAI
             Loop
 
         Catch ex As Exception
+            RemoveHandler _RetMaster.NotifyGetRecordsDone, AddressOf RetMasterDataRcvd
             _IsSearching = False
             _IsProcessing = False
+            ReDim _RetMasters(-1)
+            DisplayStatus(ex.Message)
         Finally
             CloseProgress()
         End Try
@@ -308,10 +311,13 @@ Partial Public Class frmCARTAI
 
 
         Try
-            ' If this read throws, the records from the previous employee stay in _RetMasterRecs
-            ' and are converted again.
+            ' If this read throws, no master records are kept and the wait loop is released.
             _RetMasterRecs = _RetMaster.Requested_RetMaster
         Catch e As Exception
+            ReDim _RetMasters(-1)
+            DisplayStatus(e.Message)
+            _IsProcessing = False
+            Exit Sub
         End Try
 
         ' A zero count gives an empty array, so LoadEmpFields then finds no retirement name.
