@@ -414,7 +414,7 @@ qtbCovCode1.TextChanged, qtbApptID1.TextChanged, qmbRate1.TextChanged
 
     Public Sub test(done As Boolean)
         If done Then Exit Sub
-        test(done)
+        test(True)
 
     End Sub
 
