@@ -32,7 +32,7 @@ Public Partial Class frmCARTPI
     Private _MyMode As DATA_FORM_MODE
     Private _IsSaved As Boolean
     Private _IsDirty As Boolean
-    Private _RetMasters() As D_RET_MASTER
+    Private _RetMasters() As D_RET_MASTER = New D_RET_MASTER() {}
     Private _RetMasterRecs As Collection
     Private _IsSearching As Boolean
     Private _IsProcessing As Boolean
@@ -336,6 +336,7 @@ Public Partial Class frmCARTPI
         Try
             _RetMasterRecs = _RetMaster.Requested_RetMaster()
         Catch
+            _RetMasterRecs = New Collection
         End Try
         Dim i As Integer = 0
         ReDim _RetMasters(_RetMasterRecs.Count - 1)
@@ -566,7 +567,7 @@ Public Partial Class frmCARTPI
         entString = qtbId.Text.Trim
 
         'test for 10 numeric characters.
-        If Not (IsNumeric(qtbId.Text) AndAlso qtbId.Text.Length = 10) Then
+        If Not (System.Text.RegularExpressions.Regex.IsMatch(qtbId.Text, "\A[0-9]{10}\z")) Then
 
             DisplayStatus("You must enter all 10 digits of the PERS ID")
             Return False
@@ -1298,6 +1299,7 @@ EndEmployee:
         DPXR.Delete = True
         If UpdateDPERSIDXREF(EntryPoint._MySocketProxy, CurrentEmployee.SSN, DPXR) Then
             ClearField()
+            Search()
             DisplayStatus("Record deleted")
         Else
             DisplayStatus("Deletion failed - " & GlobalServerCalls._UpdateDPERSIDXREFResultErrorMsg)
