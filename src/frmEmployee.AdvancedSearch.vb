@@ -290,12 +290,13 @@ Partial Public Class frmEmployeeAdvancedSearch
         'to "Everything" rather than throw the user out of the program via a unhandled exception
         Try
             ' With combo index 3 this reads _SavedSearchesValuesArray(2). An index of -1 (no
-            ' selection) or one past the end of the array throws, and the exception is swallowed
-            ' below.
+            ' selection) or one past the end of the array throws, and the form falls back to a
+            ' full search below.
             _SearchSpec = _SavedSearchesValuesArray(selIdx - 1)
             Me.DisplayData(_SearchSpec, True)
         Catch ex As Exception
-
+            Me.ClearForm()
+            DisplayMessage("The saved search could not be loaded; showing all employees.")
         Finally
             ' Finally re-enables the form on every path through the Try. The selIdx = 0 branch
             ' above is outside the Try, so it re-enables the form itself.
