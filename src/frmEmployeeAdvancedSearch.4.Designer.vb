@@ -519,7 +519,7 @@ Partial Class frmEmployeeAdvancedSearch
         Me.txtCityStatus.MoneyPrecision = 2
         Me.txtCityStatus.Name = "txtCityStatus"
         Me.txtCityStatus.Size = New System.Drawing.Size(16, 21)
-        Me.txtCityStatus.TabIndex = 103
+        Me.txtCityStatus.TabIndex = 12
         '
         'TeltanorLabel70
         '
