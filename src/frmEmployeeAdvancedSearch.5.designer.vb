@@ -144,7 +144,7 @@ Partial Public Class frmEmployeeAdvancedSearch
         Me.cmbPayCode.GrowToFit = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORControlGrowToFitSpecs.NoGrow
         Me.cmbPayCode.HasAssociateLabel = False
         Me.cmbPayCode.IsMasterFile = False
-        Me.cmbPayCode.Location = New System.Drawing.Point(248, JOBCODE_BUFFER_LENGTH)
+        Me.cmbPayCode.Location = New System.Drawing.Point(248, 46)
         Me.cmbPayCode.Name = "cmbPayCode"
         Me.cmbPayCode.Size = New System.Drawing.Size(317, 23)
         Me.cmbPayCode.TabIndex = 1
