@@ -123,7 +123,8 @@ Partial Public Class frmEmployeeAdvancedSearch
 
     ''' <summary>
     ''' Deletes the saved search chosen in the combo, not the data argument. Combo item 0 is not a
-    ''' saved search, so item N maps to array slot N-1. For example, item 3 clears slot 2.
+    ''' saved search, so item N maps to array slot N-1. For example, item 3 removes slot 2, and the
+    ''' later slots move up one so they keep matching the combo positions.
     ''' </summary>
     Public Sub DeleteData(ByVal data As Object) Implements TELTANORSystem.TELTANORNetBase.IDataForm.DeleteData
 
@@ -133,8 +134,12 @@ Partial Public Class frmEmployeeAdvancedSearch
         ' When item 0 or no item is selected (index 0 or -1), nothing is deleted.
         If (index > 0) Then
             tscmbSavedSearches.Items.RemoveAt(index)
-            _SavedSearchesNamesArray(index - 1) = Nothing
-            _SavedSearchesValuesArray(index - 1) = Nothing
+            For i As Integer = index - 1 To _SavedSearchesNamesArray.Length - 2
+                _SavedSearchesNamesArray(i) = _SavedSearchesNamesArray(i + 1)
+                _SavedSearchesValuesArray(i) = _SavedSearchesValuesArray(i + 1)
+            Next
+            _SavedSearchesNamesArray(_SavedSearchesNamesArray.Length - 1) = Nothing
+            _SavedSearchesValuesArray(_SavedSearchesValuesArray.Length - 1) = Nothing
             ' Selection goes back to item 0 so no stale index points at the removed entry.
             tscmbSavedSearches.SelectedIndex = 0
             ' Marks the saved searches as changed so they can be written back.
