@@ -84,10 +84,10 @@ Partial Public Class frmEmployeeAdvancedSearch
         ' 2007 is not a leap year, so the Date constructor rejects day counts a month cannot have,
         ' e.g. 4/31 throws and returns False.
         YYYY = 2007
-        ' February never reaches the constructor; only day values below 29 pass for it.
+        ' February never reaches the constructor; only day values below 30 pass for it.
         If MM = 2 Then
-            ' allow all FEB DD where DD < 29 
-            Return DD < 29
+            ' allow all FEB DD where DD < 30 
+            Return DD < 30
         Else
             Try
                 Dim MaskDate As New Date(YYYY, MM, DD)
@@ -148,7 +148,7 @@ Partial Public Class frmEmployeeAdvancedSearch
             If tscmbSavedSearches.Items.Count = 11 Then
                 _SavedSearchesNamesArray(0) = S
                 _SavedSearchesValuesArray(0) = _SearchSpec
-                tscmbSavedSearches.Items(0) = S
+                tscmbSavedSearches.Items(1) = S
             Else
                 ' Count - 1 is the array slot that the item about to be added will map to.
                 _SavedSearchesNamesArray(tscmbSavedSearches.Items.Count - 1) = S
@@ -166,9 +166,9 @@ Partial Public Class frmEmployeeAdvancedSearch
 
 
     Public Sub ShowForm(ByVal caller As Object) Implements TELTANORSystem.TELTANORNetBase.IDataForm.ShowForm
-        ' Only a caller whose type is exactly Form becomes the owner; a derived form type gets an
-        ' ownerless dialog.
-        If caller.GetType Is GetType(Form) Then
+        ' Any caller that is a Form, including a derived form type, becomes the owner; other
+        ' callers get an ownerless dialog.
+        If TypeOf caller Is Form Then
             Me.ShowDialog(CType(caller, IWin32Window))
         Else
             Me.ShowDialog()
