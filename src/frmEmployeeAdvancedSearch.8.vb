@@ -12,9 +12,9 @@ Partial Public Class frmEmployeeAdvancedSearch
     ''' </summary>
     Private Function ValidateData() As Boolean
 
-        If (dtpHireDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpHireDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
-            If dtpHireDateStart.DateOnScreen < dtpHireDateEnd.DateOnScreen Then
-                MsgBox("HireDateStart should be greater than HireDateEnd", MsgBoxStyle.Critical)
+        If (dtpHireDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpHireDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
+            If dtpHireDateStart.DateOnScreen > dtpHireDateEnd.DateOnScreen Then
+                MsgBox("HireDateStart should not be greater than HireDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpHireDateStart.Focus()
                 Catch ex As Exception
@@ -24,9 +24,9 @@ Partial Public Class frmEmployeeAdvancedSearch
         ElseIf (dtpHireDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpHireDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         ElseIf (dtpHireDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpHireDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         End If
-        If (dtpOriginalHireDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpOriginalHireDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
-            If dtpOriginalHireDateStart.DateOnScreen < dtpOriginalHireDateEnd.DateOnScreen Then
-                MsgBox("Original HireDateStart should be greater than Original HireDateEnd", MsgBoxStyle.Critical)
+        If (dtpOriginalHireDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpOriginalHireDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
+            If dtpOriginalHireDateStart.DateOnScreen > dtpOriginalHireDateEnd.DateOnScreen Then
+                MsgBox("Original HireDateStart should not be greater than Original HireDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpOriginalHireDateStart.Focus()
                 Catch ex As Exception
@@ -36,9 +36,9 @@ Partial Public Class frmEmployeeAdvancedSearch
         ElseIf (dtpOriginalHireDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpOriginalHireDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         ElseIf (dtpOriginalHireDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpOriginalHireDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         End If
-        If (dtpRehireDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpRehireDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
-            If dtpRehireDateStart.DateOnScreen < dtpRehireDateEnd.DateOnScreen Then
-                MsgBox("RehireDateStart should be greater than RehireDateEnd", MsgBoxStyle.Critical)
+        If (dtpRehireDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpRehireDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
+            If dtpRehireDateStart.DateOnScreen > dtpRehireDateEnd.DateOnScreen Then
+                MsgBox("RehireDateStart should not be greater than RehireDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpRehireDateStart.Focus()
                 Catch ex As Exception
@@ -48,9 +48,9 @@ Partial Public Class frmEmployeeAdvancedSearch
         ElseIf (dtpRehireDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpRehireDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         ElseIf (dtpRehireDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpRehireDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         End If
-        If (dtpTerminationDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpTerminationDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
-            If dtpTerminationDateStart.DateOnScreen < dtpTerminationDateEnd.DateOnScreen Then
-                MsgBox("TerminationDateStart should be greater than TerminationDateEnd", MsgBoxStyle.Critical)
+        If (dtpTerminationDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpTerminationDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
+            If dtpTerminationDateStart.DateOnScreen > dtpTerminationDateEnd.DateOnScreen Then
+                MsgBox("TerminationDateStart should not be greater than TerminationDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpTerminationDateStart.Focus()
                 Catch ex As Exception
@@ -60,9 +60,9 @@ Partial Public Class frmEmployeeAdvancedSearch
         ElseIf (dtpTerminationDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpTerminationDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         ElseIf (dtpTerminationDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpTerminationDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         End If
-        If (dtpTBExpirationDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpTBExpirationDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
-            If dtpTBExpirationDateStart.DateOnScreen < dtpTBExpirationDateEnd.DateOnScreen Then
-                MsgBox("TBExpirationDateStart should be greater than TBExpirationDateEnd", MsgBoxStyle.Critical)
+        If (dtpTBExpirationDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpTBExpirationDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
+            If dtpTBExpirationDateStart.DateOnScreen > dtpTBExpirationDateEnd.DateOnScreen Then
+                MsgBox("TBExpirationDateStart should not be greater than TBExpirationDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpTBExpirationDateStart.Focus()
                 Catch ex As Exception
@@ -72,9 +72,9 @@ Partial Public Class frmEmployeeAdvancedSearch
         ElseIf (dtpTBExpirationDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpTBExpirationDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         ElseIf (dtpTBExpirationDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpTBExpirationDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         End If
-        If (dtpFingerprintDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpFingerprintDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
-            If dtpFingerprintDateStart.DateOnScreen < dtpFingerprintDateEnd.DateOnScreen Then
-                MsgBox("FingerprintDateStart should be greater than FingerprintDateEnd", MsgBoxStyle.Critical)
+        If (dtpFingerprintDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpFingerprintDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
+            If dtpFingerprintDateStart.DateOnScreen > dtpFingerprintDateEnd.DateOnScreen Then
+                MsgBox("FingerprintDateStart should not be greater than FingerprintDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpFingerprintDateStart.Focus()
                 Catch ex As Exception
@@ -84,9 +84,9 @@ Partial Public Class frmEmployeeAdvancedSearch
         ElseIf (dtpFingerprintDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpFingerprintDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         ElseIf (dtpFingerprintDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpFingerprintDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         End If
-        If (dtpEvaluationDueDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpEvaluationDueDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
-            If dtpEvaluationDueDateStart.DateOnScreen < dtpEvaluationDueDateEnd.DateOnScreen Then
-                MsgBox("EvaluationDueDateStart should be greater than EvaluationDueDateEnd", MsgBoxStyle.Critical)
+        If (dtpEvaluationDueDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpEvaluationDueDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
+            If dtpEvaluationDueDateStart.DateOnScreen > dtpEvaluationDueDateEnd.DateOnScreen Then
+                MsgBox("EvaluationDueDateStart should not be greater than EvaluationDueDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpEvaluationDueDateStart.Focus()
                 Catch ex As Exception
@@ -96,9 +96,9 @@ Partial Public Class frmEmployeeAdvancedSearch
         ElseIf (dtpEvaluationDueDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpEvaluationDueDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         ElseIf (dtpEvaluationDueDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpEvaluationDueDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         End If
-        If (dtpLastCheckDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpLastCheckDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
-            If dtpLastCheckDateStart.DateOnScreen < dtpLastCheckDateEnd.DateOnScreen Then
-                MsgBox("LastCheckDateStart should be greater than LastCheckDateEnd", MsgBoxStyle.Critical)
+        If (dtpLastCheckDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpLastCheckDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
+            If dtpLastCheckDateStart.DateOnScreen > dtpLastCheckDateEnd.DateOnScreen Then
+                MsgBox("LastCheckDateStart should not be greater than LastCheckDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpLastCheckDateStart.Focus()
                 Catch ex As Exception
@@ -108,9 +108,9 @@ Partial Public Class frmEmployeeAdvancedSearch
         ElseIf (dtpLastCheckDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpLastCheckDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         ElseIf (dtpLastCheckDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpLastCheckDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         End If
-        If (dtpSeniorityDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpSeniorityDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
-            If dtpSeniorityDateStart.DateOnScreen < dtpSeniorityDateEnd.DateOnScreen Then
-                MsgBox("SeniorityDateStart should be greater than SeniorityDateEnd", MsgBoxStyle.Critical)
+        If (dtpSeniorityDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpSeniorityDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
+            If dtpSeniorityDateStart.DateOnScreen > dtpSeniorityDateEnd.DateOnScreen Then
+                MsgBox("SeniorityDateStart should not be greater than SeniorityDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpSeniorityDateStart.Focus()
                 Catch ex As Exception
@@ -120,9 +120,9 @@ Partial Public Class frmEmployeeAdvancedSearch
         ElseIf (dtpSeniorityDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpSeniorityDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         ElseIf (dtpSeniorityDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpSeniorityDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         End If
-        If (dtpPSeniorityDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpPSeniorityDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
-            If dtpPSeniorityDateStart.DateOnScreen < dtpPSeniorityDateEnd.DateOnScreen Then
-                MsgBox("PSeniorityDateStart should be greater than PSeniorityDateEnd", MsgBoxStyle.Critical)
+        If (dtpPSeniorityDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpPSeniorityDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
+            If dtpPSeniorityDateStart.DateOnScreen > dtpPSeniorityDateEnd.DateOnScreen Then
+                MsgBox("PSeniorityDateStart should not be greater than PSeniorityDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpPSeniorityDateStart.Focus()
                 Catch ex As Exception
@@ -132,9 +132,9 @@ Partial Public Class frmEmployeeAdvancedSearch
         ElseIf (dtpPSeniorityDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpPSeniorityDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         ElseIf (dtpPSeniorityDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpPSeniorityDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         End If
-        If (dtpMiscDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpMiscDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
-            If dtpMiscDateStart.DateOnScreen < dtpMiscDateEnd.DateOnScreen Then
-                MsgBox("MiscDateStart should be greater than MiscDateEnd", MsgBoxStyle.Critical)
+        If (dtpMiscDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpMiscDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
+            If dtpMiscDateStart.DateOnScreen > dtpMiscDateEnd.DateOnScreen Then
+                MsgBox("MiscDateStart should not be greater than MiscDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpMiscDateStart.Focus()
                 Catch ex As Exception
@@ -144,9 +144,9 @@ Partial Public Class frmEmployeeAdvancedSearch
         ElseIf (dtpMiscDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpMiscDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         ElseIf (dtpMiscDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpMiscDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         End If
-        If (dtpBirthDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpBirthDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
-            If dtpBirthDateStart.DateOnScreen < dtpBirthDateEnd.DateOnScreen Then
-                MsgBox("BirthDateStart should be greater than BirthDateEnd", MsgBoxStyle.Critical)
+        If (dtpBirthDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpBirthDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
+            If dtpBirthDateStart.DateOnScreen > dtpBirthDateEnd.DateOnScreen Then
+                MsgBox("BirthDateStart should not be greater than BirthDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpBirthDateStart.Focus()
                 Catch ex As Exception
@@ -156,9 +156,9 @@ Partial Public Class frmEmployeeAdvancedSearch
         ElseIf (dtpBirthDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpBirthDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         ElseIf (dtpBirthDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpBirthDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         End If
-        If (dtpLongBaseDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpLongBaseDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
-            If dtpLongBaseDateStart.DateOnScreen < dtpLongBaseDateEnd.DateOnScreen Then
-                MsgBox("LongBaseDateStart should be greater than LongBaseDateEnd", MsgBoxStyle.Critical)
+        If (dtpLongBaseDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpLongBaseDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
+            If dtpLongBaseDateStart.DateOnScreen > dtpLongBaseDateEnd.DateOnScreen Then
+                MsgBox("LongBaseDateStart should not be greater than LongBaseDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpLongBaseDateStart.Focus()
                 Catch ex As Exception
@@ -168,9 +168,9 @@ Partial Public Class frmEmployeeAdvancedSearch
         ElseIf (dtpLongBaseDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpLongBaseDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         ElseIf (dtpLongBaseDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpLongBaseDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
         End If
-        If (dtpAnnBaseDateStart.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpAnnBaseDateEnd.DateOnScreen = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
-            If dtpAnnBaseDateStart.DateOnScreen < dtpAnnBaseDateEnd.DateOnScreen Then
-                MsgBox("AnnBaseDateStart should be greater than AnnBaseDateEnd", MsgBoxStyle.Critical)
+        If (dtpAnnBaseDateStart.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE AndAlso dtpAnnBaseDateEnd.DateOnScreen <> TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE) Then
+            If dtpAnnBaseDateStart.DateOnScreen > dtpAnnBaseDateEnd.DateOnScreen Then
+                MsgBox("AnnBaseDateStart should not be greater than AnnBaseDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpAnnBaseDateStart.Focus()
                 Catch ex As Exception
