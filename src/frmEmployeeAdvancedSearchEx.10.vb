@@ -27,7 +27,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         tmpyear = 2007
 
         If MM = 2 Then
-            If DD < 29 Then
+            If DD > 0 AndAlso DD < 29 Then
                 Return True
             Else
                 Return False
@@ -121,11 +121,11 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         Else
 
             ' 11 combo items means item 0 plus ten saved searches, the maximum. In that case array
-            ' slot 0 and combo item 0 are overwritten instead of growing the list.
+            ' slot 0 and combo item 1 are overwritten instead of growing the list.
             If tscmbSavedSearches.Items.Count = 11 Then
                 _SavedSearchesNamesArray(0) = tmpName
                 _SavedSearchesValuesArray(0) = CType(SearchSpec.Clone, Employee.EMPLOYEE_SEARCH_SPEC_EX)
-                tscmbSavedSearches.Items.Item(0) = tmpName
+                tscmbSavedSearches.Items.Item(1) = tmpName
 
             Else
                 ' The arrays must already hold at least ten slots, because this code writes slots
