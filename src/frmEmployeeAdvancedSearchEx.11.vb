@@ -25,12 +25,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     Private Function ValidateData() As Boolean
 
         ' Make Sure date 1 is less than date 2
-        If dtpHireDateStart.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE AndAlso dtpHireDateEnd.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE Then
+        If dtpHireDateStart.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE AndAlso dtpHireDateEnd.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE Then
 
-            If dtpHireDateStart.DateOnScreen < dtpHireDateEnd.DateOnScreen Then
+            If dtpHireDateStart.DateOnScreen > dtpHireDateEnd.DateOnScreen Then
 
 
-                MsgBox("HireDateStart should be greater than HireDateEnd", MsgBoxStyle.Critical)
+                MsgBox("HireDateStart should not be greater than HireDateEnd", MsgBoxStyle.Critical)
 
                 ' Focus is wrapped so any exception it raises is discarded and the method still
                 ' returns False.
@@ -51,12 +51,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End If
 
         ' Make Sure date 1 is less than date 2
-        If dtpOriginalHireDateStart.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE AndAlso dtpOriginalHireDateEnd.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE Then
+        If dtpOriginalHireDateStart.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE AndAlso dtpOriginalHireDateEnd.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE Then
 
-            If dtpOriginalHireDateStart.DateOnScreen < dtpOriginalHireDateEnd.DateOnScreen Then
+            If dtpOriginalHireDateStart.DateOnScreen > dtpOriginalHireDateEnd.DateOnScreen Then
 
 
-                MsgBox("Original HireDateStart should be greater than Original HireDateEnd", MsgBoxStyle.Critical)
+                MsgBox("Original HireDateStart should not be greater than Original HireDateEnd", MsgBoxStyle.Critical)
 
                 Try
                     dtpOriginalHireDateStart.Focus()
@@ -75,12 +75,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End If
 
         ' Make Sure date 1 is less than date 2
-        If dtpRehireDateStart.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE AndAlso dtpRehireDateEnd.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE Then
+        If dtpRehireDateStart.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE AndAlso dtpRehireDateEnd.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE Then
 
-            If dtpRehireDateStart.DateOnScreen < dtpRehireDateEnd.DateOnScreen Then
+            If dtpRehireDateStart.DateOnScreen > dtpRehireDateEnd.DateOnScreen Then
 
 
-                MsgBox("RehireDateStart should be greater than RehireDateEnd", MsgBoxStyle.Critical)
+                MsgBox("RehireDateStart should not be greater than RehireDateEnd", MsgBoxStyle.Critical)
 
                 Try
                     dtpRehireDateStart.Focus()
@@ -99,12 +99,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End If
 
         ' Make Sure date 1 is less than date 2
-        If dtpTerminationDateStart.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE AndAlso dtpTerminationDateEnd.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE Then
+        If dtpTerminationDateStart.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE AndAlso dtpTerminationDateEnd.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE Then
 
-            If dtpTerminationDateStart.DateOnScreen < dtpTerminationDateEnd.DateOnScreen Then
+            If dtpTerminationDateStart.DateOnScreen > dtpTerminationDateEnd.DateOnScreen Then
 
 
-                MsgBox("TerminationDateStart should be greater than TerminationDateEnd", MsgBoxStyle.Critical)
+                MsgBox("TerminationDateStart should not be greater than TerminationDateEnd", MsgBoxStyle.Critical)
 
                 Try
                     dtpTerminationDateStart.Focus()
@@ -123,12 +123,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End If
 
         ' Make Sure date 1 is less than date 2
-        If dtpTBExpirationDateStart.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE AndAlso dtpTBExpirationDateEnd.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE Then
+        If dtpTBExpirationDateStart.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE AndAlso dtpTBExpirationDateEnd.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE Then
 
-            If dtpTBExpirationDateStart.DateOnScreen < dtpTBExpirationDateEnd.DateOnScreen Then
+            If dtpTBExpirationDateStart.DateOnScreen > dtpTBExpirationDateEnd.DateOnScreen Then
 
 
-                MsgBox("TBExpirationDateStart should be greater than TBExpirationDateEnd", MsgBoxStyle.Critical)
+                MsgBox("TBExpirationDateStart should not be greater than TBExpirationDateEnd", MsgBoxStyle.Critical)
 
                 Try
                     dtpTBExpirationDateStart.Focus()
@@ -147,12 +147,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End If
 
         ' Make Sure date 1 is less than date 2
-        If dtpFingerprintDateStart.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE AndAlso dtpFingerprintDateEnd.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE Then
+        If dtpFingerprintDateStart.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE AndAlso dtpFingerprintDateEnd.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE Then
 
-            If dtpFingerprintDateStart.DateOnScreen < dtpFingerprintDateEnd.DateOnScreen Then
+            If dtpFingerprintDateStart.DateOnScreen > dtpFingerprintDateEnd.DateOnScreen Then
 
 
-                MsgBox("FingerprintDateStart should be greater than FingerprintDateEnd", MsgBoxStyle.Critical)
+                MsgBox("FingerprintDateStart should not be greater than FingerprintDateEnd", MsgBoxStyle.Critical)
 
                 Try
                     dtpFingerprintDateStart.Focus()
@@ -171,12 +171,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End If
 
         ' Make Sure date 1 is less than date 2
-        If dtpEvaluationDueDateStart.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE AndAlso dtpEvaluationDueDateEnd.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE Then
+        If dtpEvaluationDueDateStart.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE AndAlso dtpEvaluationDueDateEnd.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE Then
 
-            If dtpEvaluationDueDateStart.DateOnScreen < dtpEvaluationDueDateEnd.DateOnScreen Then
+            If dtpEvaluationDueDateStart.DateOnScreen > dtpEvaluationDueDateEnd.DateOnScreen Then
 
 
-                MsgBox("EvaluationDueDateStart should be greater than EvaluationDueDateEnd", MsgBoxStyle.Critical)
+                MsgBox("EvaluationDueDateStart should not be greater than EvaluationDueDateEnd", MsgBoxStyle.Critical)
 
                 Try
                     dtpEvaluationDueDateStart.Focus()
@@ -195,12 +195,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End If
 
         ' Make Sure date 1 is less than date 2
-        If dtpLastCheckDateStart.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE AndAlso dtpLastCheckDateEnd.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE Then
+        If dtpLastCheckDateStart.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE AndAlso dtpLastCheckDateEnd.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE Then
 
-            If dtpLastCheckDateStart.DateOnScreen < dtpLastCheckDateEnd.DateOnScreen Then
+            If dtpLastCheckDateStart.DateOnScreen > dtpLastCheckDateEnd.DateOnScreen Then
 
 
-                MsgBox("LastCheckDateStart should be greater than LastCheckDateEnd", MsgBoxStyle.Critical)
+                MsgBox("LastCheckDateStart should not be greater than LastCheckDateEnd", MsgBoxStyle.Critical)
 
                 Try
                     dtpLastCheckDateStart.Focus()
@@ -219,12 +219,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End If
 
         ' Make Sure date 1 is less than date 2
-        If dtpSeniorityDateStart.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE AndAlso dtpSeniorityDateEnd.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE Then
+        If dtpSeniorityDateStart.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE AndAlso dtpSeniorityDateEnd.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE Then
 
-            If dtpSeniorityDateStart.DateOnScreen < dtpSeniorityDateEnd.DateOnScreen Then
+            If dtpSeniorityDateStart.DateOnScreen > dtpSeniorityDateEnd.DateOnScreen Then
 
 
-                MsgBox("SeniorityDateStart should be greater than SeniorityDateEnd", MsgBoxStyle.Critical)
+                MsgBox("SeniorityDateStart should not be greater than SeniorityDateEnd", MsgBoxStyle.Critical)
 
                 Try
                     dtpSeniorityDateStart.Focus()
@@ -243,12 +243,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End If
 
         ' Make Sure date 1 is less than date 2
-        If dtpPSeniorityDateStart.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE AndAlso dtpPSeniorityDateEnd.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE Then
+        If dtpPSeniorityDateStart.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE AndAlso dtpPSeniorityDateEnd.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE Then
 
-            If dtpPSeniorityDateStart.DateOnScreen < dtpPSeniorityDateEnd.DateOnScreen Then
+            If dtpPSeniorityDateStart.DateOnScreen > dtpPSeniorityDateEnd.DateOnScreen Then
 
 
-                MsgBox("PSeniorityDateStart should be greater than PSeniorityDateEnd", MsgBoxStyle.Critical)
+                MsgBox("PSeniorityDateStart should not be greater than PSeniorityDateEnd", MsgBoxStyle.Critical)
 
                 Try
                     dtpPSeniorityDateStart.Focus()
@@ -267,12 +267,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End If
 
         ' Make Sure date 1 is less than date 2
-        If dtpMiscDateStart.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE AndAlso dtpMiscDateEnd.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE Then
+        If dtpMiscDateStart.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE AndAlso dtpMiscDateEnd.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE Then
 
-            If dtpMiscDateStart.DateOnScreen < dtpMiscDateEnd.DateOnScreen Then
+            If dtpMiscDateStart.DateOnScreen > dtpMiscDateEnd.DateOnScreen Then
 
 
-                MsgBox("MiscDateStart should be greater than MiscDateEnd", MsgBoxStyle.Critical)
+                MsgBox("MiscDateStart should not be greater than MiscDateEnd", MsgBoxStyle.Critical)
 
                 Try
                     dtpMiscDateStart.Focus()
@@ -291,12 +291,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End If
 
         ' Make Sure date 1 is less than date 2
-        If dtpBirthDateStart.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE AndAlso dtpBirthDateEnd.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE Then
+        If dtpBirthDateStart.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE AndAlso dtpBirthDateEnd.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE Then
 
-            If dtpBirthDateStart.DateOnScreen < dtpBirthDateEnd.DateOnScreen Then
+            If dtpBirthDateStart.DateOnScreen > dtpBirthDateEnd.DateOnScreen Then
 
 
-                MsgBox("BirthDateStart should be greater than BirthDateEnd", MsgBoxStyle.Critical)
+                MsgBox("BirthDateStart should not be greater than BirthDateEnd", MsgBoxStyle.Critical)
 
                 Try
                     dtpBirthDateStart.Focus()
@@ -315,12 +315,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End If
 
         ' Make Sure date 1 is less than date 2
-        If dtpLongBaseDateStart.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE AndAlso dtpLongBaseDateEnd.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE Then
+        If dtpLongBaseDateStart.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE AndAlso dtpLongBaseDateEnd.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE Then
 
-            If dtpLongBaseDateStart.DateOnScreen < dtpLongBaseDateEnd.DateOnScreen Then
+            If dtpLongBaseDateStart.DateOnScreen > dtpLongBaseDateEnd.DateOnScreen Then
 
 
-                MsgBox("LongBaseDateStart should be greater than LongBaseDateEnd", MsgBoxStyle.Critical)
+                MsgBox("LongBaseDateStart should not be greater than LongBaseDateEnd", MsgBoxStyle.Critical)
 
                 Try
                     dtpLongBaseDateStart.Focus()
@@ -339,12 +339,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End If
 
         ' Make Sure date 1 is less than date 2
-        If dtpAnnBaseDateStart.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE AndAlso dtpAnnBaseDateEnd.DateOnScreen = TELTANORDateTimePicker.ZERO_DATE Then
+        If dtpAnnBaseDateStart.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE AndAlso dtpAnnBaseDateEnd.DateOnScreen <> TELTANORDateTimePicker.ZERO_DATE Then
 
-            If dtpAnnBaseDateStart.DateOnScreen < dtpAnnBaseDateEnd.DateOnScreen Then
+            If dtpAnnBaseDateStart.DateOnScreen > dtpAnnBaseDateEnd.DateOnScreen Then
 
 
-                MsgBox("AnnBaseDateStart should be greater than AnnBaseDateEnd", MsgBoxStyle.Critical)
+                MsgBox("AnnBaseDateStart should not be greater than AnnBaseDateEnd", MsgBoxStyle.Critical)
 
                 Try
                     dtpAnnBaseDateStart.Focus()
