@@ -161,7 +161,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
                                                                cmbControlGrpOP, ucControlGroup, cmbRepCodeOP, ucRepCode, _
                                                                cmbBargainingUnitOP, ucBargainingUnit, cmbLeaveGrpOP, ucLeaveGrp, _
                                                                cmbTerminationReasonOP, ucTerminationReason, cmbWorkCalendarOP, ucWorkCalendar, _
-                                                               cmbSalaryScheduleOP, cmbSalaryScheduleOP, ucPayName, qdtDatePaid}
+                                                               cmbPayScheduleOP, ucPaySchedule, ucPayName, qdtDatePaid}
 
 
     End Sub
