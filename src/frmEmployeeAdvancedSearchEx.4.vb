@@ -80,6 +80,8 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         _IsProcessing = True
         _IsSearching = False
 
+        Jobcodecdt.Clear()
+
         With _SCB
             strRecords = .Records
             If strRecords Is Nothing Then
@@ -97,7 +99,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
             strData = SplitRecords(strRecords, JOBCODE_BUFFER_LENGTH)
         End With
 
-        ' Every early exit below happens before Clear, so an empty reply leaves the earlier rows
+        ' The table is cleared before any early exit, so an empty reply leaves no earlier rows
         ' in the table.
         If strData Is Nothing _
      Then
