@@ -117,7 +117,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
         Dim idCol2 As DataColumn
         With Racecdt
-            If .Rows.Count <= 0 Then
+            If .Columns.Count <= 0 Then
                 idCol2 = New DataColumn("Value", GetType(System.String))
                 Racecdt.Columns.Add(idCol2)
                 idCol2 = New DataColumn("D", GetType(System.String))
@@ -131,9 +131,10 @@ Partial Public Class frmEmployeeAdvancedSearchEx
                 Racecdt.AcceptChanges()
             End If
 
-            ' Race rows come from _RACE at run time, not from a fixed list, and are added on every
+            ' Race rows come from _RACE at run time, not from a fixed list, and are rebuilt on every
             ' call.
             Dim theArray() As String = _RACE.ValidRaceCodes()
+            Racecdt.Rows.Clear()
             Dim idx As Integer
             Dim theCode As String
             Dim theName As String
@@ -579,6 +580,8 @@ Partial Public Class frmEmployeeAdvancedSearchEx
             Dim isSameDist As Boolean = (SelectedDist = SearchSpec.District)
             DisplayDataEx(SearchSpec, isSameDist)
         Catch ex As Exception
+            ClearForm()
+            DisplayMessage("The saved search could not be loaded.")
         Finally
             ' Finally re-enables the form whether or not the load succeeded.
             Me.Enabled = True
