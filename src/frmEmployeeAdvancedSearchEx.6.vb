@@ -43,6 +43,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
             .Workloccdt = dv.ToTable()
             .ucWorkLocation.CurrSortMode = .SortMode
             If .ucWorkLocation.CurrDataTable Is Nothing OrElse districtChanged Then
+                If districtChanged Then .ucWorkLocation.ClearField()
                 .ucWorkLocation.CurrDataTable = .Workloccdt.Copy
             End If
 
@@ -248,7 +249,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
     ''' <summary>
     ''' Loads job codes and pay codes for one district, using the shared cache when possible, then
-    ''' the fiscal-year lists. Any exception stops the remaining loads and is swallowed.
+    ''' the fiscal-year lists. Any exception stops the remaining loads and is shown to the user.
     ''' </summary>
     Private Sub GetNonXDSMasterfileData(ByVal dist As String)
         With Me
@@ -286,7 +287,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
                 ' Fiscal-year lists are reloaded for every district that is loaded here.
                 .LoadFYDependentMasterfiles(dist, .CurrFY)
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
         End With
     End Sub
@@ -375,7 +376,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
                     StatDedProfileDictionary.Add(key, sdptbl.Copy())
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
         End With
     End Sub
