@@ -523,9 +523,14 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         If i > 0 Then
             tscmbSavedSearches.Items.RemoveAt(i)
             ' Only the in-memory arrays change here; the settings are rewritten when the form
-            ' closes, through DumpArrayData.
-            Me._SavedSearchesNamesArray(i - 1) = Nothing
-            Me._SavedSearchesValuesArray(i - 1) = Nothing
+            ' closes, through DumpArrayData. The later slots move up one so they keep matching
+            ' the combo positions.
+            For k As Integer = i - 1 To Me._SavedSearchesNamesArray.Length - 2
+                Me._SavedSearchesNamesArray(k) = Me._SavedSearchesNamesArray(k + 1)
+                Me._SavedSearchesValuesArray(k) = Me._SavedSearchesValuesArray(k + 1)
+            Next
+            Me._SavedSearchesNamesArray(Me._SavedSearchesNamesArray.Length - 1) = Nothing
+            Me._SavedSearchesValuesArray(Me._SavedSearchesValuesArray.Length - 1) = Nothing
             Me.tscmbSavedSearches.SelectedIndex = 0
             Me._HasStuffChanged = True
 
