@@ -266,10 +266,16 @@ Public Class frmEmployeeControlList_RCA620
             End If
         End While
 
-        ' Ends only when ProcessReport or HandleTimeout clears _IsProcessing; replies without a
-        ' final status leave it set.
+        ' Ends when ProcessReport or HandleTimeout clears _IsProcessing, or after 2 minutes
+        ' without a final status.
+        dtmStartTime = Now()
         While _IsProcessing = True
             Application.DoEvents()
+            dtsElapsed = Now - dtmStartTime
+            If dtsElapsed.TotalSeconds >= 120 Then
+                HandleTimeout(Nothing)
+                DisplayMsg("Request timed out after 2 minutes.  Request cancelled.")
+            End If
         End While
 
         ' Only messages starting with "Error" or "Job launched: " raise a message box; any other
@@ -521,7 +527,7 @@ Public Class frmEmployeeControlList_RCA620
                                 ' Grows the shared buffer so lines from earlier "02" blocks of the
                                 ' same job stay in front; intJobScriptEntries is where this block
                                 ' starts.
-                                ReDim Preserve holdJobScript(CInt(dblX) + intJobScriptEntries)
+                                ReDim Preserve holdJobScript(CInt(dblX) + intJobScriptEntries - 1)
                                 'loop through & reformat
                                 For dblLoop = 1 To dblX
                                     strJobScriptLine = getJobScriptLine(Mid(strInfo, 1 + ((CInt(dblLoop) - 1) * intBytesPerLine), intBytesPerLine))
@@ -603,8 +609,8 @@ Public Class frmEmployeeControlList_RCA620
 
         'Record Contents
         DataArray(0) = CoreRoutines.GetFixedLengthString(Strings.Trim(RCA620.qtxtReportName.Text), 30, " "c, True)
-        DataArray(1) = RCA620.qcboSortBy.Text.Substring(0, 1)
-        DataArray(2) = RCA620.qcbCommentsOption.Text.Substring(0, 1)
+        DataArray(1) = Strings.Left(RCA620.qcboSortBy.Text, 1)
+        DataArray(2) = Strings.Left(RCA620.qcbCommentsOption.Text, 1)
         DataArray(3) = RCA620.qcbDistricts.Text
         retSet = RCA620.GetRetSysValues
         ' Copies exactly five values into positions 4-8; GetRetSysValues must return at least five
