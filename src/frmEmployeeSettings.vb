@@ -331,7 +331,7 @@ Friend Class frmEmployeeSettings
         For Cnt As Integer = 0 To UBound(DuplicateArray) - 1
             If DuplicateArray(Cnt, 1) Is Nothing Then Continue For
 
-            If (CStr(DuplicateArray(Cnt, 1)).Contains(entry)) Then
+            If (CStr(DuplicateArray(Cnt, 1)).Contains(entry & ", ")) Then
                 Return True
             End If
         Next
@@ -523,7 +523,7 @@ Friend Class frmEmployeeSettings
 
         If _EmpColorMode = ColorMode.WindowsColors Then
             With _CDL
-                .Color = btn.BackColor
+                .Color = If(btn.Name.Contains("btnEmpFC"), btn.ForeColor, btn.BackColor)
 
                 If .ShowDialog() = DialogResult.OK Then
                     If btn.Name.Contains("btnEmpFC") Then
