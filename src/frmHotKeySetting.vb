@@ -40,8 +40,8 @@ Public Class frmHotKeySetting
 
         With Me
             .chkCtrl.Checked = theHotkey.IsControl
-            .chkShift.Checked = theHotkey.IsShift
             .chkAlt.Checked = theHotkey.IsAlt
+            .chkShift.Checked = theHotkey.IsShift
 
             Try
                 ' IndexOf returns -1 for a key that is not in ValidKeys, which leaves nothing
