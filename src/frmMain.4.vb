@@ -634,6 +634,7 @@ Partial Public Class frmMain
         With frm
             .ShowDialog(Me)
         End With
+        frm.Dispose()
 
         UpdateRecentlyViewedEmployeesManager()
     End Sub
