@@ -242,7 +242,7 @@ Partial Public Class frmMain
             End Try
 
             Try
-                If .tabSearch.TabIndex = 0 Then
+                If .tabSearch.SelectedIndex = 0 Then
                     .txtSSN.Focus()
                 End If
             Catch
