@@ -256,7 +256,7 @@ Partial Public Class frmMain
         End If
 
         'Selection:
-        If cmbRecentlyViewed1.ListCount >= 1 Then
+        If cmbRecentlyViewed1.ListCount > 1 Then
             If _Employees IsNot Nothing Then
                 If cmbRecentlyViewed1.SelectedIndex <> 1 Then
                     cmbRecentlyViewed1.SelectedIndex = 1
@@ -329,6 +329,7 @@ Partial Public Class frmMain
         Try
             fs = New FileStream(ApplicationSettingsManager.SerializationFolder & "ApplicationSettingsManagerU.asm", FileMode.Create)
         Catch ex1 As Exception
+            UpdateApplicationSettingsManager()
             Return
         End Try
 
@@ -354,12 +355,14 @@ Partial Public Class frmMain
         Try
             fs = New FileStream(ApplicationSettingsManager.SerializationFolder & "ApplicationSettingsManagerD.asm", FileMode.Create)
         Catch ex1 As Exception
+            UpdateApplicationSettingsManager()
             Return
         End Try
 
         Try
             byteData = System.Text.Encoding.Default.GetBytes(serializationString)
         Catch ex As Exception
+            byteData = New Byte() {}
         End Try
 
         Try
@@ -381,12 +384,14 @@ Partial Public Class frmMain
         Try
             fs = New FileStream(ApplicationSettingsManager.SerializationFolder & "ApplicationSettingsManagerG.asm", FileMode.Create)
         Catch ex1 As Exception
+            UpdateApplicationSettingsManager()
             Return
         End Try
 
         Try
             byteData = System.Text.Encoding.Default.GetBytes(serializationString)
         Catch ex As Exception
+            byteData = New Byte() {}
         End Try
 
         Try
