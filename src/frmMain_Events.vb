@@ -23,10 +23,10 @@ Partial Public Class frmMain
     ''' <param name="e"></param>
     Private Sub tsmHelp_MTUS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmHelp_MTUS.Click
         Try
-            ' Any failure to open the help manual is swallowed, so the user sees nothing happen.
+            ' Any failure to open the help manual is reported to the user.
             TELTANORSystem.TELTANORNetBase.TELTANORClass.HelpAddRequest(TELTANORSystem.TELTANORNetBase.TELTANORClass.HelpDialogModeNET.HelpDialog, TELTANORSystem.TELTANORNetBase.TELTANORClass.HelpManualsNET.MTUSManual, "hrcart", TELTANORSystem.TELTANORNetBase.TELTANORClass.HelpKeyTypeNET.IndexingKey)
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(Me, "Unable to open the help manual." & vbCrLf & ex.Message, "Help", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Sub
 
