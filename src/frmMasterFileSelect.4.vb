@@ -26,7 +26,7 @@ Partial Public Class frmMasterFileSelect
                 RaiseEvent SetupData(theCodeList, _itemCount)
                 SetValues(theCodeList)
                 If _itemCount = 5 Then HideListBoxes5()
-                If _itemCount = 10 Then HideListBoxes5()
+                If _itemCount = 10 Then HideListBoxes10()
         End Select
 
 
@@ -308,13 +308,15 @@ Partial Public Class frmMasterFileSelect
         End If
 
         For Each anItem In qlstBxFrom.SelectedItems
-            ' Only items that are DataRowView rows are moved. Items of other types, such as
-            ' strings, are passed over without a message.
+            ' DataRowView rows are moved by their Description. Other items, such as the
+            ' strings the From list is filled with, are moved as they are.
             Dim drv As Data.DataRowView = TryCast(anItem, Data.DataRowView)
             If drv IsNot Nothing Then
                 ' The row's Description column value is what goes into the slot.
                 Dim desc = drv("Description")
                 AddTo(desc)
+            Else
+                AddTo(anItem)
             End If
         Next
 
