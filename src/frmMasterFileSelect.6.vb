@@ -362,13 +362,13 @@ Partial Public Class frmMasterFileSelect
     End Class
     ''' <summary>
     ''' Double-clicking an entry does the same as pressing Add. Any exception it raises is caught
-    ''' here, so the double-click never shows an error.
+    ''' here and its message is shown to the user.
     ''' </summary>
     Private Sub qlstBxFrom_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles qlstBxFrom.MouseDoubleClick
         Try
             Me.qbttnAdd_Click(sender, EventArgs.Empty)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
