@@ -286,7 +286,7 @@ Partial Public Class frmMasterFileSelectOrig
             If _itemCount = 5 Then
                 HideListBoxes5()
             ElseIf _itemCount = 10 Then
-                HideListBoxes5()
+                HideListBoxes10()
             End If
         End If
 
