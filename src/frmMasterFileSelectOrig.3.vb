@@ -87,7 +87,7 @@ Partial Public Class frmMasterFileSelectOrig
             lstBox.Items.Add(strCode)
 
             For i = 0 To arrayEntryValue.Length - 1
-                If IsNumeric(arrayEntryValue(i)) Then
+                If IsNumeric(strCode) AndAlso IsNumeric(arrayEntryValue(i)) Then
                     Integer.TryParse(arrayEntryValue(i), intTest)
                     If intTest = intCode Then
                         arrayEntryFound(i) = True
