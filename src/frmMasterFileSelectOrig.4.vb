@@ -60,19 +60,19 @@ Partial Public Class frmMasterFileSelectOrig
         ElseIf qlstbx4.Items(0).ToString() = " " Then
             qlstbx4.Items.Remove(qlstbx4.Items(0))
             qlstbx4.Items.Add(fromCode)
-        ElseIf qlstbx5.Items(0).ToString() = " " Then
+        ElseIf qlstbx5.Items.Count > 0 AndAlso qlstbx5.Items(0).ToString() = " " Then
             qlstbx5.Items.Remove(qlstbx5.Items(0))
             qlstbx5.Items.Add(fromCode)
-        ElseIf qlstbx6.Items(0).ToString() = " " Then
+        ElseIf qlstbx6.Items.Count > 0 AndAlso qlstbx6.Items(0).ToString() = " " Then
             qlstbx6.Items.Remove(qlstbx6.Items(0))
             qlstbx6.Items.Add(fromCode)
-        ElseIf qlstbx7.Items(0).ToString() = " " Then
+        ElseIf qlstbx7.Items.Count > 0 AndAlso qlstbx7.Items(0).ToString() = " " Then
             qlstbx7.Items.Remove(qlstbx7.Items(0))
             qlstbx7.Items.Add(fromCode)
-        ElseIf qlstbx8.Items(0).ToString() = " " Then
+        ElseIf qlstbx8.Items.Count > 0 AndAlso qlstbx8.Items(0).ToString() = " " Then
             qlstbx8.Items.Remove(qlstbx8.Items(0))
             qlstbx8.Items.Add(fromCode)
-        ElseIf qlstbx9.Items(0).ToString() = " " Then
+        ElseIf qlstbx9.Items.Count > 0 AndAlso qlstbx9.Items(0).ToString() = " " Then
             qlstbx9.Items.Remove(qlstbx9.Items(0))
             qlstbx9.Items.Add(fromCode)
         End If
