@@ -330,9 +330,6 @@ Partial Public Class frmMasterFileSelectOrig
     For i = 0 To items
       If SortArray(i) IsNot Nothing Then
         qlstBxFrom.Items.Add(SortArray(i))
-        ' Pending window messages are processed after each add, so other handlers on this form can
-        ' run before the refill finishes.
-        Application.DoEvents()
       End If
     Next
   End Sub
