@@ -21,6 +21,7 @@ Partial Friend Class frmPERSData
 
     Private WithEvents _RetMaster As New RetMaster
     Private WithEvents _MTransCtl As New MTransCtl
+    Private _MTransCtlFailed As Boolean = False
 
 
 #Region " Class level Constructor "
@@ -210,8 +211,8 @@ Partial Friend Class frmPERSData
 
         Try
 
-            ' The handler is added for each search and removed in RetMasterDataRcvd, so repeated
-            ' searches never stack handlers.
+            ' The handler is added for each search and removed in RetMasterDataRcvd or when the
+            ' request fails, so repeated searches never stack handlers.
             AddHandler _RetMaster.NotifyGetRecordsDone, AddressOf RetMasterDataRcvd
             _IsSearching = True
             _IsProcessing = False
@@ -228,6 +229,7 @@ Partial Friend Class frmPERSData
         Catch ex As Exception
             _IsSearching = False
             _IsProcessing = False
+            RemoveHandler _RetMaster.NotifyGetRecordsDone, AddressOf RetMasterDataRcvd
             CloseProgress(False)
         End Try
 
@@ -242,9 +244,12 @@ Partial Friend Class frmPERSData
         _IsSearching = False
 
         Try
-            ' If this throws, _RetMasterRecs keeps whatever it held from the previous search.
+            ' If this throws, no records are kept from the previous search.
             _RetMasterRecs = _RetMaster.Requested_RetMaster
         Catch ex As Exception
+            ReDim _RetMasters(-1)
+            _IsProcessing = False
+            Return
         End Try
 
         '--store returned data in a more convenient place
@@ -304,6 +309,7 @@ Partial Friend Class frmPERSData
             AddHandler _MTransCtl.NotifyGetRecordsDone, AddressOf MTransCtlDataRcvd
             _IsSearching = True
             _IsProcessing = False
+            _MTransCtlFailed = False
 
             StartProgress()
             ToggleCancelButton(True)
@@ -320,6 +326,11 @@ Partial Friend Class frmPERSData
             CloseProgress(False)
             Return False
         End Try
+        If _MTransCtlFailed Then
+            ToggleCancelButton(False)
+            CloseProgress(False)
+            Return False
+        End If
         ToggleCancelButton(False)
         CloseProgress(True)
 
@@ -339,6 +350,7 @@ Partial Friend Class frmPERSData
             ' GetMTRANSCTL.
             _MTransCtlRec = _MTransCtl.Requested_MTransCtl
         Catch ex As Exception
+            _MTransCtlFailed = True
         End Try
 
         _IsProcessing = False
