@@ -309,11 +309,11 @@ Partial Class frmPERSData
         '    DstStatus, DstPersCoverageCode, DstUnits, DstRetBaseSalary ('Pay Rate'), DstRetPayCode,   DstRetGross, DstRetRate, DstRetContCode,  DstRetContAmt, DstSurvBen, DstBoContCode, DstBoContAmt, DstWorkSched, DstServYear, DstServMonth,                          DstWrNo, DstWrNo2
         'TEST 1	dpt.DstStatus
         With dpt
-            ' Contains is a substring test on "AInew". It accepts "A", "I" and the lower-case
-            ' "new" status that edited new rows are given.
+            ' Only the exact values "A", "I" and the lower-case "new" status that edited new
+            ' rows are given are accepted.
             If String.IsNullOrEmpty(.DptStatus) OrElse
             BlankStringValue(.DptStatus) OrElse
-            Not "AInew".Contains(.DptStatus) Then
+            Not (.DptStatus = "A" OrElse .DptStatus = "I" OrElse .DptStatus = "new") Then
                 MsgOut &= "Status must be A or I.  "
                 FieldName = "DptStatus"
             End If
@@ -518,7 +518,7 @@ Partial Class frmPERSData
                 retval = _PERSData.Update(_MySocketProxy, bufPERSTransUpdateParms, _tempPERSTransData)
             End If
         Catch ex As Exception
-
+            retval = False
         End Try
 
         ' Navigation code checks this flag after calling SaveData, to decide whether it may move
