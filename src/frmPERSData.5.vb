@@ -292,9 +292,11 @@ CleanUp:
             Me.LoadPersTransFields()
 
         Catch ex As Exception
-
+            Me._PERSTransData = New Databases.RETSYS.D_PERS_TRANS(0) {}
+            Me.LoadPersTransFields()
+            MessageBox.Show(ex.Message, "Search", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, "OK", "Yes", "No", "Cancel", "Abort", "Retry", "Ignore", 0, Nothing, System.Drawing.ContentAlignment.TopLeft, ImageLayout.Center)
         End Try
-        ' The Catch swallows search errors, so the progress display is always closed. The
+        ' The Catch handles search errors, so the progress display is always closed. The
         ' early exit above never started it.
         Me.CloseProgress(True)
 
@@ -619,10 +621,12 @@ CleanUp:
                         ' The SSN fields come from the loaded record, not the grid. They can
                         ' only count as a change if NewDpt's values differ from the loaded
                         ' ones.
-                        updateRecord.DptSsn = origDb.DptSsn
-                        updateRecord.DptSsn0 = origDb.DptSsn0
-                        updateRecord.DptSsn02 = origDb.DptSsn02
-                        updateRecord.DptSsn2 = origDb.DptSsn2
+                        If bheaDb IsNot Nothing Then
+                            updateRecord.DptSsn = origDb.DptSsn
+                            updateRecord.DptSsn0 = origDb.DptSsn0
+                            updateRecord.DptSsn02 = origDb.DptSsn02
+                            updateRecord.DptSsn2 = origDb.DptSsn2
+                        End If
 
                         ' Rows that match their loaded record are skipped. They are not
                         ' validated and not added to the save array.
