@@ -193,6 +193,9 @@ Partial Class frmPERSData
             End If
             qtxtYear.Text = yr.ToString
             qcboMonth.SelectedIndex = mo - 1
+            dtLastGood = TELTANORDateTimePicker.ZERO_DATE
+            ' As below, at most three months are checked, counting back from the starting month.
+            dtlimit = DateSerial(yr, mo - 2, 1)
         ElseIf isZeroDate(_PERSPresetDate) Then
             ' With no preset date the search starts at the current month.
             prDate = Today
