@@ -253,6 +253,8 @@ Partial Friend Class frmPERSData_Developer
         End If
 
 
+        If (_IsSearching Or _IsProcessing) Then Return False
+
         _MTransCtlYear = RetYearStr
         _MTransCtlMth = Month()
 
@@ -294,6 +296,7 @@ Partial Friend Class frmPERSData_Developer
         Catch ex As Exception
             _IsSearching = False
             _IsProcessing = False
+            RemoveHandler _MTransCtl.NotifyGetRecordsDone, AddressOf MTransCtlDataRcvd
             ToggleCancelButton(False)
             CloseProgress(False)
             Return False
