@@ -272,7 +272,7 @@ Partial Friend Class frmPERSData_Developer
         ' An empty status skips this block and falls through to the status error.
         If Not String.IsNullOrEmpty(dpt.DptStatus) Then
             If BlankStringValue(dpt.DptStatus) Then GoTo StatusError
-            If "AInew".Contains(dpt.DptStatus) Then
+            If dpt.DptStatus = "A" OrElse dpt.DptStatus = "I" OrElse dpt.DptStatus = "new" Then
                 ' Value is O.K 
                 GoTo StatusOK
             End If
@@ -310,7 +310,7 @@ StatusOK:
 
         If dpt.DptRetRate < 0 OrElse dpt.DptRetRate >= 10 Then
             MsgOut = MsgOut & "Contributions Rate is out of range.  "
-            If FieldName = "" Then FieldName = "DstRetRate"
+            If FieldName = "" Then FieldName = "DptRetRate"
         End If
 
         If Not IsNumeric(dpt.DptRetContCode) Then
@@ -438,6 +438,7 @@ StatusOK:
                 success = _PERSData.Update(_MySocketProxy, rptparms, _tempPERSTransData)
             End If
         Catch ex As Exception
+            success = False
         End Try
 
         ' The employee navigation reads _IsSaved and stays on the current employee when a save
