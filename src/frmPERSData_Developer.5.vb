@@ -303,7 +303,9 @@ Exit_SaveAndMove:
 
                 LoadPersTransFields()
             Catch ex As Exception
-
+                ReDim _PERSTransData(0)
+                LoadPersTransFields()
+                MessageBox.Show(ex.Message, "Retrieving Data", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, "OK", "Yes", "No", "Cancel", "Abort", "Retry", "Ignore", 0, Nothing, ContentAlignment.TopLeft, ImageLayout.Center)
             End Try
             ' Always runs after the search, because the Catch swallows any failure.
             CloseProgress(True)
@@ -354,7 +356,7 @@ Exit_SaveAndMove:
         iWidthCount = SettingsPERSFormColCount
         If iWidthCount > 0 Then
             For j = 0 To qgRetTrans.Columns.Count - 1
-                If j <= qgRetTrans.Columns.Count - 1 Then
+                If j <= iWidthCount - 1 Then
                     If IsNumeric(SettingsPERSFormColWidths(j)) Then
                         qgRetTrans.Columns(j).Width = SettingsPERSFormColWidths(j)
                     End If
