@@ -166,6 +166,7 @@ Partial Friend Class frmPERSLoad
         ' it closes.
         _frmSearchPERSLoadHistory = New frmSearchPERSLoadHistory
         _frmSearchPERSLoadHistory.ShowDialog()
+        _frmSearchPERSLoadHistory.Dispose()
     End Sub
 
     Private Sub PrintForm()
@@ -258,7 +259,7 @@ Partial Friend Class frmPERSLoad
             'Arrears Year
             If RTrim(qtArrYear.Text).Length < 1 Then
                 DisplayStatus("Please enter a arrears year")
-                MsgBox("")
+                MsgBox("Please enter a arrears year")
                 Return
             Else
                 parms.ArrearsYear = qtArrYear.Text
@@ -297,6 +298,9 @@ Partial Friend Class frmPERSLoad
             Next
             _LoadSTRSorPERS.FileParms = parms
         Catch objException As Exception
+            DisplayStatus(objException.Message)
+            MsgBox(objException.Message)
+            Return
         End Try
 
         ' If you want to submit
