@@ -629,6 +629,8 @@ Friend Class frmPERSSTRSPreListandFinal
 
 
         Catch ex As Exception
+            Call DisplayStatus(ex.Message)
+            Exit Sub
         End Try
 
         __LastLinkNodeText = Description()
@@ -897,7 +899,8 @@ Friend Class frmPERSSTRSPreListandFinal
             lblStatus.Text = _PeriodStatusMsg
 
         Catch
-
+            _IsExistingPeriod = False
+            _IsOpenPeriod = False
         End Try
 
         ' This point is reached even when the record could not be read, so the hold is always
