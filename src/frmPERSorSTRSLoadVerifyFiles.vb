@@ -123,11 +123,11 @@ Public Class frmPERSorSTRSLoadVerifyFiles
     Private Sub frmPERSorSTRSLoadVerifyFiles_Paint(ByVal sender As Object, ByVal e As Windows.Forms.PaintEventArgs) Handles Me.Paint
         Try
             ' Paint runs often, so each fallback keeps a lookup failure from breaking the caption.
-            ' If the district name is missing, the caption ends in "NO NAME".
+            ' If neither district name can be read, the caption ends in "NO NAME".
             TELTANORSystem.TELTANORNetBase.CoreRoutines.SetupFormCaption(Me, "Verify Load Files", TELTANORClass.UserDiNo & " - " & CType(_DistrictsDictionary.Item(TELTANORClass.UserDiNo), TELTANORSystem.Databases.PERPAY.DISTRICT).Name, "TELTANOR/OASIS")
         Catch ex As System.Exception
             Try
-                TELTANORSystem.TELTANORNetBase.CoreRoutines.SetupFormCaption(Me, "Verify Load Files", CType(_DistrictsDictionary.Item(TELTANORClass.UserDiNo), TELTANORSystem.Databases.PERPAY.DISTRICT).Name & " - " & TELTANORClass.UserDiName, "TELTANOR/OASIS")
+                TELTANORSystem.TELTANORNetBase.CoreRoutines.SetupFormCaption(Me, "Verify Load Files", TELTANORClass.UserDiNo & " - " & TELTANORClass.UserDiName, "TELTANOR/OASIS")
             Catch ex2 As System.Exception
                 TELTANORSystem.TELTANORNetBase.CoreRoutines.SetupFormCaption(Me, "Verify Load Files", TELTANORClass.UserDiNo & " - NO NAME", "TELTANOR/OASIS")
             End Try
