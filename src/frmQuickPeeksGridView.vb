@@ -30,9 +30,9 @@ Public Class frmQuickPeeksGridView
             'Set our form dimensions if there are any
             pFormDimension = .GetFormDimension(._CurrentQP)
 
-            ' A negative Left is the marker for "no saved dimensions", and then the designer size
+            ' A negative Width is the marker for "no saved dimensions", and then the designer size
             ' is kept. StartPosition is Manual, so the saved Location is honoured.
-            If pFormDimension.Left >= 0 Then
+            If pFormDimension.Width >= 0 Then
                 Me.Location = New Point(pFormDimension.X, pFormDimension.Y)
                 Me.Width = pFormDimension.Width
                 Me.Height = pFormDimension.Height
@@ -603,6 +603,7 @@ Public Class frmQuickPeeksGridView
 
         'Get the width
         theWidth = g.MeasureString(theEntry, Me.grdQuickPeek.DefaultCellStyle.Font).ToSize().Width
+        g.Dispose()
 
         Return theWidth
 
@@ -635,7 +636,7 @@ Public Class frmQuickPeeksGridView
         Dim newDateString As String
 
         If (theString Is Nothing) Then
-            Return DateTime.Today.ToShortDateString()
+            Return Nothing
         End If
         Try
             ' The invariant culture makes "yyyyMMdd" parse the same way under any regional
