@@ -77,6 +77,7 @@ Public Class frmRCA002
 
         ' The timer is stopped first so its tick does not touch the progress bar while the form is
         ' closing.
+        Dim timerWasOn As Boolean = tmrCloseProgress.Enabled
         tmrCloseProgress.Enabled = False
 
         ' As in ResizeEnd, minimized or maximized bounds are not stored.
@@ -94,6 +95,7 @@ Public Class frmRCA002
             Me.Focus()
             If Not ConfirmClose(Me.Description) Then
                 e.Cancel = True
+                tmrCloseProgress.Enabled = timerWasOn
                 Exit Sub
             End If
         Else
@@ -110,6 +112,7 @@ Public Class frmRCA002
                         330, Nothing, ContentAlignment.TopLeft, ImageLayout.Center _
                     ) = Windows.Forms.DialogResult.No Then
                     e.Cancel = True
+                    tmrCloseProgress.Enabled = timerWasOn
                     Exit Sub
                 End If
             End If
@@ -493,6 +496,9 @@ Public Class frmRCA002
                 Application.DoEvents()
             End While
         Catch ex As System.Exception
+            RemoveHandler _RetMaster.NotifyGetRecordsDone, AddressOf RetMasterDataRcvd
+            errorMsg = ex.Message
+            ReDim _RetMasters(-1)
             _IsSearching = False
             _IsProcessing = False
         Finally
@@ -519,6 +525,7 @@ Public Class frmRCA002
             _RetMasterRecs = _RetMaster.Requested_RetMaster
 
         Catch
+            _RetMasterRecs = New Collection
         End Try
 
         ' Build the array of structures
@@ -1114,9 +1121,9 @@ Public Class frmRCA002
 
         nextEmp = 0
 
-        ' The prompt depends on the form's own _IsDirty flag and on the mode. Inquiry mode never
-        ' prompts.
-        If Me.Mode <> DATA_FORM_MODE.InquiryMode AndAlso _IsDirty Then
+        ' The prompt depends on the form's own _IsDirty flag, the control's dirty state and the
+        ' mode. Inquiry mode never prompts.
+        If Me.Mode <> DATA_FORM_MODE.InquiryMode AndAlso (_IsDirty OrElse RCA002.IsDirty) Then
             Dim dr As DialogResult = MessageBox.Show( _
                     "You have unsaved changes in this form. Do you want to save them before closing?", _
                     "Save Dialog", _
@@ -1173,7 +1180,7 @@ EnableNavigation:
         ' Because index 0 is excluded above, thisEmp - 1 is never negative here.
         nextEmp = thisEmp - 1
 
-        If Me.Mode <> DATA_FORM_MODE.InquiryMode AndAlso _IsDirty Then
+        If Me.Mode <> DATA_FORM_MODE.InquiryMode AndAlso (_IsDirty OrElse RCA002.IsDirty) Then
             Dim dr As DialogResult = MessageBox.Show( _
                     "You have unsaved changes in this form. Do you want to save them before closing?", _
                     "Save Dialog", _
@@ -1224,7 +1231,7 @@ EnableNavigation:
 
         nextEmp = EmployeeLoader.EmployeePoolArray.Length - 1
 
-        If Me.Mode <> DATA_FORM_MODE.InquiryMode AndAlso _IsDirty Then
+        If Me.Mode <> DATA_FORM_MODE.InquiryMode AndAlso (_IsDirty OrElse RCA002.IsDirty) Then
             Dim dr As DialogResult = MessageBox.Show( _
                     "You have unsaved changes in this form. Do you want to save them before closing?", _
                     "Save Dialog", _
@@ -1275,7 +1282,7 @@ EnableNavigation:
 
         nextEmp = thisEmp + 1
 
-        If Me.Mode <> DATA_FORM_MODE.InquiryMode AndAlso _IsDirty Then
+        If Me.Mode <> DATA_FORM_MODE.InquiryMode AndAlso (_IsDirty OrElse RCA002.IsDirty) Then
             Dim dr As DialogResult = MessageBox.Show( _
                     "You have unsaved changes in this form. Do you want to save them before closing?", _
                     "Save Dialog", _
