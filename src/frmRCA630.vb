@@ -178,6 +178,7 @@ Public Class frmRCA630
         Dim cmdParms As String = ""
         ' Restarts the line count so this submission's job script is written from index 0.
         intJobScriptEntries = 0
+        ReDim holdJobScript(1)
         ' Clears the script viewer's text before a new submission.
         frmJobScript.RichTextBox1.Clear()
         Select Case ReportSelection
@@ -339,7 +340,7 @@ Public Class frmRCA630
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
                             ' handle the report ready event
-                            RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                            RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                             RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                             _IsProcessing = False
                         Else
@@ -391,7 +392,7 @@ Public Class frmRCA630
 
                             Case Is = "03"
                                 ' handle the report ready event
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
 
@@ -399,7 +400,7 @@ Public Class frmRCA630
                             ' leave Submit looping forever.
                             Case Else
                                 ' handle the report ready event
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
 
@@ -459,9 +460,9 @@ Public Class frmRCA630
             Array.Copy(PayCodeValues, 0, rcadata, 8, 5)
 
             rcadata(0) = Trim(.qtxtReportName.Text)
-            ' Only the first character of the sort option is stored. Substring throws on empty
-            ' text.
-            rcadata(1) = .qcboSortBy.Text.Substring(0, 1)
+            ' Only the first character of the sort option is stored. Empty text stores an empty
+            ' string.
+            rcadata(1) = Strings.Left(.qcboSortBy.Text, 1)
             rcadata(2) = .qcbDistricts.Text
 
         End With
