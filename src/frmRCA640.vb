@@ -220,6 +220,7 @@ Public Class frmRCA640
 
         'clear job script array
         intJobScriptEntries = 0
+        ReDim holdJobScript(1)
         frmJobScript.RichTextBox1.Clear()
 
         Select Case ReportSelection
@@ -489,9 +490,9 @@ Public Class frmRCA640
 
         With RCA640
             dataArray(0) = .qtxtReportName.Text
-            ' Only the first character of the sort option is stored. Substring(0, 1) throws when
-            ' the combo text is empty.
-            dataArray(1) = .qcboSortBy.Text.Substring(0, 1)
+            ' Only the first character of the sort option is stored. An empty combo text is
+            ' stored as an empty string.
+            dataArray(1) = Strings.Left(.qcboSortBy.Text, 1)
             dataArray(2) = .qcbDistricts.Text
             retSysArray = .GetRetSysValues
             retAcArray = .GetRetACValues
