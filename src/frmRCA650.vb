@@ -169,6 +169,7 @@ Public Class frmRCA650
 
         ' Job script lines from this submit are written starting at index 0.
         intJobScriptEntries = 0
+        ReDim holdJobScript(1)
 
         ' Clears the script viewer before the new request fills holdJobScript.
         frmJobScript.RichTextBox1.Clear()
@@ -424,9 +425,9 @@ Public Class frmRCA650
         Dim data(100) As String
         With RCA650
             data(0) = .qtxtReportName.Text
-            ' Only the first character of the sort option is stored. Sort By must not be empty
-            ' here, because Substring(0, 1) needs one character.
-            data(1) = .qcboSortBy.Text.Substring(0, 1)
+            ' Only the first character of the sort option is stored. An empty Sort By is stored
+            ' as empty text.
+            data(1) = Strings.Left(.qcboSortBy.Text, 1)
             data(2) = .qcbDistricts.Text
             Dim Rtn5() As String = .GetRetSysValues()
             ' GetRetSysValues must return at least 5 values. They land in slots 3 to 7.
