@@ -480,7 +480,7 @@ Public Class frmRCA660
                             _ReportMessage = _StatusMessage
 
                             ' ----- Have message - Don't need more
-                            RemoveHandler EntryPoint._SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                            RemoveHandler EntryPoint._SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                             RemoveHandler EntryPoint._SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
 
                             _IsProcessing = False
@@ -520,7 +520,7 @@ Public Class frmRCA660
                                 ' A partial last line adds one. For 256 characters at 128 this
                                 ' gives two lines, stored at intJobScriptEntries and
                                 ' intJobScriptEntries + 1.
-                                iNumLines = strInfo.Length / iLineLen
+                                iNumLines = strInfo.Length \ iLineLen
                                 If strInfo.Length Mod iLineLen <> 0 Then iNumLines += 1
                                 ' Grows the shared buffer past the lines already stored; Preserve
                                 ' keeps the earlier blocks.
@@ -542,7 +542,7 @@ Public Class frmRCA660
                             Case "03" ' Transfer_Failed
                                 ' No More data to look for.  We are done.
                                 ' ----- Don't need more
-                                RemoveHandler EntryPoint._SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler EntryPoint._SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler EntryPoint._SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
 
                                 ' Clearing the flag here is what releases the second wait in
@@ -551,7 +551,7 @@ Public Class frmRCA660
 
                             Case Else
 
-                                RemoveHandler EntryPoint._SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler EntryPoint._SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler EntryPoint._SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
 
                                 _IsProcessing = False
