@@ -207,6 +207,7 @@ Public Class frmRCA670
         ' _IsSearching. The clock starts after SendCommand returns.
         While _IsSearching
             Application.DoEvents()
+            Threading.Thread.Sleep(10)
             elapsed = Now - currTime
             ' After 120 seconds HandleTimeout clears both flags, so this loop and the next one
             ' both end.
@@ -218,8 +219,15 @@ Public Class frmRCA670
         End While
         ' Ends only when ProcessReport reaches a finishing status or HandleTimeout runs, since
         ' only those clear _IsProcessing.
+        currTime = Now()
         While _IsProcessing
             Application.DoEvents()
+            Threading.Thread.Sleep(10)
+            elapsed = Now - currTime
+            If elapsed.TotalSeconds >= 120 Then
+                HandleTimeout(Nothing)
+                DisplayMsg("Request timed out after 2 minutes.  Request cancelled.")
+            End If
         End While
         If _ReportMessage <> "" Then
             DisplayMsg(_StatusMessage)
