@@ -440,7 +440,7 @@ Partial Public Class frmRCA680
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
                             ' no results returned
-                            RemoveHandler EntryPoint._SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                            RemoveHandler EntryPoint._SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                             RemoveHandler EntryPoint._SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                             _IsProcessing = False
                         Else
@@ -487,12 +487,12 @@ Partial Public Class frmRCA680
                                 Exit Sub
                             Case "03"
                                 'Error getting Job Script
-                                RemoveHandler EntryPoint._SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler EntryPoint._SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler EntryPoint._SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                                 Exit Sub
                             Case Else
-                                RemoveHandler EntryPoint._SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler EntryPoint._SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler EntryPoint._SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                                 Exit Sub
@@ -553,16 +553,15 @@ Partial Public Class frmRCA680
 
         With RCA680
             tempField(0) = Trim(.qtbReportTitle.Text)
-            ' Substring(0, 1) throws on an empty Sort By or Status box, and CheckRCA680 is not run
-            ' before saving, so both boxes must hold a selection. Only the first character of the
-            ' item is stored.
-            tempField(1) = CStr(CStr(.qcboSortBy.Text).Substring(0, 1))
+            ' CheckRCA680 is not run before saving, so an empty Sort By or Status box stores an
+            ' empty string. Only the first character of the item is stored.
+            tempField(1) = CStr(Strings.Left(CStr(.qcboSortBy.Text), 1))
             tempField(2) = FormatNumericTextBox(.qtbTRCode1)
             tempField(3) = FormatNumericTextBox(.qtbTRCode2)
             tempField(4) = FormatNumericTextBox(.qtbTRCode3)
             tempField(5) = FormatNumericTextBox(.qtbTRCode4)
             tempField(6) = FormatNumericTextBox(.qtbTRCode5)
-            tempField(7) = CStr(CStr(.qcbStatus.Text).Substring(0, 1))
+            tempField(7) = CStr(Strings.Left(CStr(.qcbStatus.Text), 1))
 
             ' Dates are stored as CCYYMMDD strings and parsed back on retrieve.
             tempField(8) = getCCYYMMDDStringFromDate(.qdpReportedDateFrom.DateOnScreen)
