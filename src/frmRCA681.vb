@@ -449,7 +449,11 @@ Public Class frmRCA681
                                 ' The array grows by the new line count past the entries already
                                 ' stored, because a job script can arrive in several messages that
                                 ' are appended in order.
-                                ReDim Preserve holdJobScript(CInt(dPer) + intJobScriptEntries)
+                                If intJobScriptEntries = 0 Then
+                                    ReDim holdJobScript(CInt(dPer))
+                                Else
+                                    ReDim Preserve holdJobScript(CInt(dPer) + intJobScriptEntries)
+                                End If
 
                                 'stores the Job Script in a place holder array for later use with the VIEW JOB SCRIPT form
 
