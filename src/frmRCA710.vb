@@ -385,11 +385,11 @@ Public Class frmRCA710
                                 intJobScriptEntries = intJobScriptEntries + CInt(indCntMax)
 
                             Case "03" 'job script complete 
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                             Case Else
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                         End Select
