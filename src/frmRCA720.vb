@@ -365,7 +365,7 @@ Public Class frmRCA720
                         If CoreRoutines.BlankStringValue(Strings.Left(strInfo, 4)) Then
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
-                            RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                            RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                             RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                             _IsProcessing = False
                         Else
@@ -389,12 +389,12 @@ Public Class frmRCA720
                                 ' storing anything.
                                 GoTo lblCloseWindow
                             Case "03"
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                                 Exit Sub
                             Case Else
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                                 Exit Sub
