@@ -330,7 +330,7 @@ ShowRange:
                         If CoreRoutines.BlankStringValue(Strings.Left(strInfo, 4)) Then
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
-                            RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                            RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                             RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                             _IsProcessing = False
                         Else
@@ -350,12 +350,12 @@ ShowRange:
                                 'SCR 72630
                                 GoTo showReport
                             Case "03"
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                         ''SCR#156
                             Case Else
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                         ''End SCR#156
@@ -375,9 +375,9 @@ showReport:
             iRowLen = 128
         End If
         ' The script arrives as fixed-width rows, 72 characters for an MPE server and 128
-        ' otherwise. For example, 300 characters at 128 give 2.34 + 1 = 3.34, so CInt makes 3
+        ' otherwise. For example, 300 characters at 128 give 2 full rows + 1 = 3
         ' rows: characters 1-128, 129-256 and 257-300.
-        Dim length As Double = strInfo.Length / iRowLen
+        Dim length As Double = strInfo.Length \ iRowLen
         If strInfo.Length Mod iRowLen <> 0 Then
             length = length + 1
         End If
