@@ -277,10 +277,9 @@ Public Class frmRCA740
             Dim strValues() As String = .ucRetSys1.GetValues(True)
             For Each strEntry As String In strValues
                 If IsNumeric(strEntry) = True Then
-                    ' CInt rounds half to even, so "5.4" passes as 5 and "0.6" as 1, while "5.5"
-                    ' becomes 6 and is rejected. Entries that are not numeric, blanks included,
-                    ' are not checked here.
-                    If CInt(strEntry) < 1 OrElse CInt(strEntry) > 5 Then
+                    ' Entries with a fractional part are rejected, and whole numbers must be 1 to 5.
+                    ' Entries that are not numeric, blanks included, are not checked here.
+                    If CDbl(strEntry) <> Int(CDbl(strEntry)) OrElse CInt(strEntry) < 1 OrElse CInt(strEntry) > 5 Then
                         DisplayMsg("Retirement System value must be blank or 1, 2, 3, 4, or 5")
                         Return False
                     End If
@@ -465,10 +464,9 @@ Public Class frmRCA740
             SavedValues(6) = temp(3)
             SavedValues(7) = temp(4)
 
-            ' Substring(0, 1) throws when the combo box text is empty, so both boxes need a
-            ' selection before saving.
-            SavedValues(8) = .qcbRetirementBase.Text.Substring(0, 1)
-            SavedValues(9) = .qcbMaximumEarnings.Text.Substring(0, 1)
+            ' Left returns an empty string when the combo box text is empty.
+            SavedValues(8) = Strings.Left(.qcbRetirementBase.Text, 1)
+            SavedValues(9) = Strings.Left(.qcbMaximumEarnings.Text, 1)
         End With
         SaveData(SavedValues)
 
