@@ -441,11 +441,11 @@ Public Class frmRCA810
                                 'for status 02-03 the strInfo passed by tcpip contains job scripts
                                 '
                                 Dim numLines As Double
-                                numLines = strInfo.Length / NUM_CHAR_TO_PROCESS
+                                numLines = strInfo.Length \ NUM_CHAR_TO_PROCESS
                                 If strInfo.Length Mod NUM_CHAR_TO_PROCESS <> 0 Then numLines += 1
                                 ' Preserve keeps lines from earlier packets, so several 02 packets
                                 ' add up into one script.
-                                ReDim Preserve holdJobScript(numLines + intJobScriptEntries)   'hold 72 or 128 (UNIX) char/record  
+                                ReDim Preserve holdJobScript(numLines + intJobScriptEntries - 1)   'hold 72 or 128 (UNIX) char/record  
                                 Dim s As String
                                 Dim lngV As Double
                                 For lngV = 1 To numLines
