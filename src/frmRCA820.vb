@@ -544,9 +544,9 @@ Public Class frmRCA820
         Dim strContainer(100) As String
         With RCA820
             strContainer(0) = Trim(.qtbReportTitle.Text)
-            ' Only the first character of the district text is saved. RetrieveRCA820 selects the
-            ' district by that string.
-            strContainer(1) = Strings.Left(DirectCast(.qcbDistricts, TELTANORComboBox).Text, 1)
+            ' The whole district text is saved. RetrieveRCA820 selects the district by that
+            ' string.
+            strContainer(1) = Trim(DirectCast(.qcbDistricts, TELTANORComboBox).Text)
             strContainer(2) = Trim(.qtbYear.Text)
             strContainer(3) = Trim(.qtbMonth.Text)
 
