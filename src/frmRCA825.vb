@@ -471,7 +471,7 @@ Partial Public Class frmRCA825
                                     intJobScriptLineLength = 128
                                 End If
 
-                                Dim dblNumLines As Double = strInfo.Length / intJobScriptLineLength
+                                Dim dblNumLines As Double = strInfo.Length \ intJobScriptLineLength
                                 If strInfo.Length Mod intJobScriptLineLength <> 0 Then
                                     dblNumLines += 1
                                 End If
