@@ -449,7 +449,7 @@ Public Class frmReport
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
 
-                            RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                            RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                             RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                             _IsProcessing = False
                         Else
@@ -471,11 +471,11 @@ Public Class frmReport
                                 ' holdJobScript below.
                                 GoTo processJobScript
                             Case "03"
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                             Case Else
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
 
@@ -536,7 +536,7 @@ processJobScript:
         Dim hold As String = ""
 
         'if line starts with PACT then the MPE line continues to the one before it (otherwise File Open)
-        If s1 = "PACT" Then
+        If Strings.Left(s1, 4) = "PACT" Then
             hold &= " !" & s1.Trim
         Else
             hold &= " " & s1.Trim & System.Environment.NewLine
