@@ -329,11 +329,7 @@ Partial Friend Class frmRetMaster
         ' The flag must be set before SaveData, since FinishedUpdating reads it to decide whether
         ' to close. It is reset on failure so that a later plain Save does not close the form.
         _SaveClose = True
-        If SaveData(Nothing) Then
-            MessageBox.Show("Save succeeded", "Save", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, _
-                            "OK", "Yes", "No", "Cancel", "Abort", "Retry", "Ignore", 0, Nothing, ContentAlignment.TopLeft, ImageLayout.Center)
-            Me.Close()
-        Else
+        If Not SaveData(Nothing) Then
             _SaveClose = False
         End If
     End Sub
@@ -643,6 +639,7 @@ Partial Friend Class frmRetMaster
         ' "03" is the only status treated as success. For any other status the server's message is
         ' shown and the form stays dirty and open.
         If UpdateStatus <> "03" Then
+            _SaveClose = False
             DisplayStatus(msg)
         Else
             _IsDirty = False
