@@ -34,7 +34,7 @@ Public Class frmRetMasterInfo
 
     Private Sub frmRetMasterInfo_Load(ByVal sender As Object, _
                                       ByVal e As System.EventArgs) Handles MyBase.Load
-
+        SetupIcons()
     End Sub
     Private Sub SetupIcons()
         tsmClose.Image = GetTELTANORIcon("icoEXITS24").ToBitmap
