@@ -218,6 +218,7 @@ Partial Friend Class frmSTRSData
                 Application.DoEvents()
             End While
         Catch ex As Exception
+            RemoveHandler _RetMaster.NotifyGetRecordsDone, AddressOf RetMasterDataRcvd
             _IsSearching = False
             _IsProcessing = False
             CloseProgress(False)
@@ -349,6 +350,7 @@ Partial Friend Class frmSTRSData
                 Application.DoEvents()
             End While
         Catch ex As Exception
+            RemoveHandler _MTransCtl.NotifyGetRecordsDone, AddressOf MTransCtlDataRcvd
             _IsSearching = False
             _IsProcessing = False
             tspProgress.Visible = False
