@@ -160,7 +160,7 @@ Partial Friend Class frmSTRSData
 
         If Not IsNumeric(dst.DstWrNo) Then
             MsgOut &= "Warrant# is required.  "
-            FieldName = "DstWrNo"
+            If FieldName = "" Then FieldName = "DstWrNo"
         End If
 
         ' Accepted ranges: pay rate from 0 up to but excluding 1,000,000. Earnings and amounts lie
@@ -237,6 +237,10 @@ Partial Friend Class frmSTRSData
                     Next j
 
                     parms.District = _CurrentEmployee.District
+                    parms.EmployeeSSN = _CurrentEmployee.SSN
+                    parms.ReportingPeriodMonthMM = MonthID()
+                    parms.ReportingPeriodYearYYYY = qtxtYear.Text
+                    parms.RecCount = STRSTrans.Length
                     ok = EntryPoint._STRSData.Update(EntryPoint._MySocketProxy, parms, STRSTrans)
                     ' After a failed chunk the remaining chunks are not sent. This method does not
                     ' undo chunks already sent.
@@ -251,7 +255,7 @@ Partial Friend Class frmSTRSData
                 ok = EntryPoint._STRSData.Update(EntryPoint._MySocketProxy, parms, _tempSTRSTransData)
             End If
         Catch ex As System.Exception
-
+            ok = False
         End Try
 
 
@@ -446,6 +450,7 @@ Partial Friend Class frmSTRSData
         Catch ex As System.Exception
 
         End Try
+        Dim searchFailed As Boolean = False
         Try
             DisplayStatus("searching ...")
             StartProgress()
@@ -461,12 +466,16 @@ Partial Friend Class frmSTRSData
             _STRSTransData = EntryPoint._STRSData.GetSTRSTransRecord(EntryPoint._MySocketProxy)
             LoadStrsTransFields()
         Catch ex As System.Exception
-
+            searchFailed = True
         End Try
-        ' Any exception in the search is swallowed, so the progress bar and status are always
-        ' cleared.
+        ' Any exception in the search is swallowed, so the progress bar is always closed and the
+        ' status shows whether the search failed.
         CloseProgress(True)
-        DisplayStatus("")
+        If searchFailed Then
+            DisplayStatus("Search Failed")
+        Else
+            DisplayStatus("")
+        End If
 
     End Sub
 
