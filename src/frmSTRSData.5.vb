@@ -78,9 +78,8 @@ Partial Friend Class frmSTRSData
                     End If
 
                 Case .Columns("colMembCode").Index
-                    ' The stored value is parsed, but the edited text is what gets fixed to two
-                    ' characters with '0' as the fill.
-                    If Not Int32.TryParse(column.Value.ToString, intValue) Then
+                    ' The edited text is parsed and fixed to two characters with '0' as the fill.
+                    If Not Int32.TryParse(text, intValue) Then
                         column.Value = String.Empty
                     Else
                         column.Value = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(text, 2, "0"c, False)
