@@ -318,7 +318,7 @@ Partial Friend Class frmSTRSData
                 ' 12.
                 regressLimit = DateSerial(ptrYear - 1, 12, 1)
             Else ' ptrMonth = 1 Then
-                If ptrDate.Month = 1 Then
+                If ptrDate.Month = 7 Then
                     regressLimit = DateSerial(ptrYear - 1, 11, 1)
                 End If
             End If
@@ -341,9 +341,9 @@ Partial Friend Class frmSTRSData
             If DecrementMonthID() Then
                 'need to reload the data to get reporting period to test
                 Integer.TryParse(qtxtYear.Text, ptrYear)
-                ' MonthID is the two-digit period code, so for a supplement this is a value
-                ' such as 21, not a month from 1 to 12.
-                Integer.TryParse(MonthID, ptrMonth)
+                ' The month comes from the month combo, because MonthID is the two-digit
+                ' period code, which for a supplement is a value such as 21, not a month.
+                Integer.TryParse(Month(), ptrMonth)
                 ' DoEvents lets a second click on the regress button run during the search;
                 ' that click clears _IsRegressing, which is why the flag is checked again
                 ' before reloading.
@@ -362,6 +362,9 @@ Partial Friend Class frmSTRSData
         Select Case _MTransCtlRec.MtcStatus
             Case Nothing, "C"
                 If _IsRegressing Then
+                    ' The walk stops on a supplement of an earlier month; the fallback shows the
+                    ' base period of its month.
+                    qcboMonthID.SelectedIndex = 0
                     If isZeroDate(zeroDate) Then
                         ptrYear = Today.Year
                         ptrMonth = Today.Month
