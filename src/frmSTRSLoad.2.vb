@@ -269,6 +269,7 @@ Partial Friend Class frmSTRSLoad
         ' Modal, so the user stays on the search form until it closes. Each click makes a new
         ' instance and replaces the field.
         _frmSearchSTRSLoadHistory.ShowDialog()
+        _frmSearchSTRSLoadHistory.Dispose()
     End Sub
 
 
