@@ -103,9 +103,8 @@ Partial Friend Class frmSTRSLoad
     ''' </summary>
     Private Function GetLastDayInMonth(ByVal dDate As Date) As Date
         dDate = DateAdd(DateInterval.Month, 1, dDate)
-        ' The text is built month first as "M/1/yyyy", and Convert.ToDateTime reads it with the
-        ' current culture.
-        dDate = Convert.ToDateTime(Month(dDate).ToString + "/1/" + Year(dDate).ToString)
+        ' The first of the month is built with DateSerial, so the current culture plays no part.
+        dDate = DateSerial(Year(dDate), Month(dDate), 1)
         dDate = DateAdd(DateInterval.Day, -1, dDate)
         Return dDate
 
@@ -149,6 +148,8 @@ Partial Friend Class frmSTRSLoad
         cm = MonthIn + 7 - 1
         If (cm < 1) Then
             cm += 12
+        ElseIf (cm > 12) Then
+            cm -= 12
         End If
         Return cm
     End Function
