@@ -99,12 +99,12 @@ Public Class frmSearchPERSLoadHistory
 
 	Private Sub frmSearchPERSLoadHistory_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
 		Try
-			' If the district lookup fails, the name is tried the other way round, then "NO NAME"
+			' If the district lookup fails, the user's district name is tried, then "NO NAME"
 			' is used.
 			CoreRoutines.SetupFormCaption(Me, "Search for Files", TELTANORClass.UserDiNo & " - " & CType(_DistrictsDictionary(TELTANORClass.UserDiNo), DISTRICT).Name, "TELTANOR/OASIS")
 		Catch ex As Exception
 			Try
-				CoreRoutines.SetupFormCaption(Me, "Search for Files", CType(_DistrictsDictionary(TELTANORClass.UserDiNo), DISTRICT).Name & " - " & TELTANORClass.UserDiName, "TELTANOR/OASIS")
+				CoreRoutines.SetupFormCaption(Me, "Search for Files", TELTANORClass.UserDiNo & " - " & TELTANORClass.UserDiName, "TELTANOR/OASIS")
 			Catch ex1 As Exception
 				CoreRoutines.SetupFormCaption(Me, "Search for Files", TELTANORClass.UserDiNo & " - NO NAME", "TELTANOR/OASIS")
 			End Try
