@@ -196,7 +196,7 @@ Friend Class frmTransCtl
         Set(ByVal Value As TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE)
             '''--- Inquiry Only Can Not Change Mode
             If (Value <> TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE.INQUIRY) AndAlso _
-               (_MyLinkNode.SecurityFlag <> "W") Then
+               (_MyLinkNode Is Nothing OrElse _MyLinkNode.SecurityFlag <> "W") Then
                 Value = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE.INQUIRY
             End If
 
@@ -230,6 +230,7 @@ Friend Class frmTransCtl
     Private Sub tsbSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles tsbSave.Click, tsmSave.Click
 
+        _SaveClose = False
         Me.SaveData(Nothing)
 
     End Sub
@@ -390,6 +391,8 @@ Friend Class frmTransCtl
     ''' Saves form data to database
     ''' </summary>
     Public Sub SaveData(ByVal data As Object)
+
+        _KeepMsg = False
 
         '''--- Validate
         If Not ValidateData() Then
