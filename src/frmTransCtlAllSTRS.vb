@@ -216,6 +216,8 @@ Friend Class frmTransCtlAllSTRS
 
         Me.SaveData(Nothing)
 
+        Me._SaveClose = False
+
     End Sub
 
     Private Sub tsbSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbSave.Click
