@@ -3,6 +3,7 @@ Imports System.Drawing.Text
 Imports System.ComponentModel
 Public Class frmWait
     Private WithEvents BW As New BackgroundWorker
+    Private _gifBox As System.Windows.Forms.PictureBox
     Public Shared Property WaitMessage() As String
         Get
             Return _waitMessage
@@ -21,8 +22,10 @@ Public Class frmWait
     ''' reuse it.
     ''' </summary>
     Private Sub frmWait_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.Visible = False
-        e.Cancel = True
+        If e.CloseReason = CloseReason.UserClosing Then
+            Me.Visible = False
+            e.Cancel = True
+        End If
     End Sub
 
     Private Sub frmWait_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
@@ -39,9 +42,12 @@ Public Class frmWait
         sF.Alignment = StringAlignment.Center
         sF.LineAlignment = StringAlignment.Center
         Dim gP As New GraphicsPath
-        gP.AddString(_waitMessage, Me.Font.FontFamily, FontStyle.Bold, 14, picMessage.ClientRectangle, sF)
+        gP.AddString(If(_waitMessage, String.Empty), Me.Font.FontFamily, FontStyle.Bold, 14, picMessage.ClientRectangle, sF)
         Application.DoEvents()
         e.Graphics.FillPath(myBrush, gP)
+        gP.Dispose()
+        sF.Dispose()
+        myBrush.Dispose()
     End Sub
 
     Private Sub frmWait_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -51,11 +57,16 @@ Public Class frmWait
         LoadGif()
     End Sub
     Private Sub LoadGif()
+        If _gifBox IsNot Nothing Then
+            Me.Controls.Remove(_gifBox)
+            _gifBox.Dispose()
+        End If
         Dim Img1 As New System.Windows.Forms.PictureBox
         Img1.Image = picIcon.Image
         Img1.Location = picIcon.Location
-        Img1.BringToFront()
         Me.Controls.Add(Img1)
+        Img1.BringToFront()
+        _gifBox = Img1
     End Sub
 
     Private Sub frmWait_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
