@@ -484,6 +484,7 @@ Public Class frmXMLDownload
 
         F = New frmXMLDownloadFile(Filename, DownloadType, XFilename)
         F.ShowDialog()
+        F.Dispose()
 
         Return False
 
