@@ -62,7 +62,7 @@ Module modDistricts
                     ukeys(0) = .Columns("FieldMnemonic")
                     ' With FieldMnemonic as the key, a duplicate mnemonic makes Rows.Add throw,
                     ' and that includes an empty one matching the blank first row. The catch below
-                    ' then ends the build with only the rows added so far.
+                    ' then empties the table and the dictionary so that a later call builds them again.
                     .PrimaryKey = ukeys
                     'FOR the first record of the mf data table, add a FALSE mf_field_master record.
                     Dim row As DataRow
@@ -112,7 +112,8 @@ Module modDistricts
                     End If
                 End With
             Catch ex As Exception
-
+                _dtM_Field_Master.Clear()
+                _FieldMasterDictionary = New Dictionary(Of String, TELTANORSystem.TELTANORNetBase.IMasterfileRetriever)
             End Try
         End If
         ' Lets pending window messages be processed before returning to the caller.
