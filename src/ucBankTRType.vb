@@ -170,7 +170,7 @@ Public Class ucBankTRType
     End Sub
     ''' <summary>
     ''' Returns exactly Count entries. Numeric codes pass through FormatNumericTextBox; text codes
-    ''' are padded with spaces to CurrCodeDef.Length.
+    ''' are padded with spaces to CurrCodeDef.Length unless padvalues is False.
     ''' </summary>
     Public Function GetValues(Optional ByVal padvalues As Boolean = True) As String()
 
@@ -189,7 +189,11 @@ Public Class ucBankTRType
                     If .Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         retVals(i - 1) = FormatNumericTextBox(txtBox)
                     Else
-                        retVals(i - 1) = CoreRoutines.GetFixedLengthString(txtBox.Text, .Length, " "c, True)
+                        If padvalues Then
+                            retVals(i - 1) = CoreRoutines.GetFixedLengthString(txtBox.Text, .Length, " "c, True)
+                        Else
+                            retVals(i - 1) = txtBox.Text
+                        End If
                     End If
                 End With
             End If
@@ -334,6 +338,7 @@ Public Class ucBankTRType
             ' SetupData and ReturnData are handled by this control.
             _SelectorForm = New frmMasterFileSelect("useevents", "banktr", CurrDataTable, False, CurrSortMode)
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
