@@ -309,6 +309,8 @@ Public Class ucBargainingUnit
             ' handlers to it.
             _SelectorForm = New frmMasterFileSelect("useevents", "bargainingunit", Me.CurrDataTable, False, Me.CurrSortMode)
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
+            _SelectorForm = Nothing
         Catch ex As Exception
 
         End Try
