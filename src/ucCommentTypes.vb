@@ -193,6 +193,7 @@ Public Class ucCommentTypes
         ' ShowDialog blocks until the dialog closes, and the dialog's events run the handlers
         ' below during that time.
         _SelectorForm.ShowDialog()
+        _SelectorForm.Dispose()
 
 
     End Sub
