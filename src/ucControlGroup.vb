@@ -478,6 +478,7 @@ qtbCode1.Enter, qtbCode2.Enter, qtbCode3.Enter, qtbCode4.Enter, qtbCode5.Enter, 
                 ' CType between the two enums converts by underlying value. MasterfileSortMode
                 ' members must therefore keep the same numeric values as
                 ' frmMasterFileSelect.SortMode.
+                If Me._SelectorForm IsNot Nothing Then Me._SelectorForm.Dispose()
                 Me._SelectorForm = New frmMasterFileSelect("useevents", "controlgrp", .CurrDataTable, False, CType(.CurrSortMode, frmMasterFileSelect.SortMode))
                 Me._SelectorForm.ShowDialog()
             End With
