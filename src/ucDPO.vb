@@ -124,7 +124,7 @@ Public Class ucDPO
 
     ''' <summary>
     ''' This returns exactly Count entries: numeric codes in formatted form, other codes padded with
-    ''' spaces to CurrCodeDef.Length. Because of On Error Resume Next, an entry stays Nothing when
+    ''' spaces to CurrCodeDef.Length when padvalues is True. Because of On Error Resume Next, an entry stays Nothing when
     ''' reading it fails.
     ''' </summary>
     Public Function GetValues(Optional ByVal padvalues As Boolean = True) As String()
@@ -136,8 +136,10 @@ Public Class ucDPO
                 Dim tb As TELTANORSystem.GUI.Controls.TELTANORTextBox = DirectCast(Me.Controls(tbName), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                 If Me.CurrCodeDef.Type = MasterfileCodeDef.CodeType.Numeric Then
                     ret(i - 1) = FormatNumericTextBox(tb)
-                Else
+                ElseIf padvalues Then
                     ret(i - 1) = CoreRoutines.GetFixedLengthString(tb.Text, Me.CurrCodeDef.Length, " "c, True)
+                Else
+                    ret(i - 1) = tb.Text
                 End If
             End If
         Next
@@ -329,6 +331,7 @@ Public Class ucDPO
             _SelectorForm = New frmMasterFileSelect("useevents", "dpo", Me.CurrDataTable, False, CType(Me.CurrSortMode, frmMasterFileSelect.SortMode))
 
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
