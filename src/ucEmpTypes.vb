@@ -174,7 +174,8 @@ Public Class ucEmpTypes
         With Me
             On Error Resume Next
             If s Is Nothing Then Exit Sub
-            ' Only boxes 1 to n are set. Boxes after the returned values keep their old text.
+            ' All boxes are cleared first, then boxes 1 to n are set. Boxes after the returned values stay empty.
+            .ClearField()
             For i As Integer = 0 To s.Length - 1
                 Dim controlName As String = "qtbCode" & (i + 1).ToString
                 If .Controls.ContainsKey(controlName) Then
@@ -322,6 +323,7 @@ Public Class ucEmpTypes
                 ' read and write the boxes. ShowDialog blocks until the dialog closes.
                 Me._SelectorForm = New frmMasterFileSelect("useevents", "EmpType", Me.CurrDataTable, False, Me.CurrSortMode)
                 Me._SelectorForm.ShowDialog()
+                Me._SelectorForm.Dispose()
             Catch ex As Exception
 
             End Try
