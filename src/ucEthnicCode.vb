@@ -367,6 +367,7 @@ Public Class ucEthnicCode
             ' sort-mode enums must keep matching numeric values.
             _SelectorForm = New frmMasterFileSelect("useevents", "ethniccode", CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
