@@ -161,9 +161,13 @@ Public Class ucJobCategory
                         ' as Nothing.
                         pValues(i - 1) = FormatNumericTextBox(qtbPayCode)
                     Else
-                        ' Alphanumeric codes are padded with spaces to the definition's length, so
-                        ' callers get fixed-width values.
-                        pValues(i - 1) = GetFixedLengthString(qtbPayCode.Text, .Length, " "c, True)
+                        ' Unless padvalues is False, alphanumeric codes are padded with spaces to
+                        ' the definition's length, so callers get fixed-width values.
+                        If padvalues Then
+                            pValues(i - 1) = GetFixedLengthString(qtbPayCode.Text, .Length, " "c, True)
+                        Else
+                            pValues(i - 1) = qtbPayCode.Text
+                        End If
                     End If
                 End With
             End If
@@ -400,6 +404,7 @@ Public Class ucJobCategory
             _SelectorForm = New frmMasterFileSelect("useevents", "jobcat", Me.CurrDataTable, False, Me.CurrSortMode)
 
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
 
