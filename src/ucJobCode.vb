@@ -356,6 +356,8 @@ Public Class ucJobCode
             ' A new selector is built on each click, from the current data table and sort mode.
             _SelectorForm = New frmMasterFileSelect("useevents", "jobcode", Me.CurrDataTable, False, CType(Me.CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
+            _SelectorForm = Nothing
         Catch ex As Exception
 
         End Try
