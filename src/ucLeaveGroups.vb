@@ -161,8 +161,12 @@ Public Class ucLeaveGroups
                         s(i - 1) = FormatNumericTextBox(Ctrl)
                     Else
                         ' Alphanumeric codes are returned fixed to the definition's Length with
-                        ' spaces, so callers get uniform-width strings.
-                        s(i - 1) = CoreRoutines.GetFixedLengthString(Ctrl.Text, .Length, " "c, True)
+                        ' spaces when padvalues is set, so callers get uniform-width strings.
+                        If padvalues Then
+                            s(i - 1) = CoreRoutines.GetFixedLengthString(Ctrl.Text, .Length, " "c, True)
+                        Else
+                            s(i - 1) = Ctrl.Text
+                        End If
                     End If
                 End With
             End If
@@ -400,6 +404,7 @@ Public Class ucLeaveGroups
             _SelectorForm = New frmMasterFileSelect("useevents", "leavegrp", _
                                                     CurrDataTable, False, CurrSortMode)
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
         End Try
 
