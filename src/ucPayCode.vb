@@ -316,6 +316,7 @@ Public Class ucPayCode
       ' ReturnData and SetupData.
       _SelectorForm = New frmMasterFileSelect("useevents", "paycode", Me.CurrDataTable, False, Me.CurrSortMode)
       _SelectorForm.ShowDialog()
+      _SelectorForm.Dispose()
     Catch ex As Exception
 
     End Try
