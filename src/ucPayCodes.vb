@@ -150,10 +150,9 @@ Public Class ucPayCodes
                     qtbPayCode8.Visible = True
                     qtbPayCode9.Visible = True
                     qtbPayCode10.Visible = True
-                ' Values outside 1 to 10 become 10, but the width and visibility from the last
-                ' valid Count are left as they were.
+                ' Values outside 1 to 10 become 10, and the width and visibility are set as for 10.
                 Case Else
-                    _Count = 10
+                    Me.Count = 10
             End Select
         End Set
     End Property
@@ -350,6 +349,7 @@ Public Class ucPayCodes
         _SelectorForm = New frmMasterFileSelectOrig("useevents", "pay code", False)
         ' Modal; SetupData and ReturnData are raised while the dialog is open.
         _SelectorForm.ShowDialog()
+        _SelectorForm.Dispose()
     End Sub
     ''' <summary>
     ''' Writes returned codes into the boxes in order; boxes past the returned length keep their
