@@ -211,9 +211,13 @@ Public Property Count() As Integer
                         Case frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric
                             s(m - 1) = FormatNumericTextBox(ctrl)
                         Case Else
-                            ' Alphanumeric codes are padded with spaces to CurrCodeDef.Length, so
-                            ' callers get fixed-width values.
-                            s(m - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(ctrl.Text, CurrCodeDef.Length, " "c, True)
+                            ' When padvalues is True, alphanumeric codes are padded with spaces to
+                            ' CurrCodeDef.Length, so callers get fixed-width values.
+                            If padvalues Then
+                                s(m - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(ctrl.Text, CurrCodeDef.Length, " "c, True)
+                            Else
+                                s(m - 1) = ctrl.Text
+                            End If
                     End Select
 
                 End If
@@ -437,6 +441,7 @@ Public Property Count() As Integer
                 _SelectorForm = New frmMasterFileSelect("useevents", "payloc", _
                                                         .CurrDataTable, False, .CurrSortMode)
                 _SelectorForm.ShowDialog()
+                _SelectorForm.Dispose()
             Catch ex As Exception
 
             End Try
