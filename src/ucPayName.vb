@@ -358,6 +358,7 @@ Public Class ucPayName
             ' dialog replaces the previous one in _SelectorForm on every click.
             _SelectorForm = New frmMasterFileSelect("useevents", "payname", Me.CurrDataTable, False, CType(Me.CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
