@@ -150,6 +150,7 @@ Public Class ucPayScheduleOrig
         qtbPaySchedule10.Text = orig(9)
         _SelectorForm = New frmMasterFileSelectOrig("useevents", "pay schedule", True)
         _SelectorForm.ShowDialog()
+        _SelectorForm.Dispose()
     End Sub
 
     ''' <summary>
