@@ -169,6 +169,7 @@ Public Class ucPayType
         ' reach this control while ShowDialog blocks.
         _SelectorForm = New frmMasterFileSelectOrig("useevents", "pay type", True)
         _SelectorForm.ShowDialog()
+        _SelectorForm.Dispose()
 
     End Sub
 
