@@ -143,9 +143,13 @@ On Error Resume Next
           Case frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric
             values(i - 1) = FormatNumericTextBox(txtbox)
           Case Else
-            ' Non-numeric codes are passed with CurrCodeDef.Length and a space fill, so entries
-            ' share one width.
-            values(i - 1) = GetFixedLengthString(txtbox.Text, Me.CurrCodeDef.Length, " "c, True)
+            ' When padvalues is True, non-numeric codes are passed with CurrCodeDef.Length and a
+            ' space fill, so entries share one width.
+            If padvalues Then
+              values(i - 1) = GetFixedLengthString(txtbox.Text, Me.CurrCodeDef.Length, " "c, True)
+            Else
+              values(i - 1) = txtbox.Text
+            End If
         End Select
       End If
     Next
@@ -319,6 +323,7 @@ On Error Resume Next
       ' and ReturnData to it.
       _SelectorForm = New frmMasterFileSelect("useevents", "payschedule", CurrDataTable, False, CurrSortMode)
       _SelectorForm.ShowDialog()
+      _SelectorForm.Dispose()
     Catch ex As Exception
 
     End Try
