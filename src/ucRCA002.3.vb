@@ -273,6 +273,21 @@ Partial Public Class ucRCA002
             qtbRetireeCoverageCode1.Focus()
             Return False
         End If
+        If data.RmpRetireeCovCode(1).Trim <> "" AndAlso Not IsNumeric(data.RmpRetireeCovCode(1)) Then
+            DisplayStatus("Retiree Coverage Code must be a number")
+            qtbRetireeCoverageCode2.Focus()
+            Return False
+        End If
+        If data.RmpRetireeCovCode(2).Trim <> "" AndAlso Not IsNumeric(data.RmpRetireeCovCode(2)) Then
+            DisplayStatus("Retiree Coverage Code must be a number")
+            qtbRetireeCoverageCode3.Focus()
+            Return False
+        End If
+        If data.RmpRetireeCovCode(3).Trim <> "" AndAlso Not IsNumeric(data.RmpRetireeCovCode(3)) Then
+            DisplayStatus("Retiree Coverage Code must be a number")
+            qtbRetireeCoverageCode4.Focus()
+            Return False
+        End If
 
         'RetireeEffRp---------------------------------------
         If __MPE Then
