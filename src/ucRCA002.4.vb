@@ -171,10 +171,10 @@ Partial Public Class ucRCA002
 
             ' OK, must have been a good entry.
             If _Details Is Nothing OrElse _Details.Length = 0 Then
-                ' An empty first slot, like the single slot DeleteAll leaves, is filled in place
+                ' An empty single slot, like the one DeleteAll leaves, is filled in place
                 ' instead of growing the array.
                 ReDim _Details(0)
-            ElseIf _Details(0) IsNot Nothing Then
+            ElseIf _Details(0) IsNot Nothing OrElse _Details.Length > 1 Then
                 ReDim Preserve _Details(_Details.Length)
             End If
             _Details(_Details.Length - 1) = oItem
@@ -244,6 +244,8 @@ Partial Public Class ucRCA002
 
             ' Notify the Form that changes have been made.
             DisplayUsersec(UNSAVED)
+            _Saved = False
+            RaiseEvent EnableSaveButton(True)
 
         Catch ex As Exception
         End Try
@@ -329,6 +331,8 @@ Partial Public Class ucRCA002
 
         ' Notify the Form that changes have been made.
         DisplayUsersec(UNSAVED)
+        _Saved = False
+        RaiseEvent EnableSaveButton(True)
 
     End Sub
 
@@ -422,14 +426,14 @@ Partial Public Class ucRCA002
             Next
 
             ' Now get the sorted array
-            ReDim tmpDetails(_Details.Length - 1)
+            ReDim tmpDetails(sl.Count - 1)
 
             Enumerator = sl.GetEnumerator
             ' The array is filled from the end backwards, so the newest month lands in the last
-            ' slot listed first by the enumerator. For example, 201901 and 202003 in a three-slot
-            ' array give slot 2 = 201901, slot 1 = 202003, and slot 0 left Nothing. The array
-            ' length never changes, and any skipped entries leave Nothing slots at the front.
-            i = _Details.Length - 1
+            ' slot listed first by the enumerator. For example, 201901 and 202003 give
+            ' slot 1 = 201901 and slot 0 = 202003. The array holds only the kept entries, so
+            ' skipped entries leave no Nothing slots.
+            i = sl.Count - 1
             While Enumerator.MoveNext
                 Value = Enumerator.Current
                 tmpDetails(i) = Value.Value
