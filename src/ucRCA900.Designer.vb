@@ -322,7 +322,7 @@ Partial Class ucRCA900
         Me.qtbEndingPayrollsAfter.EnforceUpperCase = True
         Me.qtbEndingPayrollsAfter.HasAssociateLabel = False
         Me.qtbEndingPayrollsAfter.Location = New System.Drawing.Point(328, 201)
-        Me.qtbEndingPayrollsAfter.MaxLength = 30
+        Me.qtbEndingPayrollsAfter.MaxLength = 2
         Me.qtbEndingPayrollsAfter.MoneyPrecision = 2
         Me.qtbEndingPayrollsAfter.Name = "qtbEndingPayrollsAfter"
         Me.qtbEndingPayrollsAfter.Size = New System.Drawing.Size(21, 20)
