@@ -18,6 +18,7 @@ Public Class ucRCA900
         optDIErrorCode.Checked = False
         optDIName.Checked = True
         qcbDistricts.SelectedIndex = 0
+        qcbDistricts_SelectionChangeCommitted(Nothing, Nothing)
         qchkReportZeroUnits.Checked = False
         qchkCreateRetControlRecords.Checked = False
         qtbStartingPayrollsBefore.Clear()
