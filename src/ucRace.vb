@@ -117,7 +117,7 @@ Public Class ucRace
 
     ''' <summary>
     ''' Returns exactly Count entries. Numeric codes are formatted, and other codes are padded with
-    ''' spaces to the definition length. A box that fails leaves its entry as Nothing.
+    ''' spaces to the definition length when padvalues is True. A box that fails leaves its entry as Nothing.
     ''' </summary>
     Public Function GetValues(Optional ByVal padvalues As Boolean = True) As String()
         On Error Resume Next
@@ -128,8 +128,10 @@ Public Class ucRace
                 Dim currCtl As TELTANORTextBox = Me.Controls(ctlName)
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     ss(i - 1) = FormatNumericTextBox(currCtl)
-                Else
+                ElseIf padvalues Then
                     ss(i - 1) = GetFixedLengthString(currCtl.Text, Me.CurrCodeDef.Length, " "c, True)
+                Else
+                    ss(i - 1) = currCtl.Text
                 End If
 
             End If
@@ -294,6 +296,7 @@ Public Class ucRace
             ' modal dialog is open.
             _SelectorForm = New frmMasterFileSelect("useevents", "race", Me.CurrDataTable, False, Me.CurrSortMode)
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
             Exit Sub
         End Try
