@@ -387,6 +387,7 @@ Public Class ucRaceEthnic
 
 
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
