@@ -414,6 +414,7 @@ Public Class ucReportCodes
             ' dialog.
             _SelectorForm = New frmMasterFileSelect("useevents", "repcode", CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
