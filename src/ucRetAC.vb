@@ -168,6 +168,7 @@ Partial Public Class ucRetAC
         ' ReturnData and SetupDataEX for this dialog while ShowDialog blocks.
         _SelectorForm = New frmMasterFileSelectOrig("useevents", "ret account", True)
         _SelectorForm.ShowDialog()
+        _SelectorForm.Dispose()
     End Sub
 
     ''' <summary>
