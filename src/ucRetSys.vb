@@ -323,6 +323,7 @@ Public Class ucRetSys
                 ' dialog reach this control.
                 _SelectorForm = New frmMasterFileSelect("useevents", "retsys", .CurrDataTable, False, .CurrSortMode)
                 _SelectorForm.ShowDialog()
+                _SelectorForm.Dispose()
 
             Catch ex As Exception
 
