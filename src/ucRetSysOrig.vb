@@ -148,7 +148,11 @@ Public Class ucRetSysOrig
         ' A new dialog is created on each click, and assigning it to the WithEvents field wires
         ' ReturnData and SetupData to this control.
         _SelectorForm = New frmMasterFileSelectOrig("useevents", "ret system", False)
-        _SelectorForm.ShowDialog()
+        Try
+            _SelectorForm.ShowDialog()
+        Finally
+            _SelectorForm.Dispose()
+        End Try
     End Sub
 
     Private Sub _SelectorForm_ReturnData(ByVal s() As String) _
