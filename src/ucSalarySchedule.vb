@@ -132,8 +132,12 @@ Public Class ucSalarySchedule
                     If .Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         mValues(i - 1) = modGlobal.FormatNumericTextBox(qtb)
                     Else
-                        ' Text codes are padded with spaces to the code definition's length.
-                        mValues(i - 1) = CoreRoutines.GetFixedLengthString(qtb.Text, .Length, " "c, True)
+                        ' Text codes are padded with spaces to the code definition's length when padvalues is set.
+                        If padvalues Then
+                            mValues(i - 1) = CoreRoutines.GetFixedLengthString(qtb.Text, .Length, " "c, True)
+                        Else
+                            mValues(i - 1) = qtb.Text
+                        End If
                     End If
                 End With
             End If
@@ -302,6 +306,7 @@ Public Class ucSalarySchedule
             _SelectorForm = New frmMasterFileSelect("useevents", "salaryschedule", Me.CurrDataTable, False, CType(Me.CurrSortMode, frmMasterFileSelect.SortMode))
             ' The dialog is modal, so ReturnData fills the boxes before this call returns.
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
