@@ -223,7 +223,8 @@ Public Class ucStatDedProfile
         With Me
             On Error Resume Next
             If s Is Nothing Then Exit Sub
-            ' Boxes past the returned count keep their old text. Returned items beyond ten are
+            .ClearField()
+            ' Boxes past the returned count are left empty. Returned items beyond ten are
             ' dropped because no such box exists, and items past Count still land in hidden boxes.
             For n As Integer = 0 To s.Length - 1
                 Dim fname As String = "qtbCode" & (n + 1).ToString
@@ -391,6 +392,7 @@ Public Class ucStatDedProfile
                 ' ShowDialog is modal; the picker's SetupData and ReturnData events arrive while
                 ' it is open.
                 _SelectorForm.ShowDialog()
+                _SelectorForm.Dispose()
             Catch ex As Exception
                 'ignore
             End Try
