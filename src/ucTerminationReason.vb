@@ -465,6 +465,7 @@ Public Class ucTerminationReason
             ' closes.
             _SelectorForm = New frmMasterFileSelect("useevents", "terminationreason", CurrDataTable, False, CurrSortMode)
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
