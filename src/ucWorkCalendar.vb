@@ -363,6 +363,7 @@ Public Class ucWorkCalendar
             _SelectorForm = New frmMasterFileSelect("useevents", "workcalendar", Me.CurrDataTable, False, Me.CurrSortMode)
 
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
