@@ -344,6 +344,7 @@ Public Class ucWorkLocation
             ' open.
             _SelectorForm = New frmMasterFileSelect("useevents", "workloc", Me.CurrDataTable, False, CType(Me.CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
             'eat exception
         End Try
