@@ -37,7 +37,7 @@ Public Class uctlAccountClass
         If district.No.Trim = String.Empty Or district.YrNo.Trim = String.Empty Then
             mode = DATA_FORM_MODE.OPENING_MODE
         End If
-        _mode = mode
+        Me.Mode = mode
 
     End Sub
 
@@ -241,7 +241,7 @@ Public Class uctlAccountClass
                     BackgroundWorker1.RunWorkerAsync()
                 End If
             Catch ex As Exception
-
+                Call MsgBox(ex.Message)
             End Try
         End If
 
