@@ -286,6 +286,7 @@ Public Class DataManager
         SearchSocket.TaskInfo = New ServerTaskInfo(_Application, _Module, _Task)
         Dim sc As New ServerCommandInfo(SearchSocket.TaskInfo, _MessageCommand, _MessageOption, "00", "N", theRequestBuffer)
         _IsProcessing = True
+        _Error = False
         With SearchSocket
             .CommandInfo = sc
             .SendCommand(.TaskInfo, .CommandInfo)
