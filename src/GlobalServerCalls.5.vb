@@ -57,7 +57,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 
     Private Shared Sub ProcessGetDPERSAPPT(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
         'perform processing here when server responds
-        If MH.strCmd <> STR_03 And MH.strOption <> "10" Then
+        If MH.strCmd <> STR_03 Or MH.strOption <> "10" Then
             Exit Sub
         End If
 
@@ -183,7 +183,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 
     Private Shared Sub ProcessUpdateDPERSAPPT(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
         'perform processing here when server responds
-        If MH.strCmd <> STR_04 And MH.strOption <> "06" Then
+        If MH.strCmd <> STR_04 Or MH.strOption <> "06" Then
             Exit Sub
         End If
 
@@ -264,7 +264,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 
     Private Shared Sub ProcessGetPERSXML(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
         'perform processing here when server responds
-        If MH.strCmd <> "07" And MH.strOption <> "05" Then
+        If MH.strCmd <> "07" Or MH.strOption <> "05" Then
             Exit Sub
         End If
 
@@ -356,7 +356,7 @@ Partial Public NotInheritable Class GlobalServerCalls
     End Function
 
     Private Shared Sub ProcessGetPERSXMLDownload(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
-        If MH.strCmd <> "07" And MH.strOption <> "06" Then
+        If MH.strCmd <> "07" Or MH.strOption <> "06" Then
             Exit Sub
         End If
 
@@ -453,7 +453,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 
     Private Shared Sub ProcessGetPPERSCAPDLXML(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
         'perform processing here when server responds
-        If MH.strCmd <> "07" And MH.strOption <> "05" Then
+        If MH.strCmd <> "07" Or MH.strOption <> "05" Then
             Exit Sub
         End If
 
@@ -539,7 +539,7 @@ Partial Public NotInheritable Class GlobalServerCalls
     End Function
 
     Private Shared Sub ProcessGetPPERSCAPDLXMLDownload(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
-        If MH.strCmd <> "07" And MH.strOption <> "06" Then
+        If MH.strCmd <> "07" Or MH.strOption <> "06" Then
             Exit Sub
         End If
 
