@@ -586,8 +586,7 @@ Partial Public NotInheritable Class GlobalServerCalls
     End Sub
 
     ''' <summary>
-    ''' Unlike the calls above, this one does not check the busy flags and adds its handlers without
-    ''' removing them first.
+    ''' Unlike the calls above, this one does not check the busy flags.
     ''' </summary>
     Friend Shared Function CallForPERSLoadHistory(ByRef SearchSocket As TELTANORSocketProxy, parms As String) As String()
         ' If nothing fills it, the result is a one-element array whose element is Nothing.
@@ -597,7 +596,9 @@ Partial Public NotInheritable Class GlobalServerCalls
             .Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS
             .ResetRecords()
             .SuppressStatus = True
+            RemoveHandler .NotifyReceiveComplete, AddressOf ProcessCallForPERSLoadHistory
             AddHandler .NotifyReceiveComplete, AddressOf ProcessCallForPERSLoadHistory
+            RemoveHandler .NotifyServerTimeout, AddressOf HandleTimeout
             AddHandler .NotifyServerTimeout, AddressOf HandleTimeout
         End With
         _IsProcessing = True
