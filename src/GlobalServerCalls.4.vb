@@ -150,8 +150,8 @@ Partial Public NotInheritable Class GlobalServerCalls
                                              ByRef MH As MessageHeaderNET, _
                                              ByVal strInfo As String, _
                                              ByVal ServerReqStatus As ServerRequestStatus)
-        ' A reply is accepted when either the command is 03 or the option is 08.
-        If MH.strCmd = STR_03 Or MH.strOption = "08" Then
+        ' A reply is accepted only when the command is 03 and the option is 08.
+        If MH.strCmd = STR_03 And MH.strOption = "08" Then
             Try
                 Dim Records() As String
                 ' _IsProcessing is raised before _IsSearching is cleared. The caller then drops
@@ -321,7 +321,7 @@ Partial Public NotInheritable Class GlobalServerCalls
                                                 ByVal strInfo As String, _
                                                 ByVal ServerReqStatus As ServerRequestStatus)
 
-        If MH.strCmd = STR_04 Or MH.strOption = STR_04 Then
+        If MH.strCmd = STR_04 And MH.strOption = STR_04 Then
             Try
                 Dim Records() As String
 
@@ -400,7 +400,7 @@ Partial Public NotInheritable Class GlobalServerCalls
                                              ByRef MH As MessageHeaderNET, _
                                              ByVal strInfo As String, _
                                              ByVal ServerReqStatus As ServerRequestStatus)
-        If MH.strCmd = STR_03 Or MH.strOption = "09" Then
+        If MH.strCmd = STR_03 And MH.strOption = "09" Then
             Try
                 Dim Records() As String
                 _IsProcessing = True
@@ -487,8 +487,8 @@ Partial Public NotInheritable Class GlobalServerCalls
                                                 ByVal strInfo As String, _
                                                 ByVal ServerReqStatus As ServerRequestStatus)
 
-        ' A reply is accepted when either the command is 04 or the option is 05.
-        If MH.strCmd = STR_04 Or MH.strOption = "05" Then
+        ' A reply is accepted only when the command is 04 and the option is 05.
+        If MH.strCmd = STR_04 And MH.strOption = "05" Then
             Try
                 Dim Records() As String
 
@@ -565,8 +565,8 @@ Partial Public NotInheritable Class GlobalServerCalls
                                              ByRef MH As MessageHeaderNET, _
                                              ByVal strInfo As String, _
                                              ByVal ServerReqStatus As ServerRequestStatus)
-        ' A reply is accepted when either the command is 03 or the option is 11.
-        If MH.strCmd = STR_03 Or MH.strOption = "11" Then
+        ' A reply is accepted only when the command is 03 and the option is 11.
+        If MH.strCmd = STR_03 And MH.strOption = "11" Then
             Try
                 Dim Records() As String
                 _IsProcessing = True
