@@ -322,6 +322,7 @@ Public Class LoadSTRSorPERS
 
         lngRecSize = CInt(MH.strRec_Size)
         strTempRecords = SplitRecords(strRecords, lngRecSize)
+        If strTempRecords Is Nothing Then strTempRecords = New String() {}
         If __MPE Then
         End If
 
@@ -371,6 +372,7 @@ Public Class LoadSTRSorPERS
         If MH.strStatus = "03" Then
             ' files found OK
             strTempRecords = SplitRecords(strRecords, lngRecSize)
+            If strTempRecords Is Nothing Then strTempRecords = New String() {}
             _CheckLogFilesFound = True
             ' One LoggedFiles is built per fixed-length record. FromString does not read the
             ' instance it is called on; loggedFile only serves to call it.
