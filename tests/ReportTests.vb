@@ -185,6 +185,8 @@ Public Class ReportTests
             If strip.Visible Then Assert.True(strip.Height >= 22, strip.Name & " is " & strip.Height & " pixels high")
         Next
         Fill(form, parts(1))
+        ' Before any preset is saved, Retrieve leaves the screen as the user filled it.
+        Click(form, "tlStrpBttnRetrieve")
         Dim before As Integer = Jobs().Count
 
         Click(form, "tlStrpBttnSubmit")
