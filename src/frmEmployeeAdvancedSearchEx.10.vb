@@ -14,8 +14,8 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 #Region " Validations "
 
     ''' <summary>
-    ''' Checks a month and day with no year. February accepts only days below 29, so the 29th is
-    ''' always rejected. Other months are checked by building a date in a fixed year, so a bad month
+    ''' Checks a month and day with no year. February accepts days 1 to 29, so the leap day passes.
+    ''' Other months are checked by building a date in a fixed year, so a bad month
     ''' or day makes the constructor throw and the method returns False.
     ''' </summary>
     Private Function ValidateMonthDateCombination(ByVal MM As Integer, ByVal DD As Integer) As Boolean
@@ -27,7 +27,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         tmpyear = 2007
 
         If MM = 2 Then
-            If DD > 0 AndAlso DD < 29 Then
+            If DD > 0 AndAlso DD < 30 Then
                 Return True
             Else
                 Return False
