@@ -321,8 +321,11 @@ Public Partial Class frmCARTPI
                 System.Windows.Forms.Application.DoEvents()
             End While
         Catch ex As Exception
+            RemoveHandler _RetMaster.NotifyGetRecordsDone, AddressOf RetMasterDataRcvd
             _IsSearching = False
             _IsProcessing = False
+            ReDim _RetMasters(-1)
+            DisplayStatus(ex.Message)
         Finally
             CloseProgress()
         End Try
