@@ -465,6 +465,11 @@ Public Class EmployeeSearchTests
         a.tscmbSavedSearches.SelectedIndex = 1
         Assert.Equal("CL", a.ucEmpType.GetValues(False)(0).Trim)
         Assert.Equal("", a.ucJobCode.GetValues(False)(0).Trim)
+        ' Deleting the first saved search moves the others up: the next one is now first.
+        a.tsbDeleteSettings.PerformClick()
+        Assert.Equal(New Object() {" ", "Certificated staff", "Management"}, a.tscmbSavedSearches.Items.Cast(Of Object).ToArray)
+        a.tscmbSavedSearches.SelectedIndex = 1
+        Assert.Equal("CE", a.ucEmpType.GetValues(False)(0).Trim)
     End Sub
 
     ''' <summary>Picks the employee type and saves the search under the name, which is asked in an input box.</summary>
