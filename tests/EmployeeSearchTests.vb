@@ -376,6 +376,14 @@ Public Class EmployeeSearchTests
         a.tsbPerformSearch.PerformClick()
         Assert.True(Harness.WaitFor(Function() Not a.Visible))
         Assert.Equal(New String() {"JOHNSON, ROBERT", "SMITH, JOHN A"}, GridNames())
+        ' A leap-day birthday is a month/day the search takes.
+        a = OpenAdvancedSearch()
+        a.tsbClearFields.PerformClick()
+        a.mskBirthDateMDStart.Text = "02/29"
+        a.mskBirthDateMDEnd.Text = "02/29"
+        a.tsbPerformSearch.PerformClick()
+        Assert.DoesNotContain(Harness.Messages, Function(m) m.Contains("Illegal month/day combination"))
+        Assert.True(Harness.WaitFor(Function() Not a.Visible))
     End Sub
 
     <Fact>
