@@ -411,7 +411,7 @@ Partial Public Class frmMain
         Catch ex As Exception
             Try
                 With Me
-                    SetupFormCaption(Me, formTitle + ApplicationFriendlyName, CType(_DistrictsDictionary(UserDiNo), DISTRICT).Name + " - " + UserDiName, "TELTANOR/OASIS")
+                    SetupFormCaption(Me, formTitle + ApplicationFriendlyName, UserDiNo + " - " + UserDiName, "TELTANOR/OASIS")
                 End With
             Catch ex1 As Exception
                 ' This last fallback uses no dictionary lookup, so a caption is always set even
