@@ -759,6 +759,7 @@ TryOne:     'First, check if there are any forms opened in the list
         Try
             TELTANORSystem.TELTANORNetBase.TELTANORClass.HelpAddRequest(1, 32, "")
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(Me, "Unable to open the help manual." & vbCrLf & ex.Message, "Help", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Sub
 
