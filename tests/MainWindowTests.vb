@@ -370,6 +370,16 @@ Public Class MainWindowTests
             "Invalid Hotkey Selection: This Hotkey has already been assigned to " & vbCrLf & "Employees Missing from Control File List." & vbCrLf & "Please select a different combination."},
             Harness.Messages.ToArray())
         Assert.Null(Node("OP21").HotKey)
+
+        ' A hot key with Shift and Alt but no Ctrl opens with both checked, so OK keeps it.
+        AnswerHotKeyDialog(False, True, True, 17)
+        ClickNode(Node("OP21"), MouseButtons.Right)
+        f.tsmAssignHotkey.PerformClick()
+        Assert.Equal("Hotkey: Alt+Shift+R", Node("OP21").ToolTipText)
+        Harness.ModalHandler = Sub(d As Form) CType(d, frmHotKeySetting).btnOK.PerformClick()
+        ClickNode(Node("OP21"), MouseButtons.Right)
+        f.tsmAssignHotkey.PerformClick()
+        Assert.Equal("Hotkey: Alt+Shift+R", Node("OP21").ToolTipText)
     End Sub
 
 #End Region
