@@ -322,6 +322,7 @@ Partial Friend Class frmPERSData
         Catch ex As Exception
             _IsSearching = False
             _IsProcessing = False
+            RemoveHandler _MTransCtl.NotifyGetRecordsDone, AddressOf MTransCtlDataRcvd
             ToggleCancelButton(False)
             CloseProgress(False)
             Return False
