@@ -175,6 +175,7 @@ Partial Friend Class frmPERSData_Developer
         Catch ex As Exception
             _IsSearching = False
             _IsProcessing = False
+            RemoveHandler _RetMaster.NotifyGetRecordsDone, AddressOf RetMasterDataRcvd
             CloseProgress(False)
 
         End Try
