@@ -380,7 +380,7 @@ Public Class frmRCA640
                         If CoreRoutines.BlankStringValue(Strings.Left(strInfo, 4)) Then 'no job number retrieved
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
-                            RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf Me.ProcessReport
+                            RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf Me.ProcessReport
                             RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                             _IsProcessing = False
                         Else
@@ -431,11 +431,11 @@ Public Class frmRCA640
                                 intJobScriptEntries += CInt(totPgs)
                             ' Status 03 and any unknown status end the processing wait.
                             Case "03"
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf Me.ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf Me.ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                             Case Else
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf Me.ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf Me.ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                         End Select
