@@ -329,7 +329,7 @@ Public Class frmRCA650
                         If CoreRoutines.BlankStringValue(Strings.Left(strInfo, 4)) Then
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
-                            RemoveHandler _SCBJobMenu.NotifyReceiveComplete, New MySocketCallBack.NotifyReceiveCompleteEventHandler(AddressOf ProcessReport)
+                            RemoveHandler _SCBJobMenu.NotifyProcessCommand, New MySocketCallBack.NotifyProcessCommandEventHandler(AddressOf ProcessReport)
                             RemoveHandler _SCBJobMenu.NotifyServerTimeout, New MySocketCallBack.NotifyServerTimeoutEventHandler(AddressOf HandleTimeout)
                             _IsProcessing = False
                         Else
@@ -347,12 +347,12 @@ Public Class frmRCA650
                                 Exit Sub
                             Case "02"
                             Case "03"
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, New MySocketCallBack.NotifyReceiveCompleteEventHandler(AddressOf ProcessReport)
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, New MySocketCallBack.NotifyProcessCommandEventHandler(AddressOf ProcessReport)
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, New MySocketCallBack.NotifyServerTimeoutEventHandler(AddressOf HandleTimeout)
                                 _IsProcessing = False
                                 Exit Sub
                             Case Else
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, New MySocketCallBack.NotifyReceiveCompleteEventHandler(AddressOf ProcessReport)
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, New MySocketCallBack.NotifyProcessCommandEventHandler(AddressOf ProcessReport)
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, New MySocketCallBack.NotifyServerTimeoutEventHandler(AddressOf HandleTimeout)
                                 _IsProcessing = False
                                 Exit Sub
