@@ -476,7 +476,7 @@ Friend Class frmRCA340
                             If TELTANORNetBase.CoreRoutines.BlankStringValue(Strings.Left(strInfo, 4)) Then
                                 _StatusMessage = "Error launching Job!"
                                 _ReportMessage = _StatusMessage
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                             Else
@@ -499,14 +499,14 @@ Friend Class frmRCA340
                                     GoTo ProcessScriptLines
                                 Case "03" 'Download complete
 
-                                    RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                    RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                     RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                     _IsProcessing = False
                                     Exit Sub
 
                                 Case Else 'Download complete
 
-                                    RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                    RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                     RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                     _IsProcessing = False
                                     Exit Sub
