@@ -158,6 +158,7 @@ Public Class frmRCA670
         ' Script pages from this submit are stored starting at index 0, overwriting whatever the
         ' last job left.
         intJobScriptEntries = 0
+        ReDim holdJobScript(1)
         frmJobScript.RichTextBox1.Clear()
 
         'collect data
@@ -394,7 +395,7 @@ Public Class frmRCA670
                         If CoreRoutines.BlankStringValue(Strings.Left(strInfo, 4)) = True Then
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
-                            RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                            RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                             RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                             _IsProcessing = False
                         Else
@@ -439,11 +440,11 @@ Public Class frmRCA670
                                 intJobScriptEntries += lineNumber
                             Case "03"
                                 'jobscript finished
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                             Case Else
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                         End Select
