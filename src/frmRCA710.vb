@@ -187,6 +187,7 @@ Public Class frmRCA710
 
         ' Resetting the count makes the new job's script overwrite holdJobScript from index 0.
         intJobScriptEntries = 0
+        ReDim holdJobScript(1)
         frmJobScript.RichTextBox1.Clear()
 
         Select Case _ReportSelection
@@ -343,7 +344,7 @@ Public Class frmRCA710
                             'Changed logic to just report an error and cleanup, but don't try to open a job.
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
-                            RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                            RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                             RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                             _IsProcessing = False
                         Else
