@@ -172,6 +172,7 @@ Public Class frmRCA740
 
         ' Restarts the job script at the first entry for this submit.
         intJobScriptEntries = 0
+        ReDim holdJobScript(1)
         My.Forms.frmJobScript.RichTextBox1.Clear()
 
         Select Case ReportSelection
@@ -347,7 +348,7 @@ Public Class frmRCA740
                         If CoreRoutines.BlankStringValue(Strings.Left(strInfo, 4)) Then
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
-                            RemoveHandler EntryPoint._SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                            RemoveHandler EntryPoint._SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                             RemoveHandler EntryPoint._SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                             _IsProcessing = False
                         Else
@@ -370,12 +371,12 @@ Public Class frmRCA740
                                 'go ahead and process this message
                             Case "03"
                                 'server has cancelled processing
-                                RemoveHandler EntryPoint._SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler EntryPoint._SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler EntryPoint._SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                                 Exit Sub
                             Case Else
-                                RemoveHandler EntryPoint._SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler EntryPoint._SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler EntryPoint._SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                                 Exit Sub
