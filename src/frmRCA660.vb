@@ -193,14 +193,15 @@ Public Class frmRCA660
     End Sub
 
     ''' <summary>
-    ''' Job script lines from an earlier submit stay in holdJobScript after this display is cleared;
-    ''' new lines overwrite them from index 0 as they arrive.
+    ''' holdJobScript is cleared with this display; new lines are written from index 0 as they
+    ''' arrive.
     ''' </summary>
     Private Sub Submit()
         ' This may need to change depending on the report selections
         Dim strParms As String = ""
         ' Reset the counter used for HISTORY and RECALL JOBSCRIPT
         intJobScriptEntries = 0
+        ReDim holdJobScript(1)
         frmJobScript.RichTextBox1.Clear()
 
         ' ----- Check Validity -
