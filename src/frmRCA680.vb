@@ -241,6 +241,7 @@ Partial Public Class frmRCA680
         'Setup variable to accumulate Job Script messages.
 
         intJobScriptEntries = 0
+        ReDim holdJobScript(1)
         ' Each submission starts with a zero script count and empty viewer text.
         frmJobScript.RichTextBox1.Clear()
 
