@@ -246,6 +246,7 @@ Public Class frmRCA681
         ' The entry count restarts at zero so a new job script is written from the first slot of
         ' holdJobScript.
         intJobScriptEntries = 0
+        ReDim holdJobScript(1)
         frmJobScript.RichTextBox1.Clear()
 
         Select Case ReportSelection 'Sets Submit button mouse-click actions depending on Report Selected
