@@ -18,8 +18,7 @@ Public Class frmRCA720
     Private _SSManager As TELTANORStatusStripManager
     Friend errorMsg As String
     ''' <summary>
-    ''' Shared across instances. Holds the job script from the most recent submission that returned
-    ''' one.
+    ''' Shared across instances. Holds the job script of the most recent submission.
     ''' </summary>
     Public Shared holdJobScript(1) As String
     Private intJobScriptEntries As Integer
@@ -194,6 +193,7 @@ Public Class frmRCA720
         Dim JobSubmissionType As String
 
         ' initializes variables
+        ReDim holdJobScript(1)
         intJobScriptEntries = 0
         ' Resetting the count means the script returned for this submission overwrites
         ' holdJobScript from index 0.
