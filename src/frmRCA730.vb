@@ -163,6 +163,7 @@ Public Class frmRCA730
 
         ' Resetting the count makes the next script start again at index 0 of holdJobScript.
         intJobScriptEntries = 0
+        ReDim holdJobScript(1)
         My.Forms.frmJobScript.RichTextBox1.Clear()
 
         Select Case ReportSelection
