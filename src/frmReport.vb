@@ -209,6 +209,7 @@ Public Class frmReport
         Dim timeX As TimeSpan
         ' Restarts the job-script index so a new job's lines are written from index 0.
         intJobScriptEntries = 0
+        ReDim holdJobScript(1)
 
         frmJobScript.RichTextBox1.Clear()
         Select Case _ReportSelection
