@@ -86,7 +86,7 @@ Partial Friend Class frmSTRSData
                     End If
 
                 Case .Columns("colRetAcctCode").Index
-                    If Not Int32.TryParse(column.Value.ToString, intValue) Then
+                    If Not Int32.TryParse(text, intValue) Then
                         column.Value = String.Empty
                     Else
                         column.Value = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(text, 2, "0"c, False)
@@ -114,7 +114,7 @@ Partial Friend Class frmSTRSData
                     End If
 
                 Case .Columns("colRetPayCode").Index
-                    If Not Int32.TryParse(column.Value.ToString, intValue) Then
+                    If Not Int32.TryParse(text, intValue) Then
                         column.Value = String.Empty
                     Else
                         column.Value = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(text, 2, "0"c, False)
@@ -140,7 +140,7 @@ Partial Friend Class frmSTRSData
                     End If
 
                 Case .Columns("colRetContCode").Index
-                    If Not Int32.TryParse(column.Value.ToString, intValue) Then
+                    If Not Int32.TryParse(text, intValue) Then
                         column.Value = String.Empty
                     Else
                         column.Value = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(text, 2, "0"c, False)
@@ -192,7 +192,7 @@ Partial Friend Class frmSTRSData
                     End If
 
                 Case .Columns("colWrNo").Index
-                    If Not Int32.TryParse(column.Value.ToString, intValue) Then
+                    If Not Int32.TryParse(text, intValue) Then
                         column.Value = String.Empty
                     Else
                         column.Value = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(text, 8, "0"c, False)
