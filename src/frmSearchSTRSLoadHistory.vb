@@ -135,7 +135,7 @@ Public Class frmSearchSTRSLoadHistory
         Catch ex As Exception
             Try
                 SetupFormCaption(Me, "Search for Files", _
-                                  CType(_DistrictsDictionary(QSSNETBase.TELTANORClass.UserDiNo), DISTRICT).Name & _
+                                  QSSNETBase.TELTANORClass.UserDiNo & _
                                   " - " & _
                                   QSSNETBase.TELTANORClass.UserDiName, "TELTANOR/OASIS")
             Catch ex1 As Exception
