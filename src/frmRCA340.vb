@@ -537,9 +537,9 @@ ProcessScriptLines:
         Else
             intLineLength = 128
         End If
-        ' lngLines is a Double, so this division is floating-point. For a 144-character block at
-        ' 72 per line, 144 / 72 = 2 and Mod is 0, so the result is 2 lines.
-        lngLines = strInfo.Length / intLineLength
+        ' Whole lines first: for a 144-character block at 72 per line, 144 \ 72 = 2 and Mod is
+        ' 0, so the result is 2 lines.
+        lngLines = strInfo.Length \ intLineLength
         If strInfo.Length Mod intLineLength <> 0 Then
 
             lngLines += 1
