@@ -373,7 +373,7 @@ Public Class frmRCA630
                                 Else
                                     charsPerLine = 128
                                 End If
-                                jobScriptEntries = strInfo.Length / charsPerLine
+                                jobScriptEntries = strInfo.Length \ charsPerLine
                                 If strInfo.Length Mod charsPerLine <> 0 Then
                                     jobScriptEntries = jobScriptEntries + 1
                                 End If
