@@ -409,9 +409,9 @@ Public Class frmRCA640
                                 ' Each job-script line is a fixed-width slice of strInfo: 72
                                 ' characters when the server data type is MPE, otherwise 128. For
                                 ' example, 300 characters at 128 give a remainder of 44, so totPgs
-                                ' is 2.34 + 1 = 3.34 and the loop below runs for 1, 2 and 3.
+                                ' is 2 + 1 = 3 and the loop below runs for 1, 2 and 3.
                                 Dim a40remainder As Long = strInfo.Length Mod intDataLineSize
-                                totPgs = CLng(strInfo.Length) / intDataLineSize
+                                totPgs = CLng(strInfo.Length) \ intDataLineSize
                                 If a40remainder <> 0 Then
                                     totPgs += 1
                                 End If
