@@ -379,7 +379,7 @@ Public Class frmRCA650
         Dim x As Double
         ' For an exact multiple this is the line count. For example, 256 characters at width 128
         ' give 2 lines.
-        x = strInfo.Length / sLength
+        x = strInfo.Length \ sLength
         If strInfo.Length Mod sLength <> 0 Then x = x + 1
         ' ReDim Preserve keeps earlier lines. intJobScriptEntries is the offset where this reply's
         ' lines start.
