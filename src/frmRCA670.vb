@@ -424,7 +424,7 @@ Public Class frmRCA670
                                     lineSize = 128
                                 End If
                                 'script (cmdc = 03, optc = 01)
-                                lineNumber = strInfo.Length / lineSize
+                                lineNumber = strInfo.Length \ lineSize
                                 If strInfo.Length Mod lineSize <> 0 Then
                                     lineNumber += 1
                                 End If
