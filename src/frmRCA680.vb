@@ -470,10 +470,10 @@ Partial Public Class frmRCA680
                                 End If
                                 ' This is the number of fixed-width script lines in the block,
                                 ' rounded up. For example, 300 characters at 128 per line gives
-                                ' 2.34, plus 1 for the remainder, so 3.34. The loop then takes
+                                ' 2, plus 1 for the remainder, so 3. The loop then takes
                                 ' slices at positions 1, 129 and 257, and the last slice is 44
-                                ' characters long. intJobScriptEntries grows by CInt(3.34) = 3.
-                                Dim db2 As Double = strInfo.Length / numScriptLines
+                                ' characters long. intJobScriptEntries grows by 3.
+                                Dim db2 As Double = strInfo.Length \ numScriptLines
                                 If ((strInfo.Length Mod numScriptLines) <> 0) Then db2 += 1
                                 ' Preserve keeps the lines from earlier blocks of the same job.
                                 ' New lines are appended after intJobScriptEntries, which Submit
