@@ -438,10 +438,9 @@ Public Class frmRCA681
                                 End If
 
                                 ' The reply is cut into fixed-width lines. For example, 150
-                                ' characters at width 72 gives 150/72 = 2.083; the remainder of 6
-                                ' adds one, giving 3.083, so CInt gives 3 slots and the loop runs
-                                ' three times.
-                                dPer = strInfo.Length / lngDataLineLen
+                                ' characters at width 72 gives 2 whole lines; the remainder of 6
+                                ' adds one, giving 3 slots, and the loop runs three times.
+                                dPer = strInfo.Length \ lngDataLineLen
 
                                 If strInfo.Length Mod lngDataLineLen <> 0 Then
                                     dPer = dPer + 1
