@@ -370,7 +370,7 @@ Public Class frmRCA710
                                 Else
                                     iRowSize = 128
                                 End If
-                                indCntMax = strInfo.Length / iRowSize
+                                indCntMax = strInfo.Length \ iRowSize
                                 If strInfo.Length Mod iRowSize <> 0 Then
                                     indCntMax = indCntMax + 1
                                 End If
