@@ -414,7 +414,7 @@ lblCloseWindow:
                 ' data type is MPE, 128 otherwise. A partial last record still counts, so 144
                 ' characters from an MPE server make 2 lines and 200 make 3, the last one holding
                 ' 56 characters.
-                intInfoScriptEntries = (strInfo.Length / intRecordSize)
+                intInfoScriptEntries = (strInfo.Length \ intRecordSize)
                 If (strInfo.Length Mod intRecordSize) <> 0 Then intInfoScriptEntries += 1
 
                 ' Preserve keeps lines already stored from earlier responses of the same
