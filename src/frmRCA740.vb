@@ -397,7 +397,7 @@ Public Class frmRCA740
         ' Dividing the length by the line width gives the number of fixed-width lines in this
         ' message, plus one for a partial last line. For example, 144 characters at width 72 give
         ' exactly 2 lines.
-        intJobScriptLines = strInfo.Length / dblSize
+        intJobScriptLines = strInfo.Length \ dblSize
         If strInfo.Length Mod dblSize <> 0 Then intJobScriptLines = intJobScriptLines + 1
         ' Preserve keeps lines stored by earlier messages of the same submit, and new lines are
         ' written after intJobScriptEntries.
