@@ -449,7 +449,7 @@ Public Class frmRCA820
         If proxy.ServerDataType = "MPE" Then jobParDilim = 72 Else jobParDilim = 128
         ' Slice width for the job script: 72 characters when the proxy's ServerDataType is "MPE",
         ' 128 for anything else.
-        Dim AMT As Double = CDbl(strInfo.Length) / CDbl(jobParDilim) : If strInfo.Length Mod jobParDilim Then AMT += 1
+        Dim AMT As Double = strInfo.Length \ jobParDilim : If strInfo.Length Mod jobParDilim Then AMT += 1
         ' Grows the shared array past the entries already written, so each reply packet's lines
         ' land after those of earlier packets.
         ReDim Preserve holdJobScript(CInt(AMT) + intJobScriptEntries)
