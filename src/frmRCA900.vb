@@ -489,7 +489,7 @@ JobScripting:
 
         ' Splits the reply into fixed-width lines: 72 columns for MPE servers and 128 otherwise.
         ' For example, 256 characters at 128 columns give 2 lines.
-        intTotalLines = strInfo.Length / intLineLength
+        intTotalLines = strInfo.Length \ intLineLength
         If strInfo.Length Mod intLineLength <> 0 Then
             intTotalLines += 1
         End If
