@@ -506,10 +506,9 @@ processJobScript:
             jobScriptLineLength = 128
         End If
 
-        ' The count is a Double. An exact multiple gives its quotient, so 144 characters at width
-        ' 72 give 2 lines. Any remainder adds one to the fractional quotient before CInt and the
-        ' loop bound use it.
-        lngJobScriptEntries = ((strInfo.Length) / jobScriptLineLength)
+        ' An exact multiple gives its quotient, so 144 characters at width 72 give 2 lines. Any
+        ' remainder adds one line for the partial last one.
+        lngJobScriptEntries = ((strInfo.Length) \ jobScriptLineLength)
 
         If strInfo.Length Mod jobScriptLineLength <> 0 Then
             lngJobScriptEntries = lngJobScriptEntries + 1
