@@ -161,6 +161,7 @@ Public Class ReportTests
     <InlineData("OP32", "qcbDistricts=01;qchkReportZeroUnits=Y;optDIErrorCode=Y;qtbStartingPayrollsBefore=07;qtbEndingPayrollsAfter=06;qtbRetSys1=02;qtbRetAC1=11;qtbPaySchedule1=M12;qtbPayType1=REG",
                 "RCA900ST", "01Y2N070602{8}11{18}M12{57}REG{37}")>
     <InlineData("OP16", "qtbReportTitle=STRS TAPE;qcbDistricts=01;qtbYear=25;qtbMonth=06", "RCA820ST", "STRS TAPE{21}012506")>
+    <InlineData("OP16", "qtbReportTitle=STRS TAPE;qcbDistricts=02;qtbYear=25;qtbMonth=06", "RCA820ST", "STRS TAPE{21}022506")>
     <InlineData("RCA825", "qtbReportTitle=PERS TAPE;qcbDistricts=01;qtbYear=25;qtbMonth=13", "RCA825ST", "PERS TAPE{21}012513")>
     <InlineData("CARTGEN", "qtxtReportName=PAYABLES;qtxtRefFrom=100;qtxtRefTo=200;qtxtPayFrom=5;qtxtPayTo=9;qcboSortBy=2",
                 "PCL100ST", "PAYABLES{22}0001000002000000050000092")>
