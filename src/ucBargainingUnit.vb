@@ -132,7 +132,11 @@ Public Class ucBargainingUnit
                     If .Type = MasterfileCodeDef.CodeType.Numeric Then
                         arr(i - 1) = FormatNumericTextBox(contCode)
                     Else
-                        arr(i - 1) = CoreRoutines.GetFixedLengthString(contCode.Text, Me.CurrCodeDef.Length, " "c, True)
+                        If padvalues Then
+                            arr(i - 1) = CoreRoutines.GetFixedLengthString(contCode.Text, Me.CurrCodeDef.Length, " "c, True)
+                        Else
+                            arr(i - 1) = contCode.Text
+                        End If
                     End If
                 End With
             End If
