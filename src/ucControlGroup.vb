@@ -209,10 +209,14 @@ Public Class ucControlGroup
                     If .Type = MasterfileCodeDef.CodeType.Numeric Then 'Format numeric data
                         values(i - 1) = FormatNumericTextBox(txtBox)
                     Else
-                        ' Non-numeric codes are padded with spaces to the defined length. The last
+                        ' Non-numeric codes are padded with spaces to the defined length when padvalues is True. The last
                         ' argument is always True here because this branch only runs for
                         ' non-Numeric types.
-                        values(i - 1) = TELTANORNetBase.CoreRoutines.GetFixedLengthString(txtBox.Text, .Length, " ", .Type <> MasterfileCodeDef.CodeType.Numeric)
+                        If padvalues Then
+                            values(i - 1) = TELTANORNetBase.CoreRoutines.GetFixedLengthString(txtBox.Text, .Length, " ", .Type <> MasterfileCodeDef.CodeType.Numeric)
+                        Else
+                            values(i - 1) = txtBox.Text
+                        End If
                     End If
                 End With
             End If
