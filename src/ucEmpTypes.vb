@@ -131,10 +131,14 @@ Public Class ucEmpTypes
                     With Me.CurrCodeDef
                         If .Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                             ' Numeric codes come back in the form FormatNumericTextBox gives them.
-                            ' Other codes are padded with spaces to the definition length.
+                            ' Other codes are padded with spaces to the definition length when padvalues is True.
                             s(i - 1) = FormatNumericTextBox(qtb)
                         Else
-                            s(i - 1) = CoreRoutines.GetFixedLengthString(qtb.Text, .Length, " "c, True)
+                            If padvalues Then
+                                s(i - 1) = CoreRoutines.GetFixedLengthString(qtb.Text, .Length, " "c, True)
+                            Else
+                                s(i - 1) = qtb.Text
+                            End If
                         End If
                     End With
                 End If
