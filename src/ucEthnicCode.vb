@@ -156,9 +156,13 @@ Public Class ucEthnicCode
                     If .Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         valores.SetValue(FormatNumericTextBox(novoCtl), i - 1)
                     Else
-                        ' Non-numeric codes are fixed to CurrCodeDef.Length with spaces (Chr(32))
+                        ' When padvalues is True, non-numeric codes are fixed to CurrCodeDef.Length with spaces (Chr(32))
                         ' as fill.
-                        valores.SetValue(TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(novoCtl.Text, .Length, Chr(32), True), i - 1)
+                        If padvalues Then
+                            valores.SetValue(TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(novoCtl.Text, .Length, Chr(32), True), i - 1)
+                        Else
+                            valores.SetValue(novoCtl.Text, i - 1)
+                        End If
                     End If
                 End With
 
