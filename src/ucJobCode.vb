@@ -147,7 +147,7 @@ Public Class ucJobCode
     Public Function GetValues(Optional ByVal padvalues As Boolean = True) As String()
         On Error Resume Next
         ' Returns only the first Count boxes. Numeric codes come back formatted. Other codes are
-        ' passed through GetFixedLengthString with the definition's Length.
+        ' passed through GetFixedLengthString with the definition's Length when padvalues is True.
         Dim values(Me.Count - 1) As String
         For i = 1 To Me.Count
             Dim tName As String = "qtbCode" & i.ToString
@@ -157,7 +157,11 @@ Public Class ucJobCode
                     If .Type = MasterfileCodeDef.CodeType.Numeric Then
                         values(i - 1) = FormatNumericTextBox(currCtrl)
                     Else
-                        values(i - 1) = CoreRoutines.GetFixedLengthString(currCtrl.Text, .Length, " "c, True)
+                        If padvalues Then
+                            values(i - 1) = CoreRoutines.GetFixedLengthString(currCtrl.Text, .Length, " "c, True)
+                        Else
+                            values(i - 1) = currCtrl.Text
+                        End If
                     End If
                 End With
             End If
