@@ -135,8 +135,12 @@ Public Class ucPayCode
           If .Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
             multiple(i - 1) = FormatNumericTextBox(qtbCode)
           Else
-            ' Alphanumeric codes are fitted to the code definition length with spaces.
-            multiple(i - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(qtbCode.Text, .Length, " "c, True)
+            ' Alphanumeric codes are fitted to the code definition length with spaces when padvalues is True.
+            If padvalues Then
+              multiple(i - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(qtbCode.Text, .Length, " "c, True)
+            Else
+              multiple(i - 1) = qtbCode.Text
+            End If
           End If
         End With
       End If
