@@ -162,7 +162,11 @@ Public Class ucPayName
                     Case frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric
                         TextBoxes(i - 1) = FormatNumericTextBox(qtb)
                     Case Else
-                        TextBoxes(i - 1) = CoreRoutines.GetFixedLengthString(qtb.Text, Me.CurrCodeDef.Length, " "c, True)
+                        If padvalues Then
+                            TextBoxes(i - 1) = CoreRoutines.GetFixedLengthString(qtb.Text, Me.CurrCodeDef.Length, " "c, True)
+                        Else
+                            TextBoxes(i - 1) = qtb.Text
+                        End If
                 End Select
 
             End If
