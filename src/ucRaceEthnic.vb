@@ -178,9 +178,13 @@ Public Class ucRaceEthnic
                     If .Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         s(ind - 1) = FormatNumericTextBox(txtBox)
                     Else
-                        ' Alphanumeric codes are padded with spaces to the defined code length.
-                        s(ind - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(
-                            txtBox.Text, .Length, " "c, True)
+                        ' Alphanumeric codes are padded with spaces to the defined code length when padvalues is True.
+                        If padvalues Then
+                            s(ind - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(
+                                txtBox.Text, .Length, " "c, True)
+                        Else
+                            s(ind - 1) = txtBox.Text
+                        End If
                     End If
                 End With
 
