@@ -238,8 +238,12 @@ Public Class ucReportCodes
                         Case frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric
                             values(i - 1) = FormatNumericTextBox(ctrl)
                         Case Else
-                            ' Non-numeric codes are padded with spaces to CurrCodeDef.Length.
-                            values(i - 1) = CoreRoutines.GetFixedLengthString(ctrl.Text, CurrCodeDef.Length, " "c, True)
+                            ' Non-numeric codes are padded with spaces to CurrCodeDef.Length when padvalues is True.
+                            If padvalues Then
+                                values(i - 1) = CoreRoutines.GetFixedLengthString(ctrl.Text, CurrCodeDef.Length, " "c, True)
+                            Else
+                                values(i - 1) = ctrl.Text
+                            End If
                     End Select
                 End If
             Next
