@@ -143,9 +143,13 @@ Public Class ucRetSys
                         If .Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                             parr(i - 1) = FormatNumericTextBox(qtb)
                         Else
-                            ' Alphanumeric codes are brought to exactly CurrCodeDef.Length
+                            ' When padvalues is True, alphanumeric codes are brought to exactly CurrCodeDef.Length
                             ' characters with spaces, so every entry has the same width.
-                            parr(i - 1) = CoreRoutines.GetFixedLengthString(qtb.Text, CurrCodeDef.Length, " "c, True)
+                            If padvalues Then
+                                parr(i - 1) = CoreRoutines.GetFixedLengthString(qtb.Text, CurrCodeDef.Length, " "c, True)
+                            Else
+                                parr(i - 1) = qtb.Text
+                            End If
                         End If
                     End With
                 End If
