@@ -161,10 +161,14 @@ Public Class ucStatDedProfile
                         If .Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                             values(n - 1) = FormatNumericTextBox(currfield)
                         Else
-                            ' Alphanumeric codes are padded with spaces to the code definition's
+                            ' When padvalues is True, alphanumeric codes are padded with spaces to the code definition's
                             ' Length.
-                            values(n - 1) = _
-                                TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(currfield.Text, .Length, " "c, True)
+                            If padvalues Then
+                                values(n - 1) = _
+                                    TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(currfield.Text, .Length, " "c, True)
+                            Else
+                                values(n - 1) = currfield.Text
+                            End If
                         End If
                     End With
                 End If
