@@ -151,7 +151,11 @@ Public Class ucTerminationReason
                     If .Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         values(i - 1) = FormatNumericTextBox(txt)
                     Else
-                        values(i - 1) = CoreRoutines.GetFixedLengthString(txt.Text, .Length, " "c, True)
+                        If padvalues Then
+                            values(i - 1) = CoreRoutines.GetFixedLengthString(txt.Text, .Length, " "c, True)
+                        Else
+                            values(i - 1) = txt.Text
+                        End If
                     End If
                 End With
             End If
