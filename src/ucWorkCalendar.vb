@@ -161,10 +161,14 @@ Public Class ucWorkCalendar
                     If .Type = MasterfileCodeDef.CodeType.Numeric Then
                         result(counter - 1) = modGlobal.FormatNumericTextBox(qtbCode)
                     Else
-                        ' Alphanumeric codes go through GetFixedLengthString with
+                        ' When padvalues is True, alphanumeric codes go through GetFixedLengthString with
                         ' CurrCodeDef.Length and a space fill. Numeric codes take the result of
                         ' FormatNumericTextBox.
-                        result(counter - 1) = CoreRoutines.GetFixedLengthString(qtbCode.Text, CurrCodeDef.Length, " "c, True)
+                        If padvalues Then
+                            result(counter - 1) = CoreRoutines.GetFixedLengthString(qtbCode.Text, CurrCodeDef.Length, " "c, True)
+                        Else
+                            result(counter - 1) = qtbCode.Text
+                        End If
                     End If
                 End With
             End If
