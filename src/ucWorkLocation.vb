@@ -287,8 +287,12 @@ Public Class ucWorkLocation
                         ' raw box text.
                         values(idx - 1) = FormatNumericTextBox(qtbCodeToGet)
                     Else
-                        ' Other codes are padded with spaces to CurrCodeDef.Length.
-                        values(idx - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(qtbCodeToGet.Text, Me.CurrCodeDef.Length, " "c, True)
+                        ' Other codes are padded with spaces to CurrCodeDef.Length when padvalues is True.
+                        If padvalues Then
+                            values(idx - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(qtbCodeToGet.Text, Me.CurrCodeDef.Length, " "c, True)
+                        Else
+                            values(idx - 1) = qtbCodeToGet.Text
+                        End If
                     End If
 
                 End With
