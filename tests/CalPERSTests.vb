@@ -119,6 +119,16 @@ Public Class CalPERSTests
         Assert.Equal({"11", "26", "SMITH-JONES"}, Cells(g.Rows(0)).Take(3))
         Assert.Equal({"HRUS", Date.Today.ToString("MM/dd/yyyy")}, Cells(g.Rows(0)).Skip(21).Take(2))
         Assert.Equal({"01", "26"}, Cells(g.Rows(1)).Take(2))
+
+        ' A row removed straight after the refresh, with no other edit, can be saved; the search
+        ' then drops the removal again.
+        g.CurrentCell = g.Rows(1).Cells(0)
+        Harness.Answers.Enqueue(DialogResult.Yes)
+        f.tsbDeleteRow.PerformClick()
+        Assert.Equal(1, g.Rows.Count)
+        Assert.True(f.tsbSaveAndStay.Enabled)
+        u.Search("")
+        Assert.Equal(2, g.Rows.Count)
     End Sub
 
 #End Region
