@@ -272,6 +272,10 @@ Public Class PeriodAndLoadTests
         Assert.Equal({"Closed", "Closed", "Reopened", "Closed", "Closed", "Open", Nothing}, {"01", "02", "03", "04", "05", "06", "07"}.Select(Function(m) CStr(YearRow(f, m).Cells("colStatus").Value)))
         Assert.Equal("10/21/2024", CStr(YearRow(f, "03").Cells("colDateReopened").Value))
 
+        ' Save and Close with nothing changed saves nothing and leaves the form open.
+        f.tsbSaveClose.PerformClick()
+        Assert.True(f.Visible)
+
         ' Only the closed months are hidden when "Closed" is unticked.
         f.qchkShowClosed.Checked = False
         Assert.Equal({False, True, True, True}, {"01", "03", "06", "07"}.Select(Function(m) YearRow(f, m).Visible))
@@ -295,6 +299,13 @@ Public Class PeriodAndLoadTests
         Assert.Equal({"C", "C", "O", "R"}, {"012503", "012506", "012507", "012501"}.Select(Function(k) Period(k).MtcStatus))
         ' The grid is read again after the save.
         Assert.Equal({"Closed", "Closed", "Open"}, {"03", "06", "07"}.Select(Function(m) CStr(YearRow(f, m).Cells("colStatus").Value)))
+
+        ' A plain Save that saves every change keeps the form open, the earlier Save and Close
+        ' notwithstanding.
+        YearRow(f, "02").Cells("colChangeStatus").Value = "True"
+        f.tsbSave.PerformClick()
+        Assert.Equal("R", Period("012502").MtcStatus)
+        Assert.True(f.Visible)
     End Sub
 
 #End Region
