@@ -450,11 +450,10 @@ Partial Public Class frmMain
                 fs.Write(byteData, 0, byteData.Length)
             Catch ex3 As Exception
             Finally
+                fs.Close()
                 Try
                     File.Decrypt(tempFile)
                 Catch ex As Exception
-                Finally
-                    fs.Close()
                 End Try
             End Try
 
