@@ -484,7 +484,7 @@ Public Class frmEmployeeControlList_RCA620
                             _StatusMessage = "Error launching Job!"
                             _ReportMessage = _StatusMessage
 
-                            RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                            RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                             RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                             _IsProcessing = False
                         Else
@@ -541,13 +541,13 @@ Public Class frmEmployeeControlList_RCA620
 
                             ' "03" ends the reply and releases Submit's second wait.
                             Case "03"
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                                 Exit Sub
 
                             Case Else
-                                RemoveHandler _SCBJobMenu.NotifyReceiveComplete, AddressOf ProcessReport
+                                RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
                                 RemoveHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
                                 _IsProcessing = False
                                 Exit Sub
