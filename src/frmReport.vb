@@ -601,6 +601,7 @@ processJobScript:
 
     Private Sub RetrievePCL100()
 
+        If RetrieveData() Is Nothing Then Exit Sub
 
         With PCL100
             ' Each RetrieveData() call runs GetUserPreset again, so six reads are made per
