@@ -22,7 +22,7 @@ Partial Friend Class frmSTRSData
         FieldName = ""
 
         If Not String.IsNullOrEmpty(dst.DstStatus) Then
-            If BlankStringValue(dst.DstStatus) OrElse "AInew".Contains(dst.DstStatus) = False Then
+            If BlankStringValue(dst.DstStatus) OrElse Not (dst.DstStatus = "A" OrElse dst.DstStatus = "I" OrElse dst.DstStatus = "new") Then
                 MsgOut &= "Status must be A or I.  "
                 FieldName = "DstStatus"
             End If
