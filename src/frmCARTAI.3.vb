@@ -20,6 +20,7 @@ Partial Public Class frmCARTAI
     Private Sub frmCARTAI_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' Stops the timer first so its Tick does not touch the progress bar while the form closes.
+        Dim timerWasOn As Boolean = tmrCloseProgress.Enabled
         tmrCloseProgress.Enabled = False
 
         ' Bounds are saved only in the normal state, so maximized or minimized sizes are never
@@ -34,6 +35,7 @@ Partial Public Class frmCARTAI
             Me.Focus()
             If Not ConfirmClose(Description()) Then
                 e.Cancel = True
+                tmrCloseProgress.Enabled = timerWasOn
                 Exit Sub
             End If
         End If
