@@ -83,6 +83,7 @@ Public Partial Class frmCARTPI
 
     End Sub
     Private Sub frmCARTPI_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        Dim timerWasOn As Boolean = tmrCloseProgress.Enabled
         tmrCloseProgress.Enabled = False
 
         'Saves the screen position and size for next time
@@ -96,7 +97,10 @@ Public Partial Class frmCARTPI
         If _IsDirty Then
             Me.BringToFront()
             Me.Focus()
-            If Not ConfirmClose(Me.Description) Then e.Cancel = True
+            If Not ConfirmClose(Me.Description) Then
+                e.Cancel = True
+                tmrCloseProgress.Enabled = timerWasOn
+            End If
         End If
     End Sub
 
