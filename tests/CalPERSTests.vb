@@ -49,7 +49,7 @@ Public Class CalPERSTests
 
 #End Region
 
-#Region " J25 CARTMP "
+#Region " CARTMP "
 
     <Fact>
     Public Sub RetirementMasterMyCalPERS_FromTheMenu_ShowsTheRowsAndSavesTheChangedSet()
@@ -133,7 +133,7 @@ Public Class CalPERSTests
 
 #End Region
 
-#Region " J26 CARTAI "
+#Region " CARTAI "
 
     <Fact>
     Public Sub AppointmentId_FromTheCommandLine_ChangesAddsAndDeletesRowsAndSavesTheSet()
@@ -194,7 +194,7 @@ Public Class CalPERSTests
 
 #End Region
 
-#Region " J27 CARTPI "
+#Region " CARTPI "
 
     <Fact>
     Public Sub EmployeePersId_FromTheCommandLine_RefusesAnIdInUseThenChangesAndDeletesTheId()
@@ -270,7 +270,7 @@ Public Class CalPERSTests
 
 #End Region
 
-#Region " J59 CARTXX "
+#Region " CARTXX "
 
     ''' <summary>
     ''' Last month open, the month before closed, the one before that reopened, the fourth without
@@ -320,7 +320,7 @@ Public Class CalPERSTests
 
 #End Region
 
-#Region " J60 CARTXDP "
+#Region " CARTXDP "
 
     <Fact>
     Public Sub XmlFiles_ListTheLiveTestAndPrePayrollFilesByMonthOrCode()
@@ -366,7 +366,7 @@ Public Class CalPERSTests
 
 #End Region
 
-#Region " J61 download "
+#Region " download "
 
     ''' <summary>
     ''' The file comes as length-prefixed lines cut into chunks of the server's size: an empty

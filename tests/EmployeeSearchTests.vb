@@ -4,7 +4,7 @@ Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.BackEnd
 
 ''' <summary>
-''' Finding employees (J8-J13, J62): the main window's quick search and results, the recently viewed
+''' Finding employees: the main window's quick search and results, the recently viewed
 ''' employees and predefined lists, the advanced search with its code lists, pickers and saved
 ''' searches, and the search help, run against the back-end stand-in's employee store.
 ''' </summary>
@@ -66,7 +66,7 @@ Public Class EmployeeSearchTests
 
 #End Region
 
-#Region " Employee.Search (issue 6) "
+#Region " Employee.Search "
 
     <Fact>
     Public Sub Search_BySsnAndLastName_ReturnsTheStoredEmployees()
@@ -104,10 +104,10 @@ Public Class EmployeeSearchTests
 
 #End Region
 
-#Region " J8 quick search "
+#Region " quick search "
 
     <Fact>
-    Public Sub J8_QuickSearch_FillsTheGridAndShowsTheFirstEmployee()
+    Public Sub QuickSearch_FillsTheGridAndShowsTheFirstEmployee()
         Harness.Run(GetType(EmployeeSearchTests), NameOf(QuickSearchScript))
     End Sub
 
@@ -155,7 +155,7 @@ Public Class EmployeeSearchTests
     End Sub
 
     <Fact>
-    Public Sub J8_SearchSpecValidation_StopsEmptyAndMalformedValues()
+    Public Sub SearchSpecValidation_StopsEmptyAndMalformedValues()
         Harness.Run(GetType(EmployeeSearchTests), NameOf(ValidationScript))
     End Sub
 
@@ -177,10 +177,10 @@ Public Class EmployeeSearchTests
 
 #End Region
 
-#Region " J9 results "
+#Region " results "
 
     <Fact>
-    Public Sub J9_Results_StepThroughSelectAndClear()
+    Public Sub Results_StepThroughSelectAndClear()
         Harness.Run(GetType(EmployeeSearchTests), NameOf(ResultsScript))
     End Sub
 
@@ -217,7 +217,7 @@ Public Class EmployeeSearchTests
     End Sub
 
     <Fact>
-    Public Sub J9_DistrictFilter_RowsOfDistrictsNotAllowedAreNotSelected()
+    Public Sub DistrictFilter_RowsOfDistrictsNotAllowedAreNotSelected()
         ' HRUSER may see district 01 only.
         Harness.Run(StoreWithUserSecurity("CHGDIS0", "Y"), GetType(EmployeeSearchTests), NameOf(DistrictFilterScript))
     End Sub
@@ -269,10 +269,10 @@ Public Class EmployeeSearchTests
 
 #End Region
 
-#Region " J10 grid output and print screen "
+#Region " grid output and print screen "
 
     <Fact>
-    Public Sub J10_GridOutputAndPrintScreen_WriteFiles()
+    Public Sub GridOutputAndPrintScreen_WriteFiles()
         Harness.Run(GetType(EmployeeSearchTests), NameOf(OutputScript))
     End Sub
 
@@ -294,10 +294,10 @@ Public Class EmployeeSearchTests
 
 #End Region
 
-#Region " J11 recently viewed and predefined lists "
+#Region " recently viewed and predefined lists "
 
     <Fact>
-    Public Sub J11_RecentlyViewedAndPredefinedLists()
+    Public Sub RecentlyViewedAndPredefinedLists()
         Harness.Run(GetType(EmployeeSearchTests), NameOf(ListsScript))
     End Sub
 
@@ -331,10 +331,10 @@ Public Class EmployeeSearchTests
 
 #End Region
 
-#Region " J12 advanced search, J62 code picker "
+#Region " advanced search, code picker "
 
     <Fact>
-    Public Sub J12_AdvancedSearch_FillsItsCodeListsAndTheMainGrid()
+    Public Sub AdvancedSearch_FillsItsCodeListsAndTheMainGrid()
         Harness.Run(GetType(EmployeeSearchTests), NameOf(AdvancedSearchScript))
     End Sub
 
@@ -387,7 +387,7 @@ Public Class EmployeeSearchTests
     End Sub
 
     <Fact>
-    Public Sub J62_CodePicker_ChoosesSortsAndReturnsCodes()
+    Public Sub CodePicker_ChoosesSortsAndReturnsCodes()
         Harness.Run(GetType(EmployeeSearchTests), NameOf(PickerScript))
     End Sub
 
@@ -432,7 +432,7 @@ Public Class EmployeeSearchTests
     End Sub
 
     <Fact>
-    Public Sub J12_SavedSearch_IsReadBackAtTheNextStart()
+    Public Sub SavedSearch_IsReadBackAtTheNextStart()
         Dim store As String = Harness.NewStore()
         Harness.Run(store, GetType(EmployeeSearchTests), NameOf(SaveSearchScript))
         Harness.Run(store, GetType(EmployeeSearchTests), NameOf(ReadSavedSearchScript))
@@ -492,10 +492,10 @@ Public Class EmployeeSearchTests
 
 #End Region
 
-#Region " J13 search help "
+#Region " search help "
 
     <Fact>
-    Public Sub J13_SearchHelp_ShowsTheHelpResource()
+    Public Sub SearchHelp_ShowsTheHelpResource()
         Harness.Run(GetType(EmployeeSearchTests), NameOf(HelpScript))
     End Sub
 

@@ -3,10 +3,10 @@ Imports System.Reflection
 Imports TELTANORSystem.BackEnd
 
 ''' <summary>
-''' The main window's own jobs, run from the start as a user would: the menu tree (J4, J64, J65),
-''' favorites (J5), hot keys (J6), the window lists (J7), the settings and option toggles (J14,
-''' J15), recently submitted jobs and job scripts (J16, J17), status (J18), help (J19) and About
-''' (J20); and the rules they rest on (the tree's security filter, favourites order and
+''' The main window's own jobs, run from the start as a user would: the menu tree,
+''' favorites, hot keys, the window lists, the settings and option toggles,
+''' recently submitted jobs and job scripts, status, help and About; and the rules they rest on
+''' (the tree's security filter, favourites order and
 ''' duplicates, hot-key validation and the hot-key save string).
 ''' </summary>
 Public Class MainWindowTests
@@ -105,7 +105,7 @@ Public Class MainWindowTests
 
 #End Region
 
-#Region " J4, J64, J65 the menu tree "
+#Region " the menu tree "
 
     <Fact>
     Public Sub MenuTree_OpensTheModuleOfANode()
@@ -120,7 +120,7 @@ Public Class MainWindowTests
         Assert.EndsWith("Please select an employee", Harness.LastMessage())
         Assert.Null(Harness.OpenForm(Of frmRetMaster)())
 
-        ' The functions that do nothing yet say so (J64, J65), as does a node with no screen.
+        ' The functions that do nothing yet say so, as does a node with no screen.
         For Each id As String In {"OP04", "OP05", "OP06", "OP07", "OP26", "OP42"}
             ClickNode(Node(id), MouseButtons.Left)
             Assert.EndsWith("This function is not implemented", Harness.LastMessage())
@@ -195,7 +195,7 @@ Public Class MainWindowTests
 
 #End Region
 
-#Region " J5 favorites "
+#Region " favorites "
 
     <Fact>
     Public Sub Favorites_KeepTheirOrderAndComeBackAtTheNextStart()
@@ -270,7 +270,7 @@ Public Class MainWindowTests
 
 #End Region
 
-#Region " J6 hot keys "
+#Region " hot keys "
 
     <Fact>
     Public Sub HotKeys_OpenTheirModuleAndAreSavedAtExit()
@@ -384,7 +384,7 @@ Public Class MainWindowTests
 
 #End Region
 
-#Region " J7 window lists "
+#Region " window lists "
 
     <Fact>
     Public Sub WindowList_HoldsTheOpenNonEmployeeWindows()
@@ -416,7 +416,7 @@ Public Class MainWindowTests
 
 #End Region
 
-#Region " J14, J15 settings and option toggles "
+#Region " settings and option toggles "
 
     <Fact>
     Public Sub Settings_AreKeptForTheNextStart()
@@ -469,7 +469,7 @@ Public Class MainWindowTests
 
 #End Region
 
-#Region " J16, J17, J18 recent jobs, job script, status "
+#Region " recent jobs, job script, status "
 
     <Fact>
     Public Sub RecentJobs_ListTheJobsSubmittedFromTheJobForms()
@@ -501,7 +501,7 @@ Public Class MainWindowTests
         Assert.Equal("Employees Missing from Control File List", CStr(row.Cells(1).Value))
         Assert.Equal("RCA630ST", CStr(row.Cells(2).Value))
 
-        ' J17: the job form's script, shown again from the main window by Ctrl+J.
+        ' The job form's script, shown again from the main window by Ctrl+J.
         report.ViewJobScriptToolStripMenuItem.PerformClick()
         Dim script As frmJobScript = EntryPoint.JobScriptForm
         Assert.True(script.Visible)
@@ -513,7 +513,7 @@ Public Class MainWindowTests
         Assert.True(script.Visible)
         Assert.Contains("#J" & jobNumber, script.RichText)
 
-        ' J18: Ctrl+F12 shows the status lines, the job's among them.
+        ' Ctrl+F12 shows the status lines, the job's among them.
         Assert.True(PressKeys(Keys.Control Or Keys.F12))
         Dim status As Form = Application.OpenForms.Cast(Of Form).First(Function(x) x.Text.EndsWith(" - Status"))
         Assert.Contains(CType(status.Controls("lstStatus"), ListBox).Items.Cast(Of String), Function(line) line.EndsWith("Last Job " & jobNumber))
@@ -528,7 +528,7 @@ Public Class MainWindowTests
 
 #End Region
 
-#Region " J19, J20 help and About "
+#Region " help and About "
 
     <Fact>
     Public Sub HelpAndAbout_ShowTheFrameworkDialogs()

@@ -56,7 +56,7 @@ Public Class PeriodAndLoadTests
         Harness.WaitFor(Function() f.qlStatus.Text <> "")
     End Sub
 
-#Region " J28 CARTPCS "
+#Region " CARTPCS "
 
     <Fact>
     Public Sub CARTPCS_ClosesReopensAndOpensPeriods()
@@ -96,7 +96,7 @@ Public Class PeriodAndLoadTests
 
 #End Region
 
-#Region " J31 CARTLDS "
+#Region " CARTLDS "
 
     <Fact>
     Public Sub CARTLDS_SubmitsChecksAndLogsTheLoadJob()
@@ -142,7 +142,7 @@ Public Class PeriodAndLoadTests
 
 #End Region
 
-#Region " J32 CARTLDP, J33 load-history search, J34 logged files "
+#Region " CARTLDP, load-history search, logged files "
 
     <Fact>
     Public Sub CARTLDP_ChecksPeriodAndFilesSearchesHistoryAndDropsLoggedFiles()
@@ -171,7 +171,7 @@ Public Class PeriodAndLoadTests
         Assert.Contains("No files or one or more files were not found.", Harness.LastMessage())
         Dim jobsBefore As Integer = BackEndStore.ReadTable(BackEndJobs.JOB_TABLE).Count
 
-        ' J33: the November payroll files found in the history fill the file boxes.
+        ' The November payroll files found in the history fill the file boxes.
         Dim found As List(Of String) = Nothing
         Harness.ModalHandler =
             Sub(dialog As Form)
@@ -187,7 +187,7 @@ Public Class PeriodAndLoadTests
         Assert.Equal({"PA111326", "PA112526", "PA113026"}, found.OrderBy(Function(x) x))
         Assert.Equal(found.OrderBy(Function(x) x), {f.qtbPayHist01.Text, f.qtbPayHist02.Text, f.qtbPayHist03.Text}.OrderBy(Function(x) x))
 
-        ' J34: PA103026 was loaded for PERS before; left unticked it is dropped from the job.
+        ' PA103026 was loaded for PERS before; left unticked it is dropped from the job.
         f.qtbPayHist04.Text = "PA103026"
         Dim process As String = Nothing
         Harness.ModalHandler =
@@ -210,7 +210,7 @@ Public Class PeriodAndLoadTests
 
 #End Region
 
-#Region " J29 CARTPCP "
+#Region " CARTPCP "
 
     <Fact>
     Public Sub CARTPCP_FromMenu_ClosesThePeriodAndRefreshesTheOpenPersDataForm()
@@ -256,7 +256,7 @@ Public Class PeriodAndLoadTests
 
 #End Region
 
-#Region " J30 STRS reporting period control, whole year "
+#Region " STRS reporting period control, whole year "
 
     <Fact>
     Public Sub WholeYearStrsControl_FiltersByStateAndSavesSeveralChanges()

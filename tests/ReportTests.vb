@@ -3,8 +3,8 @@ Imports System.Text.RegularExpressions
 Imports TELTANORSystem.BackEnd
 
 ''' <summary>
-''' The batch reports launched on the job-menu server (J41-J57), their presets (J58) and the report
-''' code picker (J63).
+''' The batch reports launched on the job-menu server, their presets and the report
+''' code picker.
 ''' </summary>
 Public Class ReportTests
 
@@ -124,7 +124,7 @@ Public Class ReportTests
 
 #End Region
 
-#Region " J41-J58: each report through its form "
+#Region " each report through its form "
 
     ''' <summary>
     ''' Each report from the menu tree or the command line: the fields filled as the user fills
@@ -206,7 +206,7 @@ Public Class ReportTests
         Click(form, "ViewJobScriptToolStripMenuItem")
         Assert.Contains("!STREAM " & stream & ".!PJSCH.!PACT", JobScriptForm.RichText)
 
-        ' J58: the preset saved is read back into the cleared screen.
+        ' The preset saved is read back into the cleared screen.
         Click(form, "tlStrpBttnSave")
         Click(form, "tlStrpBttnClear")
         Click(form, "tlStrpBttnRetrieve")
@@ -301,7 +301,7 @@ Public Class ReportTests
     End Sub
 
     ''' <summary>
-    ''' J63: the report code picker lists the codes the server gives (account codes of the
+    ''' The report code picker lists the codes the server gives (account codes of the
     ''' retirement systems entered, the year's pay schedules, the comment types) and returns the
     ''' code picked to the form's field.
     ''' </summary>

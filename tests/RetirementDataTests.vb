@@ -116,7 +116,7 @@ Public Class RetirementDataTests
 
 #End Region
 
-#Region " Issue 5: RetMaster.GetRecords "
+#Region " RetMaster.GetRecords "
 
     <Fact>
     Public Sub RetMasterGetRecords_ReturnsTheActiveAndPreviousNamesOfOneEmployee()
@@ -153,7 +153,7 @@ Public Class RetirementDataTests
 
 #End Region
 
-#Region " J22 CARTRM "
+#Region " CARTRM "
 
     <Fact>
     Public Sub RetirementMaster_FromCommandLine_ShowsTheNamesAndSavesANewNameKeepingTheOldOneAsHistory()
@@ -257,7 +257,7 @@ Public Class RetirementDataTests
 
 #End Region
 
-#Region " J23 CARTRP "
+#Region " CARTRP "
 
     <Fact>
     Public Sub PersData_FromCommandLine_ShowsThePeriodsRowsAndSavesAChangedAndANewRow()
@@ -349,7 +349,7 @@ Public Class RetirementDataTests
 
 #End Region
 
-#Region " J24 CARTRS "
+#Region " CARTRS "
 
     <Fact>
     Public Sub StrsData_FromMenu_ShowsThePeriodsRowsSavesAnEditedRowAndAsksBeforeLeavingChanges()

@@ -3,8 +3,8 @@ Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.BackEnd
 
 ''' <summary>
-''' Start and sign on (J1), a module opened from the command line (J2) and exit with the settings
-''' saved or cleared (J3), through EntryPoint.main and frmMain against the back-end stand-in, and
+''' Start and sign on, a module opened from the command line and exit with the settings
+''' saved or cleared, through EntryPoint.main and frmMain against the back-end stand-in, and
 ''' the rules they rest on.
 ''' </summary>
 Public Class StartupTests
@@ -69,7 +69,7 @@ Public Class StartupTests
 
 #End Region
 
-#Region " J1 Start and sign on "
+#Region " Start and sign on "
 
     <Fact>
     Public Sub Start_ShowsTheMainFormWithTheMenuTreeTitleAndCaption()
@@ -145,7 +145,7 @@ Public Class StartupTests
 
 #End Region
 
-#Region " J2 Open one module from the command line "
+#Region " Open one module from the command line "
 
     <Fact>
     Public Sub CommandLine_OpensTheModuleFormAsTheOnlyWindow()
@@ -197,7 +197,7 @@ Public Class StartupTests
 
 #End Region
 
-#Region " J3 Exit "
+#Region " Exit "
 
     <Fact>
     Public Sub Exit_SavesTheSettingsAndTheNextStartReadsThemBack()
