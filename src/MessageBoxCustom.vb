@@ -17,16 +17,16 @@ Friend Class MessageBoxCustom
                             ByVal defaultButton As MessageBoxDefaultButton, ByVal OKButtonText As String, ByVal YesButtonText As String, _
                             ByVal NoButtonText As String, ByVal CancelButtonText As String, ByVal AbortButtonText As String, _
                             ByVal RetryButtonText As String, ByVal IgnoreButtonText As String, ByVal minimumwidth As Integer, _
-                            ByVal backgroundimagery As Image, ByVal alignText As System.Drawing.ContentAlignment, _
-                            ByVal BackgroundImageryLayout As ImageLayout) As System.Windows.Forms.DialogResult
+                            ByVal backgroundImage As Image, ByVal alignText As System.Drawing.ContentAlignment, _
+                            ByVal backgroundImageLayout As ImageLayout) As System.Windows.Forms.DialogResult
         Me.Text = caption
         Me.FormBorderStyle = FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.ShowInTaskbar = False
         Me.StartPosition = FormStartPosition.CenterScreen
-        Me.BackgroundImage = backgroundimagery
-        Me.BackgroundImageLayout = BackgroundImageryLayout
+        Me.BackgroundImage = backgroundImage
+        Me.BackgroundImageLayout = backgroundImageLayout
 
         Dim textLeft As Integer = MARGIN_SIZE
         Dim contentBottom As Integer = MARGIN_SIZE

@@ -442,12 +442,12 @@ Partial Public Class frmEmployeeAdvancedSearchEx
             Return Nothing
         End Get
     End Property
-    Public Property ControlsRepresentingDistDepedentFiles() As Control()
+    Public Property ControlsRepresentingDistDependentFiles() As Control()
         Get
-            Return _controlsRepresentingDeistDepedentFiles
+            Return _controlsRepresentingDistDependentFiles
         End Get
         Set(ByVal Value As Control())
-            _controlsRepresentingDeistDepedentFiles = Value
+            _controlsRepresentingDistDependentFiles = Value
         End Set
     End Property
     ''' <summary>

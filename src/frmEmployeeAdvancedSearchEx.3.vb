@@ -155,7 +155,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         ' InitializeComponent. Every entry must be a TELTANORComboBox, a TELTANORDateTimePicker,
         ' or a control with a ClearField method, because that is all
         ' EnableDisableDistDependentControlSelection can handle.
-        ControlsRepresentingDistDepedentFiles = New Control() {cmbEmpTypeOP, ucEmpType, cmbWorkLocOP, ucWorkLocation, _
+        ControlsRepresentingDistDependentFiles = New Control() {cmbEmpTypeOP, ucEmpType, cmbWorkLocOP, ucWorkLocation, _
                                                                cmbSalaryScheduleOP, ucSalarySchedule, cmbJobCodeOP, ucJobCode, _
                                                                cmbJobCatOP, ucJobCategory, cmbPayLocOP, ucPayLocation, _
                                                                cmbControlGrpOP, ucControlGroup, cmbRepCodeOP, ucRepCode, _
@@ -171,7 +171,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         ' the failing one.
         On Error Resume Next
 
-        For Each ctl As Control In ControlsRepresentingDistDepedentFiles
+        For Each ctl As Control In ControlsRepresentingDistDependentFiles
             ' The type match is exact, not TypeOf, so a subclass of either picker type goes to the
             ' Else branch and needs a ClearField method.
             If ctl.GetType Is GetType(TELTANORComboBox) Then

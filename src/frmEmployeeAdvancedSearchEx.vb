@@ -145,7 +145,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     Private _bargainingUnitRequested As Boolean
     Private _ethnicRequested As Boolean
     Private _reportCodeRequested As Boolean
-    Private _controlsRepresentingDeistDepedentFiles As System.Windows.Forms.Control()
+    Private _controlsRepresentingDistDependentFiles As System.Windows.Forms.Control()
     Private _currFY As String
 
 #End Region

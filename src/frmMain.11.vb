@@ -453,7 +453,7 @@ Partial Public Class frmMain
         'erase employee pool
         'now build employee pool
 
-        Dim triton2 As New Dictionary(Of String, Employee)
+        Dim employeePool As New Dictionary(Of String, Employee)
         With grdResults
             If .Rows IsNot Nothing Then
                 If .Rows.Count > 0 Then
@@ -464,10 +464,10 @@ Partial Public Class frmMain
                         thisEmp = CType(r.Tag, Employee.EMP_DATA)
                         realEmp = Employee.FromStructure(thisEmp)
                         ' When several rows share an SSN, the first row wins.
-                        If triton2.ContainsKey(realEmp.SSN) Then
+                        If employeePool.ContainsKey(realEmp.SSN) Then
                             'do nothing
                         Else
-                            triton2.Add(realEmp.SSN, realEmp)
+                            employeePool.Add(realEmp.SSN, realEmp)
                         End If
                     Next
 
@@ -476,7 +476,7 @@ Partial Public Class frmMain
             End If
         End With
 
-        EmployeeLoader.EmployeePool = triton2
+        EmployeeLoader.EmployeePool = employeePool
 
     End Sub
 

@@ -439,11 +439,11 @@ CleanUp:
                 Dim origDb As Databases.RETSYS.D_PERS_TRANS
                 ' Row.Tag holds the record loaded for that row. It is the baseline for
                 ' DPTDirty and the source of the SSN fields.
-                Dim bheaDb As Object = Row.Tag
-                If bheaDb Is Nothing Then
+                Dim rowTag As Object = Row.Tag
+                If rowTag Is Nothing Then
                     origDb = Nothing
                 Else
-                    origDb = DirectCast(bheaDb, Databases.RETSYS.D_PERS_TRANS)
+                    origDb = DirectCast(rowTag, Databases.RETSYS.D_PERS_TRANS)
                 End If
 
                 ' A row whose loaded record already has status "I" is left out of the save, as
@@ -621,7 +621,7 @@ CleanUp:
                         ' The SSN fields come from the loaded record, not the grid. They can
                         ' only count as a change if NewDpt's values differ from the loaded
                         ' ones.
-                        If bheaDb IsNot Nothing Then
+                        If rowTag IsNot Nothing Then
                             updateRecord.DptSsn = origDb.DptSsn
                             updateRecord.DptSsn0 = origDb.DptSsn0
                             updateRecord.DptSsn02 = origDb.DptSsn02

@@ -522,16 +522,16 @@ Public Class frmXMLDownloadFile
                 GoTo a2
             End If
 
-            Dim trouble As Boolean
+            Dim alreadyListed As Boolean
             For Each fldr As String In SettingsRCA341DownloadFolders
                 ' Folder names are compared case-insensitively, so "C:\Out\" and "c:\out\" count
                 ' as one folder.
                 If fldr.ToLower = folder.ToLower Then
-                    trouble = True
+                    alreadyListed = True
                     Exit For
                 End If
             Next fldr
-            If Not trouble Then
+            If Not alreadyListed Then
                 ReDim Preserve SettingsRCA341DownloadFolders(SettingsRCA341DownloadFolders.Length)
                 SettingsRCA341DownloadFolders(SettingsRCA341DownloadFolders.Length - 1) = folder
             End If

@@ -328,8 +328,8 @@ Public Class ucBargainingUnit
     Private Sub ChangeSelectionType(ByVal selType As MasterfileCodeSelectionType)
         '4.0.4 QC# 12831
         Try
-            Dim rangeSize As New Size(409, 26)
-            Dim rangeCodeSize As New Size(454, 26)
+            Dim singleSize As New Size(409, 26)
+            Dim rangeSize As New Size(454, 26)
             Dim codeWidth As Integer = 21
             Dim codeControlSpacing As Integer = codeWidth + 9
             Dim firstTextPos As Integer = codeControlSpacing + 2
@@ -339,7 +339,7 @@ Public Class ucBargainingUnit
             Dim rangeControlFirstPos As Integer = firstCodeLeftPos + codeWidth
             ' Width of one pair slot: 2*21+22 = 64. With firstTextPos = 32, pair 2 starts at
             ' 117+64 = 181 and its "to" box sits at 181+32 = 213.
-            Dim rangeControlHeight As Integer = 2 * codeWidth + 22
+            Dim pairPitch As Integer = 2 * codeWidth + 22
 
 
             Dim simpleStart As String = "qtbCode"
@@ -349,7 +349,7 @@ Public Class ucBargainingUnit
             ' Range mode sets the size before the loop. Simple mode sets it after. Either way this
             ' overrides any width set earlier by Count.
             If selType = MasterfileCodeSelectionType.Range Then
-                Me.Size = rangeCodeSize
+                Me.Size = rangeSize
                 For logicalPos As Integer = 2 To 10
                     Dim ctlName As String = simpleStart & logicalPos.ToString
                     Dim thisCtl As TELTANORTextBox = Me.Controls(ctlName)
@@ -357,7 +357,7 @@ Public Class ucBargainingUnit
                     If logicalPos Mod 2 = 0 Then
                         ' Even boxes are the "to" side of a pair. For qtbCode2: 117 + 0*64 + 32 =
                         ' 149.
-                        thisCtl.Location = New System.Drawing.Point(firstCodeLeftPos + ((CInt(logicalPos / 2) - 1) * rangeControlHeight + firstTextPos), rangeCodeTop)
+                        thisCtl.Location = New System.Drawing.Point(firstCodeLeftPos + ((CInt(logicalPos / 2) - 1) * pairPitch + firstTextPos), rangeCodeTop)
                         ' logicalPos is even here, so the division is exact and pair N uses label
                         ' lblRange_N.
                         Dim phyRangeNumber As Integer = logicalPos / 2
@@ -380,7 +380,7 @@ Public Class ucBargainingUnit
                             With thisRangeLbl
                                 ' The dash sits just right of the "from" box. Label 1 is at 117+21
                                 ' = 138, label 2 at 202.
-                                .Location = New System.Drawing.Point(rangeControlFirstPos + rangeControlHeight * (phyRangeNumber - 1), rangeControlTop)
+                                .Location = New System.Drawing.Point(rangeControlFirstPos + pairPitch * (phyRangeNumber - 1), rangeControlTop)
                                 .Visible = rangeVisible
                                 .BringToFront()
                             End With
@@ -388,7 +388,7 @@ Public Class ucBargainingUnit
                     Else
                         ' Odd boxes are the "from" side. logicalPos-1 is even, so CInt gets a
                         ' whole number. qtbCode3 lands at 117+64 = 181.
-                        thisCtl.Location = New System.Drawing.Point(firstCodeLeftPos + CInt((logicalPos - 1) / 2) * rangeControlHeight, rangeCodeTop)
+                        thisCtl.Location = New System.Drawing.Point(firstCodeLeftPos + CInt((logicalPos - 1) / 2) * pairPitch, rangeCodeTop)
                     End If
                     thisCtl.BringToFront()
                 Next
@@ -412,7 +412,7 @@ Public Class ucBargainingUnit
                         End If
                     End If
                 Next
-                Me.Size = rangeSize
+                Me.Size = singleSize
             End If
         Catch
         End Try

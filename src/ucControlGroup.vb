@@ -505,11 +505,11 @@ qtbCode1.Enter, qtbCode2.Enter, qtbCode3.Enter, qtbCode4.Enter, qtbCode5.Enter, 
         Dim isRange As Boolean
         Dim delta As Integer
         Dim totRange As Integer
-        Dim diaphora As Integer
+        Dim boxPitch As Integer
         Dim rangeCenter As Integer
         Dim offset As Integer
         Dim index As Integer
-        Dim szFull, szSmall As System.Drawing.Size
+        Dim regularSize, rangeSize As System.Drawing.Size
         Dim txtWidth As Integer
         Dim txtTop As Integer
         Dim lblTop As Integer
@@ -523,15 +523,15 @@ qtbCode1.Enter, qtbCode2.Enter, qtbCode3.Enter, qtbCode4.Enter, qtbCode5.Enter, 
         Try
             ' The range layout uses 740 by 26 and the regular layout 710 by 26. Either one
             ' overrides the Width set by Count, so set CurrSelectionType after Count.
-            szFull = New Size(710, 26)
-            szSmall = New Size(740, 26)
+            regularSize = New Size(710, 26)
+            rangeSize = New Size(740, 26)
 
-            ' Worked numbers: diaphora 60 is the regular pitch, delta 62 is the offset of a "to"
+            ' Worked numbers: boxPitch 60 is the regular pitch, delta 62 is the offset of a "to"
             ' box from its pair start, totRange 124 is the pitch between pairs, and rangeCenter
             ' 168 is the first dash position.
             txtWidth = 51
-            diaphora = txtWidth + 9
-            delta = diaphora + 2
+            boxPitch = txtWidth + 9
+            delta = boxPitch + 2
             currLeft = 117
             txtTop = 3
             rangeCenter = currLeft + txtWidth
@@ -543,7 +543,7 @@ qtbCode1.Enter, qtbCode2.Enter, qtbCode3.Enter, qtbCode4.Enter, qtbCode5.Enter, 
             isRange = (selType = MasterfileCodeSelectionType.Range)
 
             If selType = MasterfileCodeSelectionType.Range Then
-                Me.Size = szSmall
+                Me.Size = rangeSize
                 'Range option selected
                 For i = 2 To Me.Count
                     'Find the range indices
@@ -618,7 +618,7 @@ qtbCode1.Enter, qtbCode2.Enter, qtbCode3.Enter, qtbCode4.Enter, qtbCode5.Enter, 
                     With txtBox
                         ' The regular pitch is 60, so box 2 lands at 177 and box 3 at 237 rather
                         ' than the designer's 176 and 235.
-                        .Location = New Point(currLeft + ((j - 1) * diaphora), txtTop)
+                        .Location = New Point(currLeft + ((j - 1) * boxPitch), txtTop)
                     End With
 
                     ' Only labels already created by a range layout are hidden. None are created
@@ -635,7 +635,7 @@ qtbCode1.Enter, qtbCode2.Enter, qtbCode3.Enter, qtbCode4.Enter, qtbCode5.Enter, 
                     End If
                 Next
 
-                Me.Size = szFull
+                Me.Size = regularSize
             End If
 
         Catch ex As Exception

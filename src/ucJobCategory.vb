@@ -426,8 +426,8 @@ Public Class ucJobCategory
             ' so its right edge is 516, plus one.
             Dim rangesize As New Size(500 + 17, 26)
             Dim basicWidth As Integer = 30
-            Dim basssicGap As Integer = basicWidth + 9
-            Dim origGap As Integer = basssicGap + 2
+            Dim basicGap As Integer = basicWidth + 9
+            Dim origGap As Integer = basicGap + 2
             Dim firstGap As Integer = 117
             Dim firstAxis As Integer = 3
             Dim firstLabel As Integer = firstGap + basicWidth
@@ -509,7 +509,7 @@ Public Class ucJobCategory
                 If qtbLocationCode Is Nothing Then Exit For
                 With qtbLocationCode
                     ' In the flat layout the step is 39, so box 2 is at 156 and box 10 at 468.
-                    .Location = New Point(firstGap + ((ctr - 1) * basssicGap), firstAxis)
+                    .Location = New Point(firstGap + ((ctr - 1) * basicGap), firstAxis)
                 End With
                 If ctr Mod 2 = 0 Then
                     curraxis = ctr / 2

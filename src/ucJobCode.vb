@@ -382,8 +382,8 @@ Public Class ucJobCode
 
 
         Try
-            Dim baseSizeRange As New Size(619, 26)
-            Dim baseSizeSingle As New Size(660, 26)
+            Dim baseSizeSingle As New Size(619, 26)
+            Dim baseSizeRange As New Size(660, 26)
 
             Dim baseCodeWidth As Integer = 42
             Dim basecodeoffset As Integer = baseCodeWidth + 9
@@ -403,7 +403,7 @@ Public Class ucJobCode
             If selType = MasterfileCodeSelectionType.Range Then
 
                 '/ Change the given size of the control into the size of the double length
-                Me.Size = baseSizeSingle
+                Me.Size = baseSizeRange
 
                 For i As Integer = 2 To Me.Count
 
@@ -510,7 +510,7 @@ Public Class ucJobCode
                 Next
 
                 ' This size overrides the width that the Count setter computed.
-                Me.Size = baseSizeRange
+                Me.Size = baseSizeSingle
 
             End If
 

@@ -309,10 +309,10 @@ Public Class ucRace
             Dim controlsWidth As New Size(452, 26), codeRangeControlsWidth As New Size(497, 26)
             Dim ctlWidth As Integer = 25, separatorWidth As Integer = ctlWidth + 9
             Dim pad As Integer = separatorWidth + 2, ctl1left As Integer = 117, Lefttop As Integer = 3
-            Dim codeRangeSepartorWidth As Integer = ctl1left + ctlWidth
+            Dim firstDashLeft As Integer = ctl1left + ctlWidth
             ' A pair step is 2 × 25 + 22 = 72 pixels. The second box of a pair sits 36 pixels
             ' after the first.
-            Dim separatrorTop As Integer = 7, codeRangeSeparatorWidth As Integer = (2 * ctlWidth) + 22
+            Dim separatorTop As Integer = 7, pairPitch As Integer = (2 * ctlWidth) + 22
 
             Dim ctlPrefix As String = "qtbCode"
             Dim separatorLabelPrefix As String = "lblRange_"
@@ -329,7 +329,7 @@ Public Class ucRace
                         With ctl
                             ' For even i, i / 2 is exact. With i = 4 the box lands at 117 + 72 +
                             ' 36 = 225.
-                            .Location = New System.Drawing.Point(ctl1left + ((i / 2 - 1) * codeRangeSeparatorWidth + pad), Lefttop)
+                            .Location = New System.Drawing.Point(ctl1left + ((i / 2 - 1) * pairPitch + pad), Lefttop)
                         End With
                         ' Assigning i / 2 to an Integer is exact here only because i is even.
                         Dim separatorNumber As Integer = i / 2
@@ -352,9 +352,9 @@ Public Class ucRace
                             Me.Controls.Add(currLbl)
                             ' Pair n's dash sits at 142 + 72 × (n − 1), just right of the pair's
                             ' first box, which spans 117 to 142 for pair 1.
-                            Dim stp As Integer = codeRangeSepartorWidth + (codeRangeSeparatorWidth * (separatorNumber - 1))
+                            Dim stp As Integer = firstDashLeft + (pairPitch * (separatorNumber - 1))
                             With currLbl
-                                .Location = New System.Drawing.Point(stp, separatrorTop)
+                                .Location = New System.Drawing.Point(stp, separatorTop)
                                 .Visible = visibleSeparator
                                 .BringToFront()
                             End With
@@ -363,7 +363,7 @@ Public Class ucRace
                         With ctl
                             ' For odd i, (i − 1) / 2 is the pair index. With i = 3 this gives 117
                             ' + 72 = 189.
-                            .Location = New System.Drawing.Point(ctl1left + (((i - 1) / 2) * codeRangeSeparatorWidth), Lefttop)
+                            .Location = New System.Drawing.Point(ctl1left + (((i - 1) / 2) * pairPitch), Lefttop)
                         End With
                     End If
                     ctl.BringToFront()

@@ -324,12 +324,12 @@ Public Class ucSalarySchedule
             Dim qtbStep As Integer = qtbWidth + 9
             Dim qtbFirstLeft As Integer = qtbStep + 2
 
-            Dim qtbTop As Integer = 117
-            Dim qtbLeft As Integer = 3
+            Dim boxesLeft As Integer = 117
+            Dim boxesTop As Integer = 3
 
-            Dim lblRtop As Integer = qtbTop + qtbWidth
+            Dim dashLeft As Integer = boxesLeft + qtbWidth
 
-            Dim lblRLeft As Integer = 7
+            Dim dashTop As Integer = 7
             Dim dxR As Integer = 2 * qtbWidth + 22
 
             rlbname = "lblRange_"
@@ -348,10 +348,9 @@ Public Class ucSalarySchedule
                         ' Controls.Item returns Nothing for a missing name, which ends the loop.
                         If qtb Is Nothing Then Exit For
                         If Idx Mod 2 = 0 Then
-                            ' Range layout pairs boxes (1,2), (3,4) and so on. qtbTop is used as
-                            ' the X coordinate and qtbLeft as Y. With dxR = 2*21+22 = 64, box 2
-                            ' lands at 117+0*64+32 = 149 and box 4 at 117+64+32 = 213.
-                            qtb.Location = New Point(qtbTop + ((CInt(Idx / 2) - 1) * dxR + qtbFirstLeft), qtbLeft)
+                            ' Range layout pairs boxes (1,2), (3,4) and so on. With dxR = 2*21+22 =
+                            ' 64, box 2 lands at 117+0*64+32 = 149 and box 4 at 117+64+32 = 213.
+                            qtb.Location = New Point(boxesLeft + ((CInt(Idx / 2) - 1) * dxR + qtbFirstLeft), boxesTop)
                             Dim Idxr As Integer = CInt(Idx / 2)
                             Dim rname As String = rlbname & Idxr.ToString
                             Dim rlb As Label = Nothing
@@ -371,10 +370,9 @@ Public Class ucSalarySchedule
                                 .Controls.Add(rlb)
                                 With rlb
                                     ' The dash sits just right of the pair's first box: pair 1 at
-                                    ' X 138 (117+21), pair 2 at 202. lblRtop is used as X and
-                                    ' lblRLeft as Y.
-                                    Dim rlbLeft As Integer = lblRtop + dxR * (Idxr - 1)
-                                    .Location = New Point(rlbLeft, lblRLeft)
+                                    ' X 138 (117+21), pair 2 at 202.
+                                    Dim rlbLeft As Integer = dashLeft + dxR * (Idxr - 1)
+                                    .Location = New Point(rlbLeft, dashTop)
                                     .Visible = rlblvisible
                                     .BringToFront()
                                 End With
@@ -382,7 +380,7 @@ Public Class ucSalarySchedule
                         Else
                             ' The odd box of each pair starts the pair: box 3 at 117+1*64 = 181.
                             ' Box 1 is never moved because the loop starts at 2.
-                            qtb.Location = New Point(qtbTop + CInt((Idx - 1) / 2) * dxR, qtbLeft)
+                            qtb.Location = New Point(boxesLeft + CInt((Idx - 1) / 2) * dxR, boxesTop)
                         End If
                         qtb.BringToFront()
                     Next
@@ -394,7 +392,7 @@ Public Class ucSalarySchedule
                     If qtb Is Nothing Then Exit For
                     ' Single layout puts box n at 117+(n-1)*30, giving the designer positions 147
                     ' to 387.
-                    qtb.Location = New Point(qtbTop + (Idx - 1) * qtbStep, qtbLeft)
+                    qtb.Location = New Point(boxesLeft + (Idx - 1) * qtbStep, boxesTop)
                     If Idx Mod 2 = 0 Then
                         Dim Idxr As Integer = CInt(Idx / 2)
                         Dim rname As String = rlbname & Idxr.ToString

@@ -352,18 +352,18 @@ Public Class ucTerminationReason
         Try
             Dim baseCountLblName As String = "lblRange_"
 
-            Dim shownSize As New Drawing.Size(479, 26)
-            Dim hiddenSize As New Drawing.Size(524, 26)
+            Dim singleSize As New Drawing.Size(479, 26)
+            Dim rangeSize As New Drawing.Size(524, 26)
 
             ' Declare constant values
             Dim txtWidth As Integer = 28
             Const txtSpacer As Integer = 9
             Dim txtRowSize As Integer = txtWidth + txtSpacer
             Dim txtHLeft As Integer = txtRowSize + 2
-            Dim txtVTop As Integer = 117
-            Dim txtVTapTop As Integer = 3
-            Dim monoHTop As Integer = txtVTop + txtWidth
-            Dim monoVTop As Integer = 7
+            Dim boxLeft As Integer = 117
+            Dim boxTop As Integer = 3
+            Dim dashLeft As Integer = boxLeft + txtWidth
+            Dim dashTop As Integer = 7
             Dim monoRowSize As Integer = 2 * txtWidth + 22
             Dim monoFieldName As String = "qtbCode"
             Dim isVisible As Boolean = (selType = frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType.Range)
@@ -372,7 +372,7 @@ Public Class ucTerminationReason
             Dim txt As TELTANORSystem.GUI.Controls.TELTANORTextBox
             If selType = frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType.Range Then
                 ' 524 covers the last even box, which ends at 117+4*78+39+28=496.
-                Me.Size = hiddenSize
+                Me.Size = rangeSize
 
                 Dim i As Integer
                 For i = 2 To 10 Step 1
@@ -384,7 +384,7 @@ Public Class ucTerminationReason
                         ' In range mode the boxes pair up as (1,2), (3,4) and so on, with pairs 78
                         ' px apart (two 28 px boxes plus 22). Even box i sits 39 px right of its
                         ' pair's start, so i=2 lands at 117+0+39=156 and i=4 at 117+78+39=234.
-                        txt.Location = New System.Drawing.Point(txtVTop + ((((i / 2) - 1) * monoRowSize) + txtHLeft), txtVTapTop)
+                        txt.Location = New System.Drawing.Point(boxLeft + ((((i / 2) - 1) * monoRowSize) + txtHLeft), boxTop)
 
                         Dim lblCount As Integer = i / 2
                         Dim lblName As String = baseCountLblName & lblCount.ToString
@@ -409,8 +409,8 @@ Public Class ucTerminationReason
                                 ' The separator goes at the right edge of the pair's first box:
                                 ' pair 1 at 117+28=145, pair 2 at 223. This fills the gap before
                                 ' the even box.
-                                Dim lblHLeft As Integer = monoHTop + monoRowSize * (lblCount - 1)
-                                .Location = New System.Drawing.Point(lblHLeft, monoVTop)
+                                Dim lblHLeft As Integer = dashLeft + monoRowSize * (lblCount - 1)
+                                .Location = New System.Drawing.Point(lblHLeft, dashTop)
                                 .Visible = isVisible
                                 .BringToFront()
                             End With
@@ -418,7 +418,7 @@ Public Class ucTerminationReason
                     Else
                         ' Odd box i starts its pair, so i=3 lands at 117+1*78=195. Because i is
                         ' odd, (i-1)/2 is a whole number and CInt does no rounding.
-                        txt.Location = New System.Drawing.Point(txtVTop + (CInt((i - 1) / 2) * monoRowSize), txtVTapTop)
+                        txt.Location = New System.Drawing.Point(boxLeft + (CInt((i - 1) / 2) * monoRowSize), boxTop)
                     End If
                     txt.BringToFront()
                 Next
@@ -431,7 +431,7 @@ Public Class ucTerminationReason
                     End If
                     ' The flat layout puts box i at 117+(i-1)*37, the same positions as the
                     ' designer (box 2 at 154, box 10 at 450).
-                    txt.Location = New System.Drawing.Point(txtVTop + ((i - 1) * txtRowSize), txtVTapTop)
+                    txt.Location = New System.Drawing.Point(boxLeft + ((i - 1) * txtRowSize), boxTop)
 
                     Dim lblCount As Integer
                     If (i Mod 2) = 0 Then
@@ -446,7 +446,7 @@ Public Class ucTerminationReason
                 Next
                 ' This resets the width to 479 whatever Count last set; range mode sets 524
                 ' instead.
-                Me.Size = shownSize
+                Me.Size = singleSize
             End If
         Catch ex As Exception
 
