@@ -1618,12 +1618,10 @@ Friend NotInheritable Class EmployeeLoader
     Dim dfArr As IDataForm() = GetAllDataFormsForEmployee(E)
     Dim saveChangesPrompted As Boolean = False
     Dim dr As DialogResult
-    Dim df As IDataForm
     Dim savedForm As IDataForm
 
     For Each frm As IDataForm In dfArr
-      df = frm
-      savedForm = CType(df, IDataForm)
+      savedForm = frm
 
       If savedForm.IsDirty Then
         ' One question covers every dirty form of the employee, and its answer is reused for the
@@ -1650,12 +1648,10 @@ Friend NotInheritable Class EmployeeLoader
 
   Friend Shared Sub SaveAllDataFormsForEmployee(ByVal E As Employee)
     Dim dfArr As IDataForm() = GetAllDataFormsForEmployee(E)
-    Dim df As IDataForm
     Dim savedDataForm As IDataForm
 
     For Each frm As IDataForm In dfArr
-      df = frm
-      savedDataForm = CType(df, IDataForm)
+      savedDataForm = frm
 
       ' Only dirty forms are saved, and no question is asked.
       If savedDataForm.IsDirty Then savedDataForm.SaveData()

@@ -471,13 +471,13 @@ Module EntryPoint
         ' Dictionary.Add throws on an existing key, so this method can fill _SecuritySettings only
         ' once per process unless the dictionary is cleared first.
         With _SecuritySettings
-            .Add(CHGDIS, CType(strSec1.ToString, String))
-            .Add(EMPMASK, CType(strSec2.ToString, String))
-            .Add(GUIEMPID, CType(strSec3.ToString, String))
-            .Add(GETEMX, CType(strSec4.ToString, String))
-            .Add(RCA640, CType(strSec5.ToString, String))
-            .Add(POSCTL, CType(strSec6.ToString, String))
-            .Add(RCA2PI, CType(strSec7.ToString, String))
+            .Add(CHGDIS, strSec1.ToString)
+            .Add(EMPMASK, strSec2.ToString)
+            .Add(GUIEMPID, strSec3.ToString)
+            .Add(GETEMX, strSec4.ToString)
+            .Add(RCA640, strSec5.ToString)
+            .Add(POSCTL, strSec6.ToString)
+            .Add(RCA2PI, strSec7.ToString)
         End With
 
     End Sub

@@ -745,10 +745,10 @@ Public Class LoadSTRSorPERS
                     ' The STRS header is 3+4+4+30+2+2+6*4+2+1+1 = 73 characters. The PERS branch
                     ' below also totals 73, using four 2-digit fields and 18 spaces instead.
                     Try
-                        info.Append(CStr(_District).PadLeft(3, "0"c))
-                        info.Append(CStr(_Year).PadLeft(4, "0"c))
-                        info.Append(CStr(_Site).PadLeft(4, "0"c))
-                        info.Append(CStr(_StreamFile).PadRight(30))
+                        info.Append(_District.PadLeft(3, "0"c))
+                        info.Append(_Year.PadLeft(4, "0"c))
+                        info.Append(_Site.PadLeft(4, "0"c))
+                        info.Append(_StreamFile.PadRight(30))
                         ' Right("00" & x, 2) pads and also truncates: month "7" becomes "07" and
                         ' year "2024" becomes "24". PadLeft on the fields above never truncates.
                         info.Append(Right("00" & _ReportPeriodYear, 2))
@@ -786,10 +786,10 @@ Public Class LoadSTRSorPERS
                     End Try
                 Else
                     Try
-                        info.Append(CStr(_District).PadLeft(3, "0"c))
-                        info.Append(CStr(_Year).PadLeft(4, "0"c))
-                        info.Append(CStr(_Site).PadLeft(4, "0"c))
-                        info.Append(CStr(_StreamFile).PadRight(30))
+                        info.Append(_District.PadLeft(3, "0"c))
+                        info.Append(_Year.PadLeft(4, "0"c))
+                        info.Append(_Site.PadLeft(4, "0"c))
+                        info.Append(_StreamFile.PadRight(30))
                         info.Append(Right("00" & _ReportPeriodYear, 2))
                         info.Append(Right("00" & _ReportPeriodMonth, 2))
                         info.Append(Right("00" & _EarningsMonth, 2))

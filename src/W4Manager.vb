@@ -596,8 +596,7 @@ Partial Public Class W4Manager
         ''' </summary>
         Public ReadOnly Property SearchKey As String
             Get
-                Dim theKey As String = _taxType & _taxSearchCode1 & _taxSearchCode2
-                Return theKey
+                Return _taxType & _taxSearchCode1 & _taxSearchCode2
             End Get
         End Property
 

@@ -726,7 +726,7 @@ Partial Public Class frmCARTAI
 
         qgDetails.SetCellValue(INACTIVE, rowindex, pr.RpaMiscFlag(1))
 
-        qgDetails.SetCellValue(EFF_PERIOD, rowindex, CStr(MMB) & "/" & CStr(YYB) & " - " & MME & "/" & YYE)
+        qgDetails.SetCellValue(EFF_PERIOD, rowindex, MMB & "/" & YYB & " - " & MME & "/" & YYE)
         qgDetails.SetCellValue(APPT_EFF_DATE, rowindex, FormatTELTANORDateString(pr.RpaApptEffDate, False))
         qgDetails.SetCellValue(LAST_DATE, rowindex, FormatTELTANORDateString(pr.RpaLastDateOfService, False))
         ' The appointment ID shows at most 10 characters and the coverage code at most 5.

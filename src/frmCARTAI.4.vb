@@ -721,9 +721,7 @@ AllDone:
     ''' derived from its bounds.
     ''' </summary>
     Private Function EDFromEmployeePoolArray(ByVal IDX As Integer) As Employee.EMP_DATA
-        Dim MyEmployee As New Employee(EmployeeLoader.EmployeePoolArray(IDX).District, EmployeeLoader.EmployeePoolArray(IDX).SSN)
-        Dim Retval As Employee.EMP_DATA = Employee.ToStructure(EmployeeLoader.EmployeePoolArray(IDX))
-        Return Retval
+        Return Employee.ToStructure(EmployeeLoader.EmployeePoolArray(IDX))
     End Function
 
 #End Region

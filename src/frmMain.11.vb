@@ -496,13 +496,13 @@ Partial Public Class frmMain
                 ' the cell text.
                 Select Case _GETEMXByte11
                     Case "L", "R"
-                        DirectCast(grdResults, TELTANORSystem.GUI.Controls.TELTANORGridNET).Columns(4).HeaderText = "External Ref"
+                        .Columns(4).HeaderText = "External Ref"
                     Case "B"
-                        DirectCast(grdResults, TELTANORSystem.GUI.Controls.TELTANORGridNET).Columns(4).HeaderText = "SSN/Ext Ref"
+                        .Columns(4).HeaderText = "SSN/Ext Ref"
                     Case "1", "2", "3", "4", "5", "6", "7", "8", "9"
-                        DirectCast(grdResults, TELTANORSystem.GUI.Controls.TELTANORGridNET).Columns(4).HeaderText = "SSN"
+                        .Columns(4).HeaderText = "SSN"
                     Case Else
-                        DirectCast(grdResults, TELTANORSystem.GUI.Controls.TELTANORGridNET).Columns(4).HeaderText = "SSN"
+                        .Columns(4).HeaderText = "SSN"
                 End Select
 
                 ' Sizes the grid in one step from the array bounds. For example, UBound 4 gives 5

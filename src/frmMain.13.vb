@@ -166,8 +166,7 @@ Partial Public Class frmMain
         Next
         ' Entries are joined with "#", the separator the Load methods split on. For example, {Red,
         ' Blue} becomes "Red#Blue". An empty array gives an empty string.
-        Dim hColorString As String = Join(hColorStrings, "#")
-        Return hColorString
+        Return Join(hColorStrings, "#")
     End Function
 
     ''' <summary>
@@ -182,8 +181,7 @@ Partial Public Class frmMain
             counter += 1
         Next
         ' Entries are joined with "#", the separator LoadHatch16Colors splits on.
-        Dim hColorString As String = Join(hColorStrings, "#")
-        Return hColorString
+        Return Join(hColorStrings, "#")
     End Function
 
     ''' <summary>
@@ -198,8 +196,7 @@ Partial Public Class frmMain
             counter += 1
         Next
         ' Entries are joined with "#", the separator LoadHatchForeColors splits on.
-        Dim hColorString As String = Join(hColorStrings, "#")
-        Return hColorString
+        Return Join(hColorStrings, "#")
     End Function
 
     Private Sub LoadHatchColors(HColors As String)

@@ -556,13 +556,13 @@ Partial Public Class frmRCA680
             tempField(0) = Trim(.qtbReportTitle.Text)
             ' CheckRCA680 is not run before saving, so an empty Sort By or Status box stores an
             ' empty string. Only the first character of the item is stored.
-            tempField(1) = CStr(Strings.Left(CStr(.qcboSortBy.Text), 1))
+            tempField(1) = Strings.Left(.qcboSortBy.Text, 1)
             tempField(2) = FormatNumericTextBox(.qtbTRCode1)
             tempField(3) = FormatNumericTextBox(.qtbTRCode2)
             tempField(4) = FormatNumericTextBox(.qtbTRCode3)
             tempField(5) = FormatNumericTextBox(.qtbTRCode4)
             tempField(6) = FormatNumericTextBox(.qtbTRCode5)
-            tempField(7) = CStr(Strings.Left(CStr(.qcbStatus.Text), 1))
+            tempField(7) = Strings.Left(.qcbStatus.Text, 1)
 
             ' Dates are stored as CCYYMMDD strings and parsed back on retrieve.
             tempField(8) = getCCYYMMDDStringFromDate(.qdpReportedDateFrom.DateOnScreen)

@@ -388,7 +388,7 @@ showReport:
         ReDim Preserve holdJobScript(CInt(length) + intJobScriptEntries)
         For i As Double = 1 To length
             ' Mid is 1-based, and on the last row it returns only the shorter remainder.
-            s2 = getJobScriptLine(Mid(strInfo, CInt(1 + (i - 1) * iRowLen), CInt(iRowLen)))
+            s2 = getJobScriptLine(Mid(strInfo, CInt(1 + (i - 1) * iRowLen), iRowLen))
             holdJobScript(CInt(i - 1 + intJobScriptEntries)) = s2
         Next
         intJobScriptEntries = intJobScriptEntries + CInt(length)

@@ -262,7 +262,7 @@ Friend Class frmTransCtl
 
 
     Private Sub PrintForm()
-        TELTANORSystem.TELTANORNetBase.TELTANORFormPrinter.PrintForm(DirectCast(Me, System.Windows.Forms.Form), True, True)
+        TELTANORSystem.TELTANORNetBase.TELTANORFormPrinter.PrintForm(Me, True, True)
     End Sub
 
 

@@ -119,7 +119,7 @@ On Error Resume Next
           Dim txtbox As TELTANORTextBox = CType(Me.Controls(strboxName), TELTANORTextBox)
           Dim value As String = values(i - 1)
 
-          CType(txtbox, TELTANORTextBox).Text = value
+          txtbox.Text = value
 
           If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
             FormatNumericTextBox(txtbox)

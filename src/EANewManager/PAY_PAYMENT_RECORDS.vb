@@ -56,7 +56,7 @@ Public Class PAY_PAYMENT_RECORDS
         Dim aType As Type
         _DM = New DataManager.DataManager
         aType = GetType(PAY_PAYMENT_RECORD)
-        _propInfo = CType(aType, Type).GetProperties
+        _propInfo = aType.GetProperties
         For kk As Integer = 0 To _propInfo.Length - 1
             ' One column per record property, added in _propInfo order. Sort(String) reads row
             ' values back by the same index.

@@ -33,7 +33,7 @@ Public Class ServerReadyManager
                                                                  "23",
                                                                  "00",
                                                                  "N",
-                                                                 CStr(Request)))
+                                                                 Request))
         End With
 
         ' DoEvents lets other UI events run, including re-entrant clicks, while this waits. Only a
@@ -97,7 +97,7 @@ Public Class ServerReadyManager
                                                                  "24",
                                                                  "00",
                                                                  "N",
-                                                                 CStr(Request)))
+                                                                 Request))
         End With
 
         While _IsProcessing
