@@ -189,7 +189,7 @@ Partial Public NotInheritable Class GlobalServerCalls
             Get
                 ' Getters trim and re-pad, so a value comes back exactly 2, 30 or 8 characters
                 ' wide. The setters store values unchanged.
-                Return GetFixedLengthString(Trim(_Code), 2, " "c, True)
+                Return GetFixedLengthString(Trim(_Code), _C_CODE_LEN, " "c, True)
             End Get
             Set(ByVal value As String)
                 _Code = value
@@ -207,7 +207,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 
         Public Property Abbreviation() As String
             Get
-                Return GetFixedLengthString(Trim(_Abbreviation), 8, " "c, True)
+                Return GetFixedLengthString(Trim(_Abbreviation), _C_ABBREVIATION_LEN, " "c, True)
             End Get
             Set(ByVal value As String)
                 _Abbreviation = value

@@ -17,12 +17,12 @@ Partial Public NotInheritable Class GlobalServerCalls
             ' Mid is 1-based: Code starts at 1 (2 chars), Description at 3 (30), Abbreviation at
             ' 33 (8). 2+30+8 = LENGTH.
             Dim c As Integer = 1
-            Code = Mid(s, c, 2)
-            c += 2
+            Code = Mid(s, c, _C_CODE_LEN)
+            c += _C_CODE_LEN
             Description = Mid(s, c, _C_DESCRIPTION_LEN)
             c += _C_DESCRIPTION_LEN
-            Abbreviation = Mid(s, c, 8)
-            c += 8
+            Abbreviation = Mid(s, c, _C_ABBREVIATION_LEN)
+            c += _C_ABBREVIATION_LEN
             Return Me
         End Function
     End Class
@@ -222,13 +222,12 @@ Partial Public NotInheritable Class GlobalServerCalls
 
     Partial Public Class PERSXML
         ''' <summary>
-        ''' 2+1+8+9+100+20 = 140. The first four terms are literals matching the month, ID, name and
-        ''' size constants, so change them together.
+        ''' 2+1+8+9+100+20 = 140.
         ''' </summary>
-        Public Const LENGTH As Integer = 2 +
-                                          1 +
-                                          8 +
-                                          9 +
+        Public Const LENGTH As Integer = _C_FILEMONTH_LEN +
+                                          _C_FILEID_LEN +
+                                          _C_FILENAME_LEN +
+                                          _C_FILESIZE_LEN +
                                           _C_FILEINFO_LEN +
                                           _C_RFU_LEN
         Const _C_FILEMONTH_LEN As Integer = 2
@@ -344,10 +343,9 @@ Partial Public NotInheritable Class GlobalServerCalls
 
     Partial Public Class GetPERSXMLDownloadsParms
         ''' <summary>
-        ''' 1 mode + 8 + 50 reserved = 59. The 1 and 8 are literals matching _C_MODE_LEN and
-        ''' _C_PERYYMMX_LEN.
+        ''' 1 mode + 8 + 50 reserved = 59.
         ''' </summary>
-        Public Const LENGTH As Integer = 1 + 8 + _C_RFU_LEN
+        Public Const LENGTH As Integer = _C_MODE_LEN + _C_PERYYMMX_LEN + _C_RFU_LEN
         Const _C_MODE_LEN As Integer = 1
         Const _C_PERYYMMX_LEN As Integer = 8
         Const _C_RFU_LEN As Integer = 50
@@ -463,13 +461,12 @@ Partial Public NotInheritable Class GlobalServerCalls
 
     Partial Public Class PPERSCAPDLXML
         ''' <summary>
-        ''' Same 140-character layout as PERSXML. The literals must stay in step with the _C_
-        ''' constants.
+        ''' Same 140-character layout as PERSXML.
         ''' </summary>
-        Public Const LENGTH As Integer = 2 +
-                                          1 +
-                                          8 +
-                                          9 +
+        Public Const LENGTH As Integer = _C_FILECODE_LEN +
+                                          _C_FILEID_LEN +
+                                          _C_FILENAME_LEN +
+                                          _C_FILESIZE_LEN +
                                           _C_FILEINFO_LEN +
                                           _C_RFU_LEN
         Const _C_FILECODE_LEN As Integer = 2
@@ -574,7 +571,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         ''' <summary>
         ''' 1 + 8 + 50 = 59, the same layout as GetPERSXMLDownloadsParms.
         ''' </summary>
-        Public Const LENGTH As Integer = 1 + 8 + _C_RFU_LEN
+        Public Const LENGTH As Integer = _C_MODE_LEN + _C_PERYYMMX_LEN + _C_RFU_LEN
         Const _C_MODE_LEN As Integer = 1
         Const _C_PERYYMMX_LEN As Integer = 8
         Const _C_RFU_LEN As Integer = 50
@@ -654,13 +651,12 @@ Partial Public NotInheritable Class GlobalServerCalls
 
     Partial Public Class RetAC
         ''' <summary>
-        ''' 2+2+2+2+28 = 36 characters. The four code widths are literals, so keep them in step with
-        ''' the _C_ constants.
+        ''' 2+2+2+2+28 = 36 characters.
         ''' </summary>
-        Public Const LENGTH As Integer = 2 +
-            2 +
-            2 +
-            2 +
+        Public Const LENGTH As Integer = _C_RETSYSCODE_LEN +
+            _C_AC_LEN +
+            _C_PC_LEN +
+            _C_CC_LEN +
             _C_RETSTATDEDDESCRIPTION_LEN
 
         Const _C_RETSYSCODE_LEN As Integer = 2

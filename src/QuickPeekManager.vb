@@ -863,7 +863,7 @@ Public Class QuickPeekManager
             Try
                 ' A header parse failure is swallowed, leaving a default header with RecordLength
                 ' 0 and OutputType Nothing. Parsing then continues in non-merge mode.
-                Me.Header = QUICKPEEK_HEADER.FromString(theStringArray(0).Substring(0, 200))
+                Me.Header = QUICKPEEK_HEADER.FromString(theStringArray(0).Substring(0, QUICKPEEK_HEADER.Size))
             Catch ex As Exception
 
             End Try
@@ -871,7 +871,7 @@ Public Class QuickPeekManager
             Try
                 ' Everything after the first 200 characters of element 0 is taken as column
                 ' descriptors.
-                Dim arrayOfOne() As String = New String() {theStringArray(0).Substring(200)}
+                Dim arrayOfOne() As String = New String() {theStringArray(0).Substring(QUICKPEEK_HEADER.Size)}
                 REM  Split Records into 200 byte buffers
                 Dim ColDescRecords() As String = SplitRecords(arrayOfOne, QUICKPEEK_COLUMN_DESCRIPTOR.Size)
 

@@ -700,7 +700,7 @@ Partial Class frmPERSData
                 ' otherwise...
                 newz = 0 'index postion for first record in array.
 
-                If Mode <> 0 AndAlso _IsDirty Then
+                If Mode <> DATA_FORM_MODE.None_Mode AndAlso _IsDirty Then
                     ' Yes saves and moves only if the save succeeded. Cancel stays on the current
                     ' employee. Any other answer discards the changes and moves.
                     Select Case MessageBox.Show("You have unsaved changes in this form. Do you want to save them before closing?", "Save Dialog", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, "OK", "Yes", "No", "Cancel", "Abort", "Retry", "Ignore", 0, Nothing, ContentAlignment.TopLeft, ImageLayout.Center)

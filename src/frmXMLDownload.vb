@@ -6,9 +6,7 @@ Imports TELTANORSystem.ConstantsAndStructures
 Public Class frmXMLDownload
     ''' <summary>
     ''' The order must match the order of qgDetails.Columns in the designer, because DisplayData
-    ''' uses these values as column indexes. DownloadFile also reads columns 7 (Filename) and 11
-    ''' (XFilename) by number, so adding or moving a column means updating this enum and those
-    ''' numbers.
+    ''' and DownloadFile use these values as column indexes.
     ''' </summary>
     Private Enum col
         'set the order as it appears in the grid
@@ -436,8 +434,8 @@ Public Class frmXMLDownload
             Return False
         End If
 
-        ' Column 7 is col.Filename. The local filename comes only from the "F" record of the row.
-        Dim tmp As Object = qgDetails.GetCellValue(7, qgDetails.CurrentRow.Index)
+        ' The local filename comes only from the "F" record of the row.
+        Dim tmp As Object = qgDetails.GetCellValue(col.Filename, qgDetails.CurrentRow.Index)
 
         If tmp Is Nothing Then
             Result = "No filename"
@@ -472,9 +470,9 @@ Public Class frmXMLDownload
         End If
 
         Dim XFilename As String = ""
-        ' Column 11 is col.XFilename, the hidden column filled only from the "X" record. A row
-        ' without an "X" record cannot be downloaded.
-        tmp = qgDetails.GetCellValue(11, qgDetails.CurrentRow.Index)
+        ' XFilename is the hidden column filled only from the "X" record. A row without an "X"
+        ' record cannot be downloaded.
+        tmp = qgDetails.GetCellValue(col.XFilename, qgDetails.CurrentRow.Index)
         If tmp Is Nothing Then
             Result = "the XFilename is missing"
             Return False
@@ -572,7 +570,7 @@ Public Class frmXMLDownload
 
                     Dim i As Integer
                     For i = 0 To 11
-                        grd.SetCellValue(0, i, GetFixedLengthString((i + 1).ToString, 2, "0"c, False))
+                        grd.SetCellValue(col.MM, i, GetFixedLengthString((i + 1).ToString, 2, "0"c, False))
                     Next
 
                     If optLive.Checked = True Then

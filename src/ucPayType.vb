@@ -68,7 +68,7 @@ Public Class ucPayType
     ''' empty strings.
     ''' </summary>
     Public Function GetValues(Optional ByVal padvalues As Boolean = True) As String()
-        Dim ret(9) As String
+        Dim ret(FBOUND) As String
 
         ret(0) = Trim(qtbPayType1.Text)
         ret(1) = Trim(qtbPayType2.Text)
@@ -85,7 +85,7 @@ Public Class ucPayType
             For idx As Integer = 0 To ret.Length - 1
                 ' A blank box becomes four spaces. Values longer than four characters are returned
                 ' unchanged.
-                ret(idx) = ret(idx).PadRight(4)
+                ret(idx) = ret(idx).PadRight(FLEN)
             Next
         End If
 
@@ -93,7 +93,7 @@ Public Class ucPayType
     End Function
 
     Public Function GetValuesAsString() As String
-        Dim ret(9) As String
+        Dim ret(FBOUND) As String
 
         ret(0) = Trim(qtbPayType1.Text)
         ret(1) = Trim(qtbPayType2.Text)
@@ -107,13 +107,13 @@ Public Class ucPayType
         ret(9) = Trim(qtbPayType10.Text)
 
         For idx As Integer = 0 To ret.Length - 1
-            ret(idx) = ret(idx).PadRight(4)
+            ret(idx) = ret(idx).PadRight(FLEN)
         Next
 
         ' Every code is padded to at least four characters, so ten blank boxes give 40 spaces and
         ' "OT" in the first box gives "OT" plus 38 spaces. PadRight never shortens, so a longer
         ' entry shifts every later code to the right.
-        Return Join(ret, "").PadRight(ret.Length * 4)
+        Return Join(ret, "").PadRight(ret.Length * FLEN)
     End Function
 
 #End Region
@@ -141,7 +141,7 @@ Public Class ucPayType
 
     Private Sub btnPayTypeSelections_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPayTypeSelections.Click
         'get the current values
-        Dim CurrentValues(9) As String
+        Dim CurrentValues(FBOUND) As String
         CurrentValues(0) = Trim(qtbPayType1.Text)
         CurrentValues(1) = Trim(qtbPayType2.Text)
         CurrentValues(2) = Trim(qtbPayType3.Text)
@@ -195,7 +195,7 @@ Public Class ucPayType
 
         ' s is ByRef, so this replaces the caller's array with ten slots. itemCount is always 10,
         ' even when some boxes are blank.
-        ReDim s(9)
+        ReDim s(FBOUND)
         itemCount = s.Length
 
         s(0) = Trim(qtbPayType1.Text)
