@@ -24,10 +24,14 @@ Friend NotInheritable Class ApplicationSettings
     Private Shared _BFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
     Private Shared _SerializationFolder As String = TELTANORGlobal.TELTANORPathDataQCCUser & "\Data\"
 
-    Private NotInheritable Class ApplicationSettingsBinder
+    ''' <summary>
+    ''' Binds only the types that settings files hold; extraTypes adds the containers of a file
+    ''' that holds several settings (ApplicationSettingsManager's dictionaries).
+    ''' </summary>
+    Friend NotInheritable Class ApplicationSettingsBinder
         Inherits System.Runtime.Serialization.SerializationBinder
 
-        Private Shared ReadOnly _allowedTypes As Type() = { _
+        Private ReadOnly _allowedTypes As New List(Of Type) From { _
             GetType(ApplicationSettings), _
             GetType(ApplicationSettingsCategory), _
             GetType(ApplicationSettingsAccess), _
@@ -35,6 +39,10 @@ Friend NotInheritable Class ApplicationSettings
             GetType(KeyValuePair(Of String, String)), _
             GetType(KeyValuePair(Of String, String)()), _
             EqualityComparer(Of String).Default.GetType()}
+
+        Public Sub New(ByVal ParamArray extraTypes As Type())
+            _allowedTypes.AddRange(extraTypes)
+        End Sub
 
         Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
             For Each allowed As Type In _allowedTypes

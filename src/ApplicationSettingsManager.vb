@@ -26,32 +26,6 @@
     Private Shared ReadOnly _SaveNameD As String = "ApplicationSettingsManagerD"
     Private Shared ReadOnly _SaveNameU As String = "ApplicationSettingsManagerU"
 
-    Private NotInheritable Class ApplicationSettingsManagerBinder
-        Inherits System.Runtime.Serialization.SerializationBinder
-
-        Private Shared ReadOnly _allowedTypes As Type() = { _
-            GetType(GlobalSettingsDic), _
-            GetType(DistrictSettingsDic), _
-            GetType(UserSettingsDic), _
-            GetType(Dictionary(Of String, ApplicationSettings)), _
-            GetType(KeyValuePair(Of String, ApplicationSettings)), _
-            GetType(KeyValuePair(Of String, ApplicationSettings)()), _
-            GetType(ApplicationSettings), _
-            GetType(ApplicationSettings.ApplicationSettingsCategory), _
-            GetType(ApplicationSettings.ApplicationSettingsAccess), _
-            GetType(Dictionary(Of String, String)), _
-            GetType(KeyValuePair(Of String, String)), _
-            GetType(KeyValuePair(Of String, String)()), _
-            EqualityComparer(Of String).Default.GetType()}
-
-        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
-            For Each allowed As Type In _allowedTypes
-                If String.Equals(allowed.FullName, typeName, StringComparison.Ordinal) Then Return allowed
-            Next
-            Throw New System.Runtime.Serialization.SerializationException("Unexpected type in settings file: " & typeName)
-        End Function
-    End Class
-
     Public Shared ReadOnly Property SerializationFolder() As String
         Get
             Return _SerializationFolder
@@ -274,7 +248,8 @@
         Dim fs As System.IO.FileStream = Nothing
         Dim theAsm As ApplicationSettingsManager = Nothing
         Dim TheGSM As GlobalSettingsDic = Nothing, TheDSM As DistrictSettingsDic = Nothing, TheUSM As UserSettingsDic = Nothing
-        _BFormatter.Binder = New ApplicationSettingsManagerBinder()
+        _BFormatter.Binder = New ApplicationSettings.ApplicationSettingsBinder(GetType(GlobalSettingsDic), GetType(DistrictSettingsDic), GetType(UserSettingsDic), _
+            GetType(Dictionary(Of String, ApplicationSettings)), GetType(KeyValuePair(Of String, ApplicationSettings)), GetType(KeyValuePair(Of String, ApplicationSettings)()))
 
         If System.IO.File.Exists(filePath) Then
             Try

@@ -184,7 +184,6 @@ Friend NotInheritable Class EmployeeLoader
   ' Given the hatchcolor, returns the ForeColor for that employee
   Friend Shared Function GetForeColorForHatchColor(ByVal theHatchColor As System.Drawing.Color) As System.Drawing.Color
 
-    Dim kvp As Generic.KeyValuePair(Of String, System.Drawing.Color)
     Dim index As Integer = 0
 
     If EmpColorMode = ColorMode.WindowsColors Then
