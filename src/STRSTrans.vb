@@ -787,6 +787,11 @@ Partial Public Class STRSTrans
                             End Try
 
                             DRow = DTable.NewRow
+                            ' The record fills the columns that it has a field for.
+                            DRow("District") = Y.STRSTrans.DstDiNo
+                            DRow("AuditDate") = Y.STRSTrans.DstAuditDate
+                            DRow("AuditTime") = HPTimeToStr(Y.STRSTrans.DstAuditTime)
+                            DRow("AuditID") = Y.STRSTrans.DstAuditId
                             DTable.Rows.Add(DRow)
 
                         Catch ex As Exception
