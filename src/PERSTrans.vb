@@ -656,6 +656,11 @@ Public Class PERSTrans
 
                         Try
                             r = t.NewRow
+                            ' The record fills the columns that it has a field for.
+                            r("District") = dat.PERSTrans.DptDiNo
+                            r("AuditDate") = dat.PERSTrans.DptAuditDate
+                            r("AuditTime") = HPTimeToStr(dat.PERSTrans.DptAuditTime)
+                            r("AuditID") = dat.PERSTrans.DptAuditId
                             t.Rows.Add(r)
                         Catch ex As Exception
                             r = Nothing
