@@ -277,7 +277,7 @@ Public Class ucPayCode
           Dim qtbCode As TELTANORSystem.GUI.Controls.TELTANORTextBox = Me.Controls(ctlName)
           With qtbCode
             .TextAlign = IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, HorizontalAlignment.Left, HorizontalAlignment.Right)
-            .ContentSpec = IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.RawNumbersOnly, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.RawNumbersOnly)
+            .ContentSpec = IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.RawNumbersOrLetters, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.RawNumbersOnly)
             .MaxLength = def.Length
           End With
         End If
