@@ -228,9 +228,8 @@ Public Class ucPayType
     Private Sub ucPayType_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         btnPayTypeSelections.Image = TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap()
         btnPayTypeSelections.Text = ""
-        ' Load runs when the control is first shown, so values set through SetValues before then
-        ' are cleared here.
-        ClearField()
+        ' The boxes start empty, so values set through SetValues before the control is first shown
+        ' are kept.
 
     End Sub
 End Class
