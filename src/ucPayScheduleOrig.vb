@@ -202,9 +202,8 @@ Public Class ucPayScheduleOrig
         btnPayScheduleSelections.Image = TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap
         btnPayScheduleSelections.Text = ""
 
-        ' Load clears every box, so values set through SetValues before the control loads are
-        ' lost.
-        ClearField()
+        ' The boxes start empty, so values set through SetValues before the control loads are
+        ' kept.
     End Sub
 #End Region
 
