@@ -243,7 +243,5 @@ Public Class ucCommentTypes
         ' The text is emptied so only the icon shows on the 26 by 26 button.
         btnCommentTypeSelections.Text = ""
 
-        ClearField()
-
     End Sub
 End Class
