@@ -439,13 +439,13 @@ Public Class ucPayCodes
     End Sub
 
     ''' <summary>
-    ''' Runs once when the control loads, so any text left in the boxes from design time is removed.
+    ''' Runs once when the control loads. It leaves the boxes alone, so values set through SetValues
+    ''' before then are kept.
     ''' </summary>
     Private Sub ucPayCode_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         btnPayCodeSelections.Image = TELTANORSystem.TELTANORNetBase.TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap
         ' The empty text leaves only the icon showing on the button.
         btnPayCodeSelections.Text = ""
-        ClearField()
     End Sub
 
 End Class
