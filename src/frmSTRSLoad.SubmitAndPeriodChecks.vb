@@ -39,9 +39,9 @@ Partial Friend Class frmSTRSLoad
                 Return
             End If
 
-            If RTrim(qcboMonth.Text).Length >= 1 Then
-                ' Only qcboMonth is checked, but the code sent is the first two characters of
-                ' qcboMonthID, e.g. "21" from "21 - July (Supp #1)".
+            If RTrim(qcboMonth.Text).Length >= 1 AndAlso RTrim(qcboMonthID.Text).Length >= 2 Then
+                ' A month and its code must both be chosen. The code sent is the first two
+                ' characters of qcboMonthID, e.g. "21" from "21 - July (Supp #1)".
                 FileParms.ReportPeriodMonth = CStr(qcboMonthID.Text.Substring(0, 2))
             Else
                 DisplayStatus("Please enter a reporting month")
