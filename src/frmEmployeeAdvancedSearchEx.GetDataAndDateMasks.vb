@@ -90,83 +90,83 @@ Partial Class frmEmployeeAdvancedSearchEx
             .TermCodes = ucTerminationReason.GetValues(False)
             .HireDateStart = getMMDDYYYYDateFromDate(dtpHireDateStart.DateOnScreen)
             .HireDateEnd = getMMDDYYYYDateFromDate(dtpHireDateEnd.DateOnScreen)
-            ' When only the end date is filled in, the end is replaced with 12/31/2999 and the
-            ' start stays blank, so the end date the user typed is not passed on. Every full-date
+            ' When only the start date is filled in, the end is set to 12/31/2999, so the range
+            ' has no upper limit; an end date given alone is passed on as typed. Every full-date
             ' range below follows this rule. CDate reads the literal with the current culture,
             ' which must put the month first.
-            If String.IsNullOrEmpty(Trim(.HireDateStart)) AndAlso Not String.IsNullOrEmpty(Trim(.HireDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.HireDateStart)) AndAlso String.IsNullOrEmpty(Trim(.HireDateEnd)) Then
                 .HireDateEnd = getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .OrigDateStart = getMMDDYYYYDateFromDate(dtpOriginalHireDateStart.DateOnScreen)
             .OrigDateEnd = getMMDDYYYYDateFromDate(dtpOriginalHireDateEnd.DateOnScreen)
-            If String.IsNullOrEmpty(Trim(.OrigDateStart)) AndAlso Not String.IsNullOrEmpty(Trim(.OrigDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.OrigDateStart)) AndAlso String.IsNullOrEmpty(Trim(.OrigDateEnd)) Then
                 .OrigDateEnd = getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .RehireDateStart = getMMDDYYYYDateFromDate(dtpRehireDateStart.DateOnScreen)
             .RehireDateEnd = getMMDDYYYYDateFromDate(dtpRehireDateEnd.DateOnScreen)
-            If String.IsNullOrEmpty(Trim(.RehireDateStart)) AndAlso Not String.IsNullOrEmpty(Trim(.RehireDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.RehireDateStart)) AndAlso String.IsNullOrEmpty(Trim(.RehireDateEnd)) Then
                 .RehireDateEnd = getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .TerminationDateStart = getMMDDYYYYDateFromDate(dtpTerminationDateStart.DateOnScreen)
             .TerminationDateEnd = getMMDDYYYYDateFromDate(dtpTerminationDateEnd.DateOnScreen)
-            If String.IsNullOrEmpty(Trim(.TerminationDateStart)) AndAlso Not String.IsNullOrEmpty(Trim(.TerminationDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.TerminationDateStart)) AndAlso String.IsNullOrEmpty(Trim(.TerminationDateEnd)) Then
                 .TerminationDateEnd = getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .TBExpirationDateStart = getMMDDYYYYDateFromDate(dtpTBExpirationDateStart.DateOnScreen)
             .TBExpirationDateEnd = getMMDDYYYYDateFromDate(dtpTBExpirationDateEnd.DateOnScreen)
-            If String.IsNullOrEmpty(Trim(.TBExpirationDateStart)) AndAlso Not String.IsNullOrEmpty(Trim(.TBExpirationDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.TBExpirationDateStart)) AndAlso String.IsNullOrEmpty(Trim(.TBExpirationDateEnd)) Then
                 .TBExpirationDateEnd = getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .FingerPrintDateStart = getMMDDYYYYDateFromDate(dtpFingerprintDateStart.DateOnScreen)
             .FingerPrintDateEnd = getMMDDYYYYDateFromDate(dtpFingerprintDateEnd.DateOnScreen)
-            If String.IsNullOrEmpty(Trim(.FingerPrintDateStart)) AndAlso Not String.IsNullOrEmpty(Trim(.FingerPrintDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.FingerPrintDateStart)) AndAlso String.IsNullOrEmpty(Trim(.FingerPrintDateEnd)) Then
                 .FingerPrintDateEnd = getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .EvalDueDateStart = getMMDDYYYYDateFromDate(dtpEvaluationDueDateStart.DateOnScreen)
             .EvalDueDateEnd = getMMDDYYYYDateFromDate(dtpEvaluationDueDateEnd.DateOnScreen)
-            If String.IsNullOrEmpty(Trim(.EvalDueDateStart)) AndAlso Not String.IsNullOrEmpty(Trim(.EvalDueDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.EvalDueDateStart)) AndAlso String.IsNullOrEmpty(Trim(.EvalDueDateEnd)) Then
                 .EvalDueDateEnd = getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .LastCheckDateStart = getMMDDYYYYDateFromDate(dtpLastCheckDateStart.DateOnScreen)
             .LastCheckDateEnd = getMMDDYYYYDateFromDate(dtpLastCheckDateEnd.DateOnScreen)
-            If String.IsNullOrEmpty(Trim(.LastCheckDateStart)) AndAlso Not String.IsNullOrEmpty(Trim(.LastCheckDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.LastCheckDateStart)) AndAlso String.IsNullOrEmpty(Trim(.LastCheckDateEnd)) Then
                 .LastCheckDateEnd = getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .SeniorityDateStart = getMMDDYYYYDateFromDate(dtpSeniorityDateStart.DateOnScreen)
             .SeniorityDateEnd = getMMDDYYYYDateFromDate(dtpSeniorityDateEnd.DateOnScreen)
-            If String.IsNullOrEmpty(Trim(.SeniorityDateStart)) AndAlso Not String.IsNullOrEmpty(Trim(.SeniorityDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.SeniorityDateStart)) AndAlso String.IsNullOrEmpty(Trim(.SeniorityDateEnd)) Then
                 .SeniorityDateEnd = getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .PSenirotyDateStart = getMMDDYYYYDateFromDate(dtpPSeniorityDateStart.DateOnScreen)
             .PSeniorityDateEnd = getMMDDYYYYDateFromDate(dtpPSeniorityDateEnd.DateOnScreen)
-            If String.IsNullOrEmpty(Trim(.PSenirotyDateStart)) AndAlso Not String.IsNullOrEmpty(Trim(.PSeniorityDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.PSenirotyDateStart)) AndAlso String.IsNullOrEmpty(Trim(.PSeniorityDateEnd)) Then
                 .PSeniorityDateEnd = getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .MiscDateStart = getMMDDYYYYDateFromDate(dtpMiscDateStart.DateOnScreen)
             .MiscDateEnd = getMMDDYYYYDateFromDate(dtpMiscDateEnd.DateOnScreen)
-            If String.IsNullOrEmpty(Trim(.MiscDateStart)) AndAlso Not String.IsNullOrEmpty(Trim(.MiscDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.MiscDateStart)) AndAlso String.IsNullOrEmpty(Trim(.MiscDateEnd)) Then
                 .MiscDateEnd = getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
 
             .BirthDateStart = getMMDDYYYYDateFromDate(dtpBirthDateStart.DateOnScreen)
             .BirthDateEnd = getMMDDYYYYDateFromDate(dtpBirthDateEnd.DateOnScreen)
-            If String.IsNullOrEmpty(Trim(.BirthDateStart)) AndAlso Not String.IsNullOrEmpty(Trim(.BirthDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.BirthDateStart)) AndAlso String.IsNullOrEmpty(Trim(.BirthDateEnd)) Then
                 .BirthDateEnd = getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
             .BirthDateMDStart = ExtractMMDDValueFromMask(mskBirthDateMDStart.Text)
             .BirthDateMDEnd = ExtractMMDDValueFromMask(Me.mskBirthDateMDEnd.Text)
-            If String.IsNullOrEmpty(Trim(.BirthDateMDStart)) AndAlso Not String.IsNullOrEmpty(Trim(.BirthDateMDEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.BirthDateMDStart)) AndAlso String.IsNullOrEmpty(Trim(.BirthDateMDEnd)) Then
                 ' Month/day ranges follow the same rule as full dates, with "12/31" as the open
                 ' end. This matches the five-character MM/DD form that ExtractMMDDValueFromMask
                 ' returns.
@@ -175,24 +175,24 @@ Partial Class frmEmployeeAdvancedSearchEx
 
             .LongBaseDateStart = getMMDDYYYYDateFromDate(Me.dtpLongBaseDateStart.DateOnScreen)
             .LongBaseDateEnd = getMMDDYYYYDateFromDate(Me.dtpLongBaseDateEnd.DateOnScreen)
-            If String.IsNullOrEmpty(Trim(.LongBaseDateStart)) AndAlso Not String.IsNullOrEmpty(Trim(.LongBaseDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.LongBaseDateStart)) AndAlso String.IsNullOrEmpty(Trim(.LongBaseDateEnd)) Then
                 .LongBaseDateEnd = getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
             .LongBaseDateMDStart = ExtractMMDDValueFromMask(mskLongBaseDateMDStart.Text)
             .LongBaseDateMDEnd = ExtractMMDDValueFromMask(mskLongBaseDateMDEnd.Text)
-            If String.IsNullOrEmpty(Trim(.LongBaseDateMDStart)) AndAlso Not String.IsNullOrEmpty(Trim(.LongBaseDateMDEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.LongBaseDateMDStart)) AndAlso String.IsNullOrEmpty(Trim(.LongBaseDateMDEnd)) Then
                 .LongBaseDateMDEnd = "12/31"
             End If
 
             .AnniversaryBaseDateStart = getMMDDYYYYDateFromDate(Me.dtpAnnBaseDateStart.DateOnScreen)
             .AnniversaryBaseDateEnd = getMMDDYYYYDateFromDate(Me.dtpAnnBaseDateEnd.DateOnScreen)
-            If String.IsNullOrEmpty(Trim(.AnniversaryBaseDateStart)) AndAlso Not String.IsNullOrEmpty(Trim(.AnniversaryBaseDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.AnniversaryBaseDateStart)) AndAlso String.IsNullOrEmpty(Trim(.AnniversaryBaseDateEnd)) Then
                 .AnniversaryBaseDateEnd = getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .AnniversaryBaseDateMDStart = ExtractMMDDValueFromMask(Me.mskAnnBaseDateMDStart.Text)
             .AnniversaryBaseDateMDEnd = ExtractMMDDValueFromMask(Me.mskAnnBaseDateMDEnd.Text)
-            If String.IsNullOrEmpty(Trim(.AnniversaryBaseDateMDStart)) AndAlso Not String.IsNullOrEmpty(Trim(.AnniversaryBaseDateMDEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.AnniversaryBaseDateMDStart)) AndAlso String.IsNullOrEmpty(Trim(.AnniversaryBaseDateMDEnd)) Then
                 .AnniversaryBaseDateMDEnd = "12/31"
             End If
 

@@ -376,6 +376,13 @@ Public Class EmployeeSearchTests
         a.tsbPerformSearch.PerformClick()
         Assert.True(Harness.WaitFor(Function() Not a.Visible))
         Assert.Equal(New String() {"JOHNSON, ROBERT", "SMITH, JOHN A"}, GridNames())
+        ' A hire-date end alone limits the range too: the 2018 hire is left out.
+        a = OpenAdvancedSearch()
+        a.tsbClearFields.PerformClick()
+        a.dtpHireDateEnd.Value = New Date(2015, 12, 31)
+        a.tsbPerformSearch.PerformClick()
+        Assert.True(Harness.WaitFor(Function() Not a.Visible))
+        Assert.Equal(New String() {"JOHNSON, ROBERT", "SMITH, JOHN A"}, GridNames())
         ' A leap-day birthday is a month/day the search takes.
         a = OpenAdvancedSearch()
         a.tsbClearFields.PerformClick()
