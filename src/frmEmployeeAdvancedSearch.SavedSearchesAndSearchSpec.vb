@@ -221,70 +221,70 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         _SearchSpec.HireDateStart = getMMDDYYYYDateFromDate(dtpHireDateStart.DateOnScreen)
         _SearchSpec.HireDateEnd = getMMDDYYYYDateFromDate(dtpHireDateEnd.DateOnScreen)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.HireDateStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.HireDateEnd)) = False) Then _SearchSpec.HireDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.HireDateStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.HireDateEnd)) = True) Then _SearchSpec.HireDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
 
         _SearchSpec.OrigDateStart = getMMDDYYYYDateFromDate(dtpOriginalHireDateStart.DateOnScreen)
         _SearchSpec.OrigDateEnd = getMMDDYYYYDateFromDate(dtpOriginalHireDateEnd.DateOnScreen)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.OrigDateStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.OrigDateEnd)) = False) Then _SearchSpec.OrigDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.OrigDateStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.OrigDateEnd)) = True) Then _SearchSpec.OrigDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
 
         _SearchSpec.RehireDateStart = getMMDDYYYYDateFromDate(dtpRehireDateStart.DateOnScreen)
         _SearchSpec.RehireDateEnd = getMMDDYYYYDateFromDate(dtpRehireDateEnd.DateOnScreen)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.RehireDateStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.RehireDateEnd)) = False) Then _SearchSpec.RehireDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.RehireDateStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.RehireDateEnd)) = True) Then _SearchSpec.RehireDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
 
         _SearchSpec.TerminationDateStart = getMMDDYYYYDateFromDate(dtpTerminationDateStart.DateOnScreen)
         _SearchSpec.TerminationDateEnd = getMMDDYYYYDateFromDate(dtpTerminationDateEnd.DateOnScreen)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.TerminationDateStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.TerminationDateEnd)) = False) Then _SearchSpec.TerminationDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.TerminationDateStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.TerminationDateEnd)) = True) Then _SearchSpec.TerminationDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
 
         _SearchSpec.TBExpirationDateStart = getMMDDYYYYDateFromDate(dtpTBExpirationDateStart.DateOnScreen)
         _SearchSpec.TBExpirationDateEnd = getMMDDYYYYDateFromDate(dtpTBExpirationDateEnd.DateOnScreen)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.TBExpirationDateStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.TBExpirationDateEnd)) = False) Then _SearchSpec.TBExpirationDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.TBExpirationDateStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.TBExpirationDateEnd)) = True) Then _SearchSpec.TBExpirationDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
 
         _SearchSpec.FingerPrintDateStart = getMMDDYYYYDateFromDate(dtpFingerprintDateStart.DateOnScreen)
         _SearchSpec.FingerPrintDateEnd = getMMDDYYYYDateFromDate(dtpFingerprintDateEnd.DateOnScreen)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.FingerPrintDateStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.FingerPrintDateEnd)) = False) Then _SearchSpec.FingerPrintDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.FingerPrintDateStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.FingerPrintDateEnd)) = True) Then _SearchSpec.FingerPrintDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
 
         _SearchSpec.EvalDueDateStart = getMMDDYYYYDateFromDate(dtpEvaluationDueDateStart.DateOnScreen)
         _SearchSpec.EvalDueDateEnd = getMMDDYYYYDateFromDate(dtpEvaluationDueDateEnd.DateOnScreen)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.EvalDueDateStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.EvalDueDateEnd)) = False) Then _SearchSpec.EvalDueDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.EvalDueDateStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.EvalDueDateEnd)) = True) Then _SearchSpec.EvalDueDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
 
         _SearchSpec.LastCheckDateStart = getMMDDYYYYDateFromDate(dtpLastCheckDateStart.DateOnScreen)
         _SearchSpec.LastCheckDateEnd = getMMDDYYYYDateFromDate(dtpLastCheckDateEnd.DateOnScreen)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.LastCheckDateStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.LastCheckDateEnd)) = False) Then _SearchSpec.LastCheckDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.LastCheckDateStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.LastCheckDateEnd)) = True) Then _SearchSpec.LastCheckDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
 
         _SearchSpec.SeniorityDateStart = getMMDDYYYYDateFromDate(dtpSeniorityDateStart.DateOnScreen)
         _SearchSpec.SeniorityDateEnd = getMMDDYYYYDateFromDate(dtpSeniorityDateEnd.DateOnScreen)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.SeniorityDateStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.SeniorityDateEnd)) = False) Then _SearchSpec.SeniorityDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.SeniorityDateStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.SeniorityDateEnd)) = True) Then _SearchSpec.SeniorityDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
 
         _SearchSpec.PSenirotyDateStart = getMMDDYYYYDateFromDate(dtpPSeniorityDateStart.DateOnScreen)
         _SearchSpec.PSeniorityDateEnd = getMMDDYYYYDateFromDate(dtpPSeniorityDateEnd.DateOnScreen)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.PSenirotyDateStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.PSeniorityDateEnd)) = False) Then _SearchSpec.PSeniorityDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.PSenirotyDateStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.PSeniorityDateEnd)) = True) Then _SearchSpec.PSeniorityDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
 
         _SearchSpec.MiscDateStart = getMMDDYYYYDateFromDate(dtpMiscDateStart.DateOnScreen)
         _SearchSpec.MiscDateEnd = getMMDDYYYYDateFromDate(dtpMiscDateEnd.DateOnScreen)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.MiscDateStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.MiscDateEnd)) = False) Then _SearchSpec.MiscDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.MiscDateStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.MiscDateEnd)) = True) Then _SearchSpec.MiscDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
 
         _SearchSpec.BirthDateStart = getMMDDYYYYDateFromDate(dtpBirthDateStart.DateOnScreen)
         _SearchSpec.BirthDateEnd = getMMDDYYYYDateFromDate(dtpBirthDateEnd.DateOnScreen)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.BirthDateStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.BirthDateEnd)) = False) Then _SearchSpec.BirthDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.BirthDateStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.BirthDateEnd)) = True) Then _SearchSpec.BirthDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
         ' Month/day values come from masks as MM/DD with no year, so they can match across any
         ' year.
         _SearchSpec.BirthDateMDStart = ExtractMMDDValueFromMask(mskBirthDateMDStart.Text)
         _SearchSpec.BirthDateMDEnd = ExtractMMDDValueFromMask(mskBirthDateMDEnd.Text)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.BirthDateMDStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.BirthDateMDEnd)) = False) Then _SearchSpec.BirthDateMDEnd = "12/31"
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.BirthDateMDStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.BirthDateMDEnd)) = True) Then _SearchSpec.BirthDateMDEnd = "12/31"
 
         _SearchSpec.LongBaseDateStart = getMMDDYYYYDateFromDate(dtpLongBaseDateStart.DateOnScreen)
         _SearchSpec.LongBaseDateEnd = getMMDDYYYYDateFromDate(dtpLongBaseDateEnd.DateOnScreen)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.LongBaseDateStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.LongBaseDateEnd)) = False) Then _SearchSpec.LongBaseDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.LongBaseDateStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.LongBaseDateEnd)) = True) Then _SearchSpec.LongBaseDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
         _SearchSpec.LongBaseDateMDStart = ExtractMMDDValueFromMask(mskLongBaseDateMDStart.Text)
         _SearchSpec.LongBaseDateMDEnd = ExtractMMDDValueFromMask(mskLongBaseDateMDEnd.Text)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.LongBaseDateMDStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.LongBaseDateMDEnd)) = False) Then _SearchSpec.LongBaseDateMDEnd = "12/31"
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.LongBaseDateMDStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.LongBaseDateMDEnd)) = True) Then _SearchSpec.LongBaseDateMDEnd = "12/31"
 
         _SearchSpec.AnniversaryBaseDateStart = getMMDDYYYYDateFromDate(dtpAnnBaseDateStart.DateOnScreen)
         _SearchSpec.AnniversaryBaseDateEnd = getMMDDYYYYDateFromDate(dtpAnnBaseDateEnd.DateOnScreen)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.AnniversaryBaseDateStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.AnniversaryBaseDateEnd)) = False) Then _SearchSpec.AnniversaryBaseDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.AnniversaryBaseDateStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.AnniversaryBaseDateEnd)) = True) Then _SearchSpec.AnniversaryBaseDateEnd = getMMDDYYYYDateFromDate("12/31/2999")
         _SearchSpec.AnniversaryBaseDateMDStart = ExtractMMDDValueFromMask(mskAnnBaseDateMDStart.Text)
         _SearchSpec.AnniversaryBaseDateMDEnd = ExtractMMDDValueFromMask(mskAnnBaseDateMDEnd.Text)
-        If (String.IsNullOrEmpty(Trim(_SearchSpec.AnniversaryBaseDateMDStart)) = True AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.AnniversaryBaseDateMDEnd)) = False) Then _SearchSpec.AnniversaryBaseDateMDEnd = "12/31"
+        If (String.IsNullOrEmpty(Trim(_SearchSpec.AnniversaryBaseDateMDStart)) = False AndAlso String.IsNullOrEmpty(Trim(_SearchSpec.AnniversaryBaseDateMDEnd)) = True) Then _SearchSpec.AnniversaryBaseDateMDEnd = "12/31"
 
         _SearchSpec.PayLocation = cmbPayLocation.ListItemTag(cmbPayLocation.SelectedIndex).ToString
         _SearchSpec.PayCode = cmbPayCode.ListItemTag(cmbPayCode.SelectedIndex).ToString
