@@ -64,6 +64,8 @@ Public Class DataManager
 
     Public Sub SetServerCommand(ByVal command As MESSAGE_COMMAND)
 
+        ' Ignored while this instance waits for a reply, so the waiting command keeps its own.
+        If _IsProcessing Then Return
         PrepareServerCommand(command)
 
     End Sub
@@ -173,6 +175,9 @@ Public Class DataManager
 
     Public Function ExecuteQueryCommand(ByRef records() As String) As Boolean
 
+        ' A second command on this instance while it still waits (from a UI event during the
+        ' DoEvents below) fails and leaves records as given, so each wait ends on its own reply.
+        If _IsProcessing Then Return False
         Dim theRequestBuffer As String = _RequestBuffer.ToString
         ' The cache is cleared so records from an earlier command are not returned with this one.
         _SCB.Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS
@@ -195,7 +200,7 @@ Public Class DataManager
 
         ' The loop has no limit of its own. It ends only when ProcessData handles a reply with the
         ' same command and option, or when HandleTimeout fires. DoEvents lets other UI events run
-        ' while waiting, and they can re-enter this class.
+        ' while waiting; a command they start on this instance is refused above.
         Do While _IsProcessing
 
             System.Windows.Forms.Application.DoEvents()
@@ -277,6 +282,8 @@ Public Class DataManager
     ''' Same sequence as ExecuteQueryCommand, but _DataRecords is neither cleared nor filled.
     ''' </summary>
     Private Function GetCommandStatus() As Boolean
+        ' Refused while this instance waits, as in ExecuteQueryCommand.
+        If _IsProcessing Then Return False
         Dim theRequestBuffer As String = _RequestBuffer.ToString
         _SCB.Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS
         _SCB.ResetRecords()
