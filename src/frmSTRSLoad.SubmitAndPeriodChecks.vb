@@ -511,7 +511,7 @@ Partial Friend Class frmSTRSLoad
 
         Select Case tePerMonth
             Case 0
-                tePerMonth = 12 'December
+                tePerMonth = 6 'December, year unchanged
             Case 1, 2, 3, 4, 5, 6 'January - June
                 tePerMonth = tePerMonth + 6 'Force to July - December of prior year
             Case 7, 8, 9, 10, 11, 12 'July - December
