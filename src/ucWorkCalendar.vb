@@ -132,8 +132,8 @@ Public Class ucWorkCalendar
 
                     qtbCode.Text = value
 
-                    ' If CurrCodeDef is unset, this read throws and the Catch ends the loop after
-                    ' the first value is written.
+                    ' CurrCodeDef is a structure: unset, it reads as Numeric and does not throw, so
+                    ' every value is written and zero-filled to the box's MaxLength.
                     If Me.CurrCodeDef.Type = MasterfileCodeDef.CodeType.Numeric Then
                         modGlobal.FormatNumericTextBox(qtbCode)
                     End If
