@@ -56,6 +56,7 @@ Public Class FavoritesManager
                 Return New FavoritesManager
             End Try
             Try
+                BFormatter.Binder = New ApplicationSettings.ApplicationSettingsBinder(GetType(FavoritesManager), GetType(ArrayList), GetType(Collection), GetType(LinkNode))
                 mi = CType(BFormatter.Deserialize(f), FavoritesManager)
             Catch ex As Exception
                 mi = Nothing
