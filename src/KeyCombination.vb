@@ -143,6 +143,7 @@ Imports System.Text
 
             Try
 
+                _BFormatter.Binder = New ApplicationSettings.ApplicationSettingsBinder(GetType(KeyCombination), GetType(Keys), GetType(Keys()), GetType(LinkNode))
                 oneKeyCombination = CType(_BFormatter.Deserialize(aStream), KeyCombination)
 
             Catch ex As Exception
