@@ -67,6 +67,8 @@ Public Class HotkeyManager
             End Try
 
             Try
+                _BFormatter.Binder = New ApplicationSettings.ApplicationSettingsBinder(GetType(HotkeyManager), GetType(Keys), GetType(Keys()), GetType(Dictionary(Of Object, KeyCombination)), EqualityComparer(Of Object).Default.GetType(), _
+                    GetType(KeyValuePair(Of Object, KeyCombination)), GetType(KeyValuePair(Of Object, KeyCombination)()), GetType(KeyCombination), GetType(LinkNode))
                 theHKM = CType(_BFormatter.Deserialize(theDataStream), HotkeyManager)
             Catch ex As Exception
                 theHKM = Nothing
