@@ -314,6 +314,7 @@ Public Class RecentlyViewedEmployeesManager
             Return ReturnRVEMgr
         End Try
         Try
+            _BFormatter.Binder = New ApplicationSettings.ApplicationSettingsBinder(GetType(RecentlyViewedEmployeesManager), GetType(Queue(Of Employee)), GetType(Employee), GetType(Employee()), GetType(StackUpdatedEventHandler))
             ReturnRVEMgr = DirectCast( _
             _BFormatter.Deserialize(theFStream), RecentlyViewedEmployeesManager)
 
